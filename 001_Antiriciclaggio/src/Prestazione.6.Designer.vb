@@ -1,0 +1,4 @@
+Partial Class Prestazione
+    Inherits System.Windows.Forms.Form
+
+End Class
