@@ -51,6 +51,12 @@ Module Module1
     Public NominativoCometa As New StrutturaNominativo
     Public UtenteAmministratore As Boolean
     Public UtenteGuidaRapida As Boolean
+    ''' <summary>
+    ''' Stored in Utenti.GuidaRapida: No turns the quick guide off at start.
+    ''' </summary>
+    Public Enum EnumMostraGuida
+        No = 0
+    End Enum
     Public UtenteDomandeFrequenti As Boolean
     Public UtenteUltimiAggiornamenti As Boolean
 
@@ -258,6 +264,13 @@ Module Module1
     ''' </summary>
     Public Function Convertnulls(ByVal v As DBNull, ByVal subs As Object) As Object
         Return subs
+    End Function
+
+    ''' <summary>
+    ''' One-argument form: a DBNull or empty value gives "", as the two-argument forms do with "".
+    ''' </summary>
+    Public Function Convertnulls(ByVal v As Object) As String
+        Return Convertnulls(v, "")
     End Function
 
     ''' <summary>

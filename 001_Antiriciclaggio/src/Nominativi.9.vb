@@ -182,7 +182,6 @@ Partial Public Class Nominativi
     'Ranging of pages
     'Inches needed because Printing object refers to inches, 
     'but the API's pass an RTF measured by twips(1 inch = 1440 twips)
-    Private Const AnInch = 14.4F
     ''' <summary>
     ''' These structures are marshaled by field order into the Win32 CHARRANGE, FORMATRANGE and RECT
     ''' layouts. Reordering or retyping a field breaks EM_FORMATRANGE.

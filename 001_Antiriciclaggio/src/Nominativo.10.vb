@@ -316,7 +316,7 @@ Partial Public Class Nominativo
             Dim DirLav As String = GetSetting("CometaImmobiliare", "Settings", "DirLav", "")
             'Verifico la directory di lavoro
             If (DirLav.TrimEnd.Length = 0) Then
-                Dim AC As New AvvisoCometaImmobiliare
+                Dim AC As New AvvisoCyvemexImmobiliare
                 AC.ShowDialog()
                 Exit Sub
             End If

@@ -15,11 +15,11 @@ Partial Public Class Nominativo
             ' mode twice stacks labels: "Cliente" becomes "Inserimento Cliente", then "Variazione
             ' Inserimento Cliente". Any other mode value leaves the title as it is.
             Select Case mEditMode
-                Case DataEditMode.InsertMode
+                Case DataEditMode.AddNew
                     Me.Text = "Inserimento" & Space(1) & Me.Text
-                Case DataEditMode.UpdateMode
+                Case DataEditMode.Edit
                     Me.Text = "Variazione" & Space(1) & Me.Text
-                Case DataEditMode.ViewMode
+                Case DataEditMode.None
                     Me.Text = "Visualizzazione" & Space(1) & Me.Text
             End Select
         End Set

@@ -14,15 +14,15 @@ Partial Public Class Prestazione
         End Get
         Set(ByVal value As DataEditMode)
             mEditMode = value
-            ' Only Inserting and Updating change the title; any other mode is stored and leaves
+            ' Only AddNew and Edit change the title; any other mode is stored and leaves
             ' the title as it is.
             Select Case mEditMode
-                Case DataEditMode.Inserting
+                Case DataEditMode.AddNew
                     ' The prefix goes in front of the current title, so the base caption must be
                     ' set before this property. A later assignment to Text would replace the
                     ' prefix. For example, "Prestazione" becomes "Inserimento Prestazione".
                     Me.Text = "Inserimento" & Space(1) & Me.Text
-                Case DataEditMode.Updating
+                Case DataEditMode.Edit
                     ' For example, "Prestazione" becomes "Variazione Prestazione".
                     Me.Text = "Variazione" & Space(1) & Me.Text
             End Select

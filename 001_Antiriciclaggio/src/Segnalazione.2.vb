@@ -10,9 +10,9 @@ Partial Public Class Segnalazione
             ' Each assignment prefixes the current title, so setting the mode twice adds the
             ' prefix twice. Any other mode leaves the title as it is.
             Select Case mEditMode
-                Case DataEditMode.Modifica
+                Case DataEditMode.Edit
                     Me.Text = "Variazione" & Space(1) & Me.Text
-                Case DataEditMode.Visualizza
+                Case DataEditMode.None
                     Me.Text = "Visualizzazione" & Space(1) & Me.Text
             End Select
         End Set

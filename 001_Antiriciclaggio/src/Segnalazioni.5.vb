@@ -24,7 +24,6 @@ Partial Public Class Segnalazioni
         Public chrg As CHARRANGE 'A range of characters to be printed
     End Structure
 
-    Private Declare Function SendMessage Lib "USER32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wp As IntPtr, ByVal lp As IntPtr) As IntPtr
 
     Private Sub PrintDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Try : StartPosInRTFBox = Print(StartPosInRTFBox, StopPosInRTFBox, e)

@@ -1,36 +1,14 @@
 Imports CometaClass
 
-Module StampaValutazioneRischioPrestazione
+Partial Module StampaValutazioneRischioPrestazione
     'ATTENZIONE: LE DICHIARAZIONI SEGUENTI SONO NECESSARIE ALLA
     '   STAMPA DELLA VALUTAZIONE DEL RISCHIO
     Private AltezzaPagina As Integer
     Private FlagAnteprima As Boolean
     Private MargineAnteprima As String
-    Private Stampa As Stampa
-    Private AltezzaRiga As Integer
-    Private AltezzaPiede As Integer
-    Private MargineBot As Integer 'DISTANZA DAL BOTTOM DELLA PAGINA
-    Private MargineTop As Integer
-    Private MargineLeft As Integer
     Private Provvisorio As Boolean
-    Private arrComodoTotali As Long() 'MEMORIZZA IL COPIA DEI TOTALI PER I NOMINATIVI.
-    Private _AcquirenteLocatore As Boolean
     '****************************************************
-    'ATTENZIONE: LA DICHIARAZIONE CHE SEGUE E' SOLO PER L'ANTEPRIMA
-    Private Pagine As Integer
-    ''' <summary>
-    ''' Index of the next name to print, kept across pages.
-    ''' </summary>
-    Private Indice1 As Short
-    Private Stampato, Stampato2 As Boolean
-    Private totalePrestazione As Integer
-    Private TotaleNominativi As Integer
-    Private Label2 As String
     '*******************************************************
-    Private strClienti As String
-    Private strVenditori As String
-    Private DataPrestazione
-    Private PrimoGiro As Boolean
 
     '*******************************************************************************************
     '*******************************************************************************************

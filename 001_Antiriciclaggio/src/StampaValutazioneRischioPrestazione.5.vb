@@ -58,10 +58,10 @@ Partial Module StampaValutazioneRischioPrestazione
             For i = 0 To arrCliente.Length - 1
                 tb = trovaCliente(arrCliente(i))
                 If Not tb.NoMatch Then
-                    If UCase(Convertnulls(tb.get_Campi("Tipo"), "")) = "P" Then
-                        strClienti = strClienti + Convertnulls(tb.get_Campi("Cognome"), "") + " " + Convertnulls(tb.get_Campi("Nome"), "") + ", "
+                    If UCase(Convertnulls(tb.Campi("Tipo"), "")) = "P" Then
+                        strClienti = strClienti + Convertnulls(tb.Campi("Cognome"), "") + " " + Convertnulls(tb.Campi("Nome"), "") + ", "
                     Else
-                        strClienti = strClienti + Convertnulls(tb.get_Campi("RagioneSociale1"), "") + " " + Convertnulls(tb.get_Campi("RagioneSociale2"), "") + ", "
+                        strClienti = strClienti + Convertnulls(tb.Campi("RagioneSociale1"), "") + " " + Convertnulls(tb.Campi("RagioneSociale2"), "") + ", "
                     End If
                 End If
                 ' The table returned by trovaCliente is closed whether or not the seek
@@ -80,10 +80,10 @@ Partial Module StampaValutazioneRischioPrestazione
             For i = 0 To arrVenditori.Length - 1
                 tb = trovaCliente(arrVenditori(i))
                 If Not tb.NoMatch Then
-                    If UCase(Convertnulls(tb.get_Campi("Tipo"), "")) = "P" Then
-                        strVenditori = strVenditori + Convertnulls(tb.get_Campi("Cognome"), "") + " " + Convertnulls(tb.get_Campi("Nome"), "") + ", "
+                    If UCase(Convertnulls(tb.Campi("Tipo"), "")) = "P" Then
+                        strVenditori = strVenditori + Convertnulls(tb.Campi("Cognome"), "") + " " + Convertnulls(tb.Campi("Nome"), "") + ", "
                     Else
-                        strVenditori = strVenditori + Convertnulls(tb.get_Campi("RagioneSociale1"), "") + " " + Convertnulls(tb.get_Campi("RagioneSociale2"), "") + ", "
+                        strVenditori = strVenditori + Convertnulls(tb.Campi("RagioneSociale1"), "") + " " + Convertnulls(tb.Campi("RagioneSociale2"), "") + ", "
                     End If
                 End If
                 tb.Close()
@@ -284,12 +284,12 @@ Partial Module StampaValutazioneRischioPrestazione
 
             ' The score is summed from the six rating fields before any of them is printed.
             ' This is why totale is already final when the band is chosen further down.
-            totale = totale + rsq.get_Campi("ValutazioneTipologia")
-            totale = totale + rsq.get_Campi("ValutazioneSvolgimento")
-            totale = totale + rsq.get_Campi("ValutazioneAmmontare")
-            totale = totale + rsq.get_Campi("ValutazioneFrequenzaDurata")
-            totale = totale + rsq.get_Campi("ValutazioneRagionevolezza")
-            totale = totale + rsq.get_Campi("ValutazioneAreaGeografica")
+            totale = totale + rsq.Campi("ValutazioneTipologia")
+            totale = totale + rsq.Campi("ValutazioneSvolgimento")
+            totale = totale + rsq.Campi("ValutazioneAmmontare")
+            totale = totale + rsq.Campi("ValutazioneFrequenzaDurata")
+            totale = totale + rsq.Campi("ValutazioneRagionevolezza")
+            totale = totale + rsq.Campi("ValutazioneAreaGeografica")
 
             f = pulisci(campo)
             campo.tipo = "LA" 'MODELLO PER LA VALUTAZIONE DEL RISCHIO
@@ -565,8 +565,8 @@ Partial Module StampaValutazioneRischioPrestazione
             f = pulisci(campo)
             campo.tipo = "TE"
             campo.posy = 3300 + salvay
-            If Convertnulls(rsq.get_Campi("Tipologia"), "") <> "" Then
-                If Convertnulls(rsq.get_Campi("Tipologia"), "") = "NO" Then
+            If Convertnulls(rsq.Campi("Tipologia"), "") <> "" Then
+                If Convertnulls(rsq.Campi("Tipologia"), "") = "NO" Then
                     campo.posx = 30 + MargineAnteprima
                 Else
                     campo.posx = 4030 + MargineAnteprima
@@ -615,7 +615,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.alt = 240
             campo.alli = "S"
             ' A null rating prints as 1.
-            campo.valore = (Convertnulls(rsq.get_Campi("ValutazioneTipologia"), 1))
+            campo.valore = (Convertnulls(rsq.Campi("ValutazioneTipologia"), 1))
             scrivi(campo, e)
 
             f = pulisci(campo)
@@ -702,10 +702,10 @@ Partial Module StampaValutazioneRischioPrestazione
             f = pulisci(campo)
             campo.tipo = "TE"
             campo.posy = 3990 + salvay
-            If Convertnulls(rsq.get_Campi("Svolgimento"), "") <> "" Then
+            If Convertnulls(rsq.Campi("Svolgimento"), "") <> "" Then
                 ' "PP" marks the natural-person box; any other non-empty code marks the
                 ' company box.
-                If Convertnulls(rsq.get_Campi("Svolgimento"), "") = "PP" Then
+                If Convertnulls(rsq.Campi("Svolgimento"), "") = "PP" Then
                     campo.posx = 30 + MargineAnteprima
                 Else
                     campo.posx = 4030 + MargineAnteprima
@@ -753,7 +753,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            campo.valore = (Convertnulls(rsq.get_Campi("ValutazioneSvolgimento"), 1))
+            campo.valore = (Convertnulls(rsq.Campi("ValutazioneSvolgimento"), 1))
             scrivi(campo, e)
 
             f = pulisci(campo)
@@ -857,8 +857,8 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.posy = 4660 + salvay
             ' "BA" is the first box and "ME" the second. Any other non-empty code marks Alto,
             ' at 6900 + 30.
-            If Convertnulls(rsq.get_Campi("Ammontare"), "") <> "" Then
-                Dim myamm = Convertnulls(rsq.get_Campi("Ammontare"), "")
+            If Convertnulls(rsq.Campi("Ammontare"), "") <> "" Then
+                Dim myamm = Convertnulls(rsq.Campi("Ammontare"), "")
                 If myamm = "BA" Then
                     campo.posx = 30 + MargineAnteprima
                 ElseIf myamm = "ME" Then
@@ -909,7 +909,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            campo.valore = (Convertnulls(rsq.get_Campi("ValutazioneAmmontare"), 1))
+            campo.valore = (Convertnulls(rsq.Campi("ValutazioneAmmontare"), 1))
             scrivi(campo, e)
 
             f = pulisci(campo)
@@ -1013,8 +1013,8 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.posy = 5330 + salvay
             ' "OC" marks Occasionale and "FR" marks Frequente. Any other non-empty code marks
             ' Continuativo.
-            If Convertnulls(rsq.get_Campi("FrequenzaDurata"), "") <> "" Then
-                Dim myfrq = Convertnulls(rsq.get_Campi("FrequenzaDurata"), "")
+            If Convertnulls(rsq.Campi("FrequenzaDurata"), "") <> "" Then
+                Dim myfrq = Convertnulls(rsq.Campi("FrequenzaDurata"), "")
                 If myfrq = "OC" Then
                     campo.posx = 30 + MargineAnteprima
                 ElseIf myfrq = "FR" Then
@@ -1065,7 +1065,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            campo.valore = (Convertnulls(rsq.get_Campi("ValutazioneFrequenzaDurata"), 1))
+            campo.valore = (Convertnulls(rsq.Campi("ValutazioneFrequenzaDurata"), 1))
             scrivi(campo, e)
 
             f = pulisci(campo)
@@ -1150,9 +1150,9 @@ Partial Module StampaValutazioneRischioPrestazione
             f = pulisci(campo)
             campo.tipo = "TE"
             campo.posy = 6030 + salvay
-            If Convertnulls(rsq.get_Campi("Ragionevolezza"), "") <> "" Then
+            If Convertnulls(rsq.Campi("Ragionevolezza"), "") <> "" Then
                 ' "CC" marks the consistent box; any other non-empty code marks Non coerente.
-                If Convertnulls(rsq.get_Campi("Ragionevolezza"), "") = "CC" Then
+                If Convertnulls(rsq.Campi("Ragionevolezza"), "") = "CC" Then
                     campo.posx = 30 + MargineAnteprima
                 Else
                     campo.posx = 4030 + MargineAnteprima
@@ -1200,7 +1200,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            campo.valore = (Convertnulls(rsq.get_Campi("ValutazioneRagionevolezza"), 1))
+            campo.valore = (Convertnulls(rsq.Campi("ValutazioneRagionevolezza"), 1))
             scrivi(campo, e)
 
             f = pulisci(campo)
@@ -1306,8 +1306,8 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.posy = 7380 + salvay
             ' Only UE, PE and PR choose a box. For any other code, posx stays as pulisci left
             ' it.
-            If Convertnulls(rsq.get_Campi("AreaGeografica"), "") <> "" Then
-                Dim myareageo = Convertnulls(rsq.get_Campi("AreaGeografica"), "")
+            If Convertnulls(rsq.Campi("AreaGeografica"), "") <> "" Then
+                Dim myareageo = Convertnulls(rsq.Campi("AreaGeografica"), "")
                 If myareageo = "UE" Then
                     campo.posx = 30 + MargineAnteprima
                 ElseIf myareageo = "PE" Then
@@ -1358,7 +1358,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            campo.valore = (Convertnulls(rsq.get_Campi("ValutazioneAreaGeografica"), 1))
+            campo.valore = (Convertnulls(rsq.Campi("ValutazioneAreaGeografica"), 1))
             scrivi(campo, e)
 
             ' salvay moves down by 900 + 960 = 1860 before the total block. Every y from here
@@ -1624,7 +1624,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.alt = 240
             campo.alli = "S"
             ' This is the name of the logged-in user found at the start, not of the client.
-            campo.valore = (tbu.get_Campi("Nome"))
+            campo.valore = (tbu.Campi("Nome"))
             scrivi(campo, e)
 
             f = pulisci(campo)
@@ -1651,8 +1651,8 @@ Partial Module StampaValutazioneRischioPrestazione
             tbc.Index = "Primarykey"
             ' A null operating-unit town seeks key 0. When no town matches, mycitta stays
             ' empty and the sentence ends with "con sede in ".
-            tbc.Seek("=", Convertnulls(TbAnagrafe.get_Campi("ComuneUnitàOperativa"), 0))
-            If Not tbc.NoMatch Then mycitta = tbc.get_Campi("Descrizione")
+            tbc.Seek("=", Convertnulls(TbAnagrafe.Campi("ComuneUnitàOperativa"), 0))
+            If Not tbc.NoMatch Then mycitta = tbc.Campi("Descrizione")
             tbc.Close()
             tbc = Nothing
 
@@ -1670,7 +1670,7 @@ Partial Module StampaValutazioneRischioPrestazione
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            campo.valore = "[ ]     Dipendente o collaboratore dell'Agenzia " & TbAnagrafe.get_Campi("CognomeDitta") & " con sede in " & mycitta
+            campo.valore = "[ ]     Dipendente o collaboratore dell'Agenzia " & TbAnagrafe.Campi("CognomeDitta") & " con sede in " & mycitta
             scrivi(campo, e)
 
             ' A second shift of 2000 puts the date and signature line below the signer boxes.

@@ -27,4 +27,15 @@ Partial Module StampaValutazioneRischioPrestazione
 #End Region
 
 
+    ''' <summary>
+    ''' The .2 and .5 parts call these unqualified; they are the module's Stampa instance at work.
+    ''' </summary>
+    Private Function pulisci(ByRef c As campo_stampa)
+        Return Stampa.pulisci(c)
+    End Function
+
+    Private Function scrivi(ByVal c As campo_stampa, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Return Stampa.scrivi(c, e)
+    End Function
+
 End Module

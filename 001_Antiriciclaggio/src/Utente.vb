@@ -66,7 +66,7 @@ Public Class Utente
 			Call FillProfessionistaCollaboratore()
 			ProfessionistaCollaboratore.Value = ConvertNulls(Rs("IDCollaboratore"), 0)
 			C = New Crypt
-			Password.Text = C.Encrypt(ConvertNulls(Rs("Password"), ""), "<crypt-key-placeholder>")
+			Password.Text = C.Encrypt(ConvertNulls(Rs("Password"), ""), "YOUR_PASSWORD_KEY")
 			' Both boxes start equal, so an untouched password still matches its confirmation.
 			' mSalvaPassword keeps the value as loaded.
 			ConfermaPassword.Text = Password.Text

@@ -65,7 +65,7 @@ Public Class UtenteCambiaPassword
                     PasswordValida = False
                 End If
             Else
-                If LCase(DES.Encrypt(TabUtenti.Campi("Password"), "ENCRYPTION_KEY_PLACEHOLDER")) <> LCase(VecchiaPassword.Text) Then
+                If LCase(DES.Encrypt(TabUtenti.Campi("Password"), "YOUR_PASSWORD_KEY")) <> LCase(VecchiaPassword.Text) Then
                     MsgBox("La Password Corrente non è valida.", MsgBoxStyle.Critical, Me.Text)
                     VecchiaPassword.Focus()
                     PasswordValida = False
@@ -92,7 +92,7 @@ Public Class UtenteCambiaPassword
                         TabUtenti.Index = "Primarykey"
                         TabUtenti.Seek("=", IDLoggato)
                         TabUtenti.Edit()
-                        TabUtenti.Campi("Password") = DES.Encrypt(ConfermaNuovaPassword.Text, "ENCRYPTION_KEY_PLACEHOLDER")
+                        TabUtenti.Campi("Password") = DES.Encrypt(ConfermaNuovaPassword.Text, "YOUR_PASSWORD_KEY")
                         TabUtenti.Update()
                         DBMain.CommitTrans()
 
