@@ -148,4 +148,49 @@ Partial Public Class Collaboratore
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Writes the fields to Collaboratori: a new row numbered after the highest Codice, or the row
+    ''' loaded by Edit. The attachments are then registered under the code, the open list is
+    ''' refilled and the form closes.
+    ''' </summary>
+    Private Sub TSBRegistra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Dim d As CometaClass.Tabella
+            d = DBMain.OpenTable("Collaboratori", "")
+            d.Index = "Primarykey"
+            If EditMode = DataEditMode.AddNew Then
+                Dim Ultimo As CometaClass.Recordset = DBMain.OpenRecordset("SELECT MAX(Codice) FROM Collaboratori", "")
+                IDCollaboratore = Convertnulls(Ultimo(0), 0) + 1
+                Ultimo.Close()
+                d.AddNew()
+                d("Codice") = IDCollaboratore
+            Else
+                d.Seek("=", IDCollaboratore)
+                d.Edit()
+            End If
+            d("Nome") = Nome.Text
+            d("Cognome") = Cognome.Text
+            d("Indirizzo") = Indirizzo.Text
+            d("Mansione") = Mansione.Text
+            d("Telefono1") = Telefono1.Text
+            d("Telefono2") = Telefono2.Text
+            d("Cellulare") = Cellulare.Text
+            d("Fax") = Fax.Text
+            d("Email") = EMAIL.Text
+            d("IscrizioneAlbo") = IscrizioneAlbo.Text
+            d("AbilitatoIdentificazione") = AbilitatoIdentificazione.Checked
+            d("Note") = Note.Text
+            d.Update()
+            d.Close()
+            d = Nothing
+            Allegati1.Registra(IDCollaboratore, "COL")
+            If Not frmCollaboratori Is Nothing AndAlso Not frmCollaboratori.Chiusa Then frmCollaboratori.RiempiGrid()
+            Me.Close()
+        Catch ex As Exception
+            Dim d As New Errore
+            d.ex = ex
+            d.ShowDialog()
+        End Try
+    End Sub
+
 End Class

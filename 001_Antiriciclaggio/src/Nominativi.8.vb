@@ -95,7 +95,7 @@ Partial Public Class Nominativi
             oldcontent = SostituisciStringa(NomeCliente, "%,%CITTATITOLARE%,%", oldcontent)
 
             ' Data
-            NomeCliente = IIf(IsDate(tbNominativi.Campi("DataStampatoPrivacy")), Format(tbNominativi.Campi("DataStampatoPrivacy"), "dd/MM/yyyy"), "")
+            NomeCliente = IIf(IsDate(tbNominativi.Campi("DataStampatoPrivacy")), Strings.Format(tbNominativi.Campi("DataStampatoPrivacy"), "dd/MM/yyyy"), "")
             ' A value that is not a date prints blank. Format swaps "/" for the current culture's
             ' date separator.
             oldcontent = SostituisciStringa(NomeCliente, "%,%DATA%,%", oldcontent)

@@ -251,7 +251,7 @@ Public Class NominativiR
     End Sub
 
     'Gestione del BeforeEnterEditMode della griglia
-    Private Sub UltraGrid1_BeforeEnterEditMode(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub UltraGrid1_BeforeEnterEditMode(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles UltraGrid1.BeforeEnterEditMode
         Try
             ' Edit mode is cancelled on every column except the first (Definitivo).
             If Me.UltraGrid1.ActiveCell.Column.Index <> 0 Then
@@ -330,6 +330,36 @@ Public Class NominativiR
 
     Private Sub UltraGrid1_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles UltraGrid1.InitializeLayout
 
+    End Sub
+
+    ''' <summary>
+    ''' Checks each ticked name with its representatives and makes the valid ones definitive. The
+    ''' Esito column shows the outcome as the legend explains (image 1 inserted, image 2 missing
+    ''' data); the rows stay until Aggiorna reloads them.
+    ''' </summary>
+    Private Sub TSBDefinitivo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Dim wfinder As System.Windows.Forms.Cursor = Cursor.Current
+            Cursor.Current = Cursors.WaitCursor
+            For Each Riga As DataRow In DT.Tables(0).Rows
+                If Riga("Definitivo") = True Then
+                    If ControlloValiditàNominativoERappresentanti(Riga("Codice")) = "OK" Then
+                        RendiNominativoERappresentantiDefinitivi(Riga("Codice"))
+                        Riga("Esito") = ImageList1.Images(1)
+                    Else
+                        Riga("Esito") = ImageList1.Images(2)
+                    End If
+                End If
+            Next
+            ToolLegenda.Visible = True
+            TSBDefinitivo.Enabled = False
+            Me.UltraGrid1.Refresh()
+            Cursor.Current = wfinder
+        Catch ex As Exception
+            Dim o As New Errore
+            o.ex = ex
+            o.ShowDialog()
+        End Try
     End Sub
 
 End Class

@@ -335,7 +335,7 @@ GestioneErrori:
 
 
             ' Impostiamo data limite
-            DataLimite = DateSerial(Year(CDate(DataEliminazioneSalvataggi.Value)), Month(CDate(DataEliminazioneSalvataggi.Value)), Day(CDate(DataEliminazioneSalvataggi.Value)) + 1)
+            DataLimite = DateSerial(Year(CDate(DataEliminazioneSalvataggi.Value)), Month(CDate(DataEliminazioneSalvataggi.Value)), DateAndTime.Day(CDate(DataEliminazioneSalvataggi.Value)) + 1)
 
             ' Eliminio backup
             Sql = "Select ID, NomeFile from Salvataggi Where [Data] < #" & Format(DataLimite, "MM/dd/yyyy") & " 00:00:00 PM#"

@@ -164,4 +164,62 @@ Public Class Utente
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Writes the user to Utenti: a new row numbered after the highest ID, or the row loaded by
+    ''' Edit. A new or changed password must match its confirmation and pass the privacy rules,
+    ''' as in UtenteCambiaPassword; it is stored encrypted. The open list is refilled and the form
+    ''' closes.
+    ''' </summary>
+    Private Sub TSBRegistra_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Rs As Tabella
+        Dim C As New Crypt
+        Try
+            If Password.Text.TrimEnd <> ConfermaPassword.Text.TrimEnd Then
+                MsgBox("Le password digitate non corrispondono. Ridigitare la password in entrambe le caselle.", MsgBoxStyle.Critical, Me.Text)
+                Password.Focus()
+                Exit Sub
+            End If
+            If Me.EditMode = DataEditMode.AddNew Then
+                Dim Ultimo As Recordset = DBMain.OpenRecordset("SELECT MAX(ID) FROM Utenti", "")
+                IDUtente = ConvertNulls(Ultimo(0), 0) + 1
+                Ultimo.Close()
+            End If
+            DBMain.BeginTrans()
+            If Me.EditMode = DataEditMode.AddNew Or Password.Text <> mSalvaPassword Then
+                If Not Privacy.VerificaPasswordInseritaPerPrivacy(DBMain, IDUtente, Nome.Text, Password.Text, Me.Text) Then
+                    DBMain.RollBackTrans()
+                    Password.Focus()
+                    Exit Sub
+                End If
+            End If
+            Rs = DBMain.OpenTable("Utenti", "")
+            Rs.Index = "Primarykey"
+            If Me.EditMode = DataEditMode.AddNew Then
+                Rs.AddNew()
+                Rs("ID") = IDUtente
+                Rs("GuidaRapida") = True
+                Rs("DomandeFrequenti") = True
+                Rs("UltimiAggiornamenti") = True
+            Else
+                Rs.Seek("=", IDUtente)
+                Rs.Edit()
+            End If
+            Rs("Nome") = Nome.Text
+            Rs("Password") = C.Encrypt(Password.Text, "YOUR_PASSWORD_KEY")
+            Rs("IDCollaboratore") = ConvertNulls(ProfessionistaCollaboratore.Value, 0)
+            Rs("Annotazioni") = Annotazioni.Text
+            Rs("Amministratore") = Amministratore.Checked
+            Rs.Update()
+            Rs.Close()
+            Rs = Nothing
+            DBMain.CommitTrans()
+            If Not frmUtenti Is Nothing AndAlso Not frmUtenti.Chiusa Then frmUtenti.RiempiGrid()
+            Me.Close()
+        Catch ex As Exception
+            Dim msg As New Errore
+            msg.ex = ex
+            msg.ShowDialog()
+        End Try
+    End Sub
+
 End Class
