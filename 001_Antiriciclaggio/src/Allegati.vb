@@ -192,20 +192,20 @@ Public Class Allegati
                 Img.ApriImmagine(System.IO.Path.GetTempPath & NomeFoto.Text)
                 Img.ShowDialog()
                 If Not IsNothing(Img.Immagine) Then
-                    PictureBox1.LEADImage = Img.Immagine
-                    Dim rapporto As Double = ImmagineHeight / PictureBox1.LEADImage.Height
-                    Dim rapporto1 As Double = ImmagineWidth / PictureBox1.LEADImage.Width
+                    PictureBox1.RALNEZOImage = Img.Immagine
+                    Dim rapporto As Double = ImmagineHeight / PictureBox1.RALNEZOImage.Height
+                    Dim rapporto1 As Double = ImmagineWidth / PictureBox1.RALNEZOImage.Width
                     ' Fits the image inside the saved box while keeping its aspect ratio, and
                     ' centres it on the other axis. Example: box 268x156, image 1000x500. rapporto
                     ' = 0.312 and rapporto1 = 0.268, so the width becomes 268, the height 134, and
                     ' the top moves down by (156-134)/2 = 11.
                     If rapporto1 < rapporto Then
-                        PictureBox1.Height = PictureBox1.LEADImage.Height * ImmagineWidth / PictureBox1.LEADImage.Width
+                        PictureBox1.Height = PictureBox1.RALNEZOImage.Height * ImmagineWidth / PictureBox1.RALNEZOImage.Width
                         PictureBox1.Width = ImmagineWidth
                         PictureBox1.Left = ImmagineLeft
                         PictureBox1.Top = ImmagineTop + (ImmagineHeight - PictureBox1.Height) / 2
                     Else
-                        PictureBox1.Width = PictureBox1.LEADImage.Width * ImmagineHeight / PictureBox1.LEADImage.Height
+                        PictureBox1.Width = PictureBox1.RALNEZOImage.Width * ImmagineHeight / PictureBox1.RALNEZOImage.Height
                         PictureBox1.Height = ImmagineHeight
                         PictureBox1.Top = ImmagineTop
                         PictureBox1.Left = ImmagineLeft + (ImmagineWidth - PictureBox1.Width) / 2
@@ -317,7 +317,7 @@ Public Class Allegati
                 txtDescriFoto.Focus()
                 Exit Sub
             End If
-            If IsNothing(PictureBox1.LEADImage) = True And pckTipoFoto.Value = "IM" Then
+            If IsNothing(PictureBox1.RALNEZOImage) = True And pckTipoFoto.Value = "IM" Then
                 MsgBox("Inserire un'immagine.", MsgBoxStyle.Critical, TestataMessaggio)
                 txtDescriFoto.Focus()
                 Exit Sub
@@ -374,7 +374,7 @@ Public Class Allegati
             ProgressivoFoto.Text = ""
             txtDescriFoto.Text = ""
             pckTipoFoto.SelectedIndex = 0
-            PictureBox1.LEADImage = Nothing
+            PictureBox1.RALNEZOImage = Nothing
             PictureBox1.Height = ImmagineHeight
             PictureBox1.Width = ImmagineWidth
             Dim Pto As System.Drawing.Point
@@ -416,17 +416,17 @@ Public Class Allegati
             Select Case pckTipoFoto.Value
                 Case "IM"
                     cd.Load(bm, System.IO.Path.GetTempPath & Cell(2).Value, RALNEZO.Drawing.Imaging.PixelFormat.[Default], 0, 1)
-                    PictureBox1.LEADImage = bm
+                    PictureBox1.RALNEZOImage = bm
 
-                    Dim rapporto As Double = ImmagineHeight / PictureBox1.LEADImage.Height
-                    Dim rapporto1 As Double = ImmagineWidth / PictureBox1.LEADImage.Width
+                    Dim rapporto As Double = ImmagineHeight / PictureBox1.RALNEZOImage.Height
+                    Dim rapporto1 As Double = ImmagineWidth / PictureBox1.RALNEZOImage.Width
                     If rapporto1 < rapporto Then
-                        PictureBox1.Height = PictureBox1.LEADImage.Height * ImmagineWidth / PictureBox1.LEADImage.Width
+                        PictureBox1.Height = PictureBox1.RALNEZOImage.Height * ImmagineWidth / PictureBox1.RALNEZOImage.Width
                         PictureBox1.Width = ImmagineWidth
                         PictureBox1.Left = ImmagineLeft
                         PictureBox1.Top = ImmagineTop + (ImmagineHeight - PictureBox1.Height) / 2
                     Else
-                        PictureBox1.Width = PictureBox1.LEADImage.Width * ImmagineHeight / PictureBox1.LEADImage.Height
+                        PictureBox1.Width = PictureBox1.RALNEZOImage.Width * ImmagineHeight / PictureBox1.RALNEZOImage.Height
                         PictureBox1.Height = ImmagineHeight
                         PictureBox1.Top = ImmagineTop
                         PictureBox1.Left = ImmagineLeft + (ImmagineWidth - PictureBox1.Width) / 2

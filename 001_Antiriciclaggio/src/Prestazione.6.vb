@@ -44,7 +44,7 @@ Partial Public Class Prestazione
                 Divisa.Value = Divisa.Tag
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -96,7 +96,7 @@ Partial Public Class Prestazione
                 Dipendenza.Value = Dipendenza.Tag
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -133,7 +133,7 @@ Partial Public Class Prestazione
                 Causale.Value = Causale.Tag
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -165,7 +165,7 @@ Partial Public Class Prestazione
                 Collaboratore.Value = Collaboratore.Tag
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -197,7 +197,7 @@ Partial Public Class Prestazione
                 TipoOperatore.Value = TipoOperatore.Tag
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -233,7 +233,7 @@ Partial Public Class Prestazione
                 HelpProvider1.SetHelpNavigator(Me, HelpNavigator.TopicId)
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -245,7 +245,7 @@ Partial Public Class Prestazione
             ' through Tag.
             FillCollaboratore()
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try
@@ -293,7 +293,7 @@ Partial Public Class Prestazione
                 Tabella = Nothing
             End If
         Catch ex As Exception
-            Dim newErr As New CometaClass.Errore
+            Dim newErr As New Errore
             newErr.ex = ex
             newErr.ShowDialog()
         End Try

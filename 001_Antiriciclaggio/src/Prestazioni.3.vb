@@ -181,7 +181,7 @@ Partial Public Class Prestazioni
 
     End Sub
 
-    Private Sub Prestazioni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Prestazioni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
             'Visualizzazione help in linea

@@ -10,7 +10,7 @@ Partial Public Class Prestazioni
     Friend WithEvents TSBStorico As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TSBNominativi As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub UltraGrid1_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs)
+    Private Sub UltraGrid1_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles UltraGrid1.DoubleClickRow
         Try
             Dim RsTesta As CellsCollection
             Dim RsNominativo As CellsCollection
@@ -99,7 +99,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub UltraGrid1_BeforeEnterEditMode(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub UltraGrid1_BeforeEnterEditMode(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles UltraGrid1.BeforeEnterEditMode
         Try
             ' Data rows never enter cell edit mode, so the grid stays read-only and changes go
             ' through the detail forms.
@@ -111,7 +111,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBChiudi.Click
         Try
             Me.Close()
         Catch ex As Exception
@@ -121,7 +121,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBAggiorna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBAggiorna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBAggiorna.Click
         Try
             RiempiGrid()
         Catch ex As Exception
@@ -131,7 +131,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBInserimento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBInserimento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBInserimento.Click
         Try
             If frmPrestazione Is Nothing Then
                 frmPrestazione = New Prestazione
@@ -157,7 +157,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBVariazione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBVariazione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBVariazione.Click
         Try
             Dim Definitivo As Boolean
 
@@ -201,7 +201,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBElimina.Click
         Try
 
             If UltraGrid1.ActiveRow Is Nothing Then Exit Sub
@@ -332,7 +332,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBNormale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBNormale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBNormale.Click
         Try
             ' Clicking the view that is already checked does nothing, which avoids a reload.
             ' Otherwise the three view items act as one exclusive choice before the grid is
@@ -349,7 +349,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBStorico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBStorico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBStorico.Click
         Try
             If Me.TSBStorico.Checked Then Exit Sub
             Me.TSBNormale.Checked = False
@@ -363,7 +363,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub TSBNominativi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSBNominativi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBNominativi.Click
         Try
             If Me.TSBNominativi.Checked Then Exit Sub
             Me.TSBNormale.Checked = False

@@ -23,7 +23,7 @@ Partial Public Class Prestazioni
     Dim TipoStampa As String    'Variabile che indica se è in corso la stampa Lista o Scheda
      
 #Region "EventiMenuToolStrip"
-    Private Sub TSMScheda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSMScheda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMScheda.Click
         Try
 
 
@@ -214,7 +214,7 @@ Partial Public Class Prestazioni
 
     End Sub
 
-    Private Sub TSMLista_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSMLista_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMLista.Click
         Try
 
             TipoStampa = "LI"
@@ -257,13 +257,13 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub PrintDocument1_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument1_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.EndPrint
 
         Call FineStampaStampaListaPrestazioni()
         Call FineStampaStampaListaPrestazioni() 'Fai la stampa due volte per evitare che lanci un errore
     End Sub
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Try
             ' TipoStampa, set by the menu handler before the preview opens, picks the page routine
             ' here and the orientation in QueryPageSettings.
@@ -282,7 +282,7 @@ Partial Public Class Prestazioni
         End Try
     End Sub
 
-    Private Sub PrintDocument1_QueryPageSettings(ByVal sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
+    Private Sub PrintDocument1_QueryPageSettings(ByVal sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs) Handles PrintDocument1.QueryPageSettings
         ' The list prints landscape and the sheet portrait. Any other TipoStampa leaves the page
         ' settings as they are.
         If TipoStampa = "LI" Then
@@ -351,7 +351,7 @@ Partial Public Class Prestazioni
 
 #End Region
 
-    Private Sub TSDStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSDStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSDStampa.Click
 
         
         ' Opening the print drop-down makes both risk-assessment model items visible.

@@ -8,7 +8,7 @@ Partial Public Class Prestazioni
     Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
     Friend WithEvents PrintDocument3 As System.Drawing.Printing.PrintDocument
 
-    Private Sub ModelloValutazioneRischioToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ModelloValutazioneRischioToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModelloValutazioneRischioToolStripMenuItem.Click
         Try
             Dim sSQL
             Dim i As Short
@@ -108,14 +108,14 @@ Partial Public Class Prestazioni
     ''' EndPrint fires after the preview pass as well as after a real print, so this cleanup runs
     ''' once per pass.
     ''' </summary>
-    Private Sub PrintDocument2_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument2_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument2.EndPrint
         FineStampaStampaValutazioneRischioPrestazione()
     End Sub
     ''' <summary>
     ''' Reads the state left in FlagProvvisorio, the arrays and the active row by the menu handler,
     ''' so that handler must run first.
     ''' </summary>
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         Try
             '****STAMPA VALUTAZIONE DEL RISCHIO CLIENTE
             EseguiStampaValutazioneRischioPrestazione(FlagProvvisorio, CLng(UltraGrid1.ActiveRow.Cells("NumRegistrazione").Value), CLng(UltraGrid1.ActiveRow.Cells("Progressivo").Value), arrControparte, totale, arrCliente, True, sender, e)
@@ -130,7 +130,7 @@ Partial Public Class Prestazioni
     ''' Same flow as the client form, but the people the service was performed on behalf of are
     ''' added to the client list.
     ''' </summary>
-    Private Sub ModelloValutazioneRischiovenditorelocatoreToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ModelloValutazioneRischiovenditorelocatoreToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModelloValutazioneRischiovenditorelocatoreToolStripMenuItem.Click
         Try
             Dim sSQL
             Dim i As Short
@@ -228,13 +228,13 @@ Partial Public Class Prestazioni
             tmp.ShowDialog()
         End Try
     End Sub
-    Private Sub PrintDocument3_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument3_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument3.EndPrint
         FineStampaStampaValutazioneRischioPrestazione()
     End Sub
     ''' <summary>
     ''' Same inputs as PrintDocument2, with False passed to choose the seller/lessor layout.
     ''' </summary>
-    Private Sub PrintDocument3_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument3_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
         Try
             '****STAMPA VALUTAZIONE DEL RISCHIO CLIENTE
             EseguiStampaValutazioneRischioPrestazione(FlagProvvisorio, CLng(UltraGrid1.ActiveRow.Cells("NumRegistrazione").Value), CLng(UltraGrid1.ActiveRow.Cells("Progressivo").Value), arrControparte, totale, arrCliente, False, sender, e)

@@ -6,7 +6,7 @@ Partial Public Class Prestazioni
 
   Friend WithEvents PrintDocument4 As System.Drawing.Printing.PrintDocument
 
-  Private Sub SchedaCompletaconStampaNominativiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub SchedaCompletaconStampaNominativiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SchedaCompletaconStampaNominativiToolStripMenuItem.Click
     Dim strSQL As String
 
     Dim PosCliente As Short
@@ -202,12 +202,12 @@ Partial Public Class Prestazioni
 #Region "STAMPA"
 
 
-  Private Sub PrintDocument4_EndPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+  Private Sub PrintDocument4_EndPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument4.EndPrint
     FineStampaStampaSchedaPrestazione_CompletaConNominativi()
   End Sub
 
 
-  Private Sub PrintDocument4_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+  Private Sub PrintDocument4_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument4.PrintPage
     ' The print routine reads the form fields filled in by the menu handler. The handler must run
     ' first.
     EseguiStampaSchedaPrestazione_CompletaConNominativi(FlagProvvisorio, rcStampaPrestazioni, arrCliente, arrPerContoDi, arrControparte, arrAnomalie, sender, e)

@@ -16,7 +16,7 @@ Partial Public Class Prestazioni
 
 
 
-    Private Sub SchedaCompletaconStampaNominativiPrestazioniFiltrateToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SchedaCompletaconStampaNominativiPrestazioniFiltrateToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SchedaCompletaconStampaNominativiPrestazioniFiltrateToolStripMenuItem.Click
         Try
 
 
