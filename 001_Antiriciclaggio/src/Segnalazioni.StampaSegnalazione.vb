@@ -53,7 +53,7 @@ Partial Public Class Segnalazioni
             rsTipi.Close()
             rsTipi = Nothing
             AggiungiRiga(Testo, "Codice Identificativo", tbS.Campi("QB-IDENTIFICATIVO"))
-            Select Case Convertnulls(tbS.Campi("QB-TIPO"), "")
+            Select Case CStr(Convertnulls(tbS.Campi("QB-TIPO"), ""))
                 Case "SO" : Valore = "Società"
                 Case "PF" : Valore = "Persona fisica"
                 Case "DI" : Valore = "Ditta Individuale"
@@ -146,7 +146,7 @@ Partial Public Class Segnalazioni
                         If Not Riga Is Nothing Then
                             Valore = " - " & DescriviNominativo(Riga, rsComuni, rsProvincie, rsStati)
                             If Quadri(q) = "F" Then
-                                Select Case Convertnulls(rsQ.Campi("QF-TIPOLEGAME"), "09")
+                                Select Case CStr(Convertnulls(rsQ.Campi("QF-TIPOLEGAME"), "09"))
                                     Case "07" : Valore = Valore & " - Per mandato con rappresentanza"
                                     Case "08" : Valore = Valore & " - Per mandato senza rappresentanza"
                                     Case Else : Valore = Valore & " - Per altro"
@@ -211,7 +211,7 @@ Partial Public Class Segnalazioni
     End Function
 
     Private Function DescriviSesso(ByVal Valore As Object) As String
-        Select Case UCase(Convertnulls(Valore, ""))
+        Select Case UCase(CStr(Convertnulls(Valore, "")))
             Case "M" : Return "Maschio"
             Case "F" : Return "Femmina"
         End Select

@@ -224,11 +224,20 @@ namespace RALNEZO.Windows.Forms {
             get {
                 return m_systemImage;
             }
+            set {
+                // The whole image becomes the source; SourceRectangle repaints.
+                m_systemImage = value;
+                SourceRectangle = (value == null) ? Rectangle.Empty : new Rectangle(0, 0, value.Width, value.Height);
+            }
         }
         [Browsable(false)]
         public RALNEZO.Drawing.Image RALNEZOImage {
             get {
                 return m_ralnezoImage;
+            }
+            set {
+                m_ralnezoImage = value;
+                SourceRectangle = (value == null) ? Rectangle.Empty : new Rectangle(0, 0, value.Width, value.Height);
             }
         }
 

@@ -1,0 +1,324 @@
+' Stands in for Infragistics.Win.UltraWinTabControl (assembly Infragistics.Win.UltraWinTabControl):
+' a tab control and a tab strip built on the Windows Forms TabControl, whose tabs (UltraTab)
+' show their UltraTabPageControl pages.
+
+Imports Infragistics.Win.UltraWinTabs
+
+Namespace Infragistics.Win.UltraWinTabControl
+
+    Public Enum ViewStyle
+        [Default] = 0
+        Standard = 1
+    End Enum
+
+    Public Class SelectedTabChangedEventArgs
+        Inherits EventArgs
+
+        Private ReadOnly mTab, mPrevious As UltraTab
+
+        Public Sub New(tab As UltraTab, previousSelectedTab As UltraTab)
+            mTab = tab
+            mPrevious = previousSelectedTab
+        End Sub
+
+        Public ReadOnly Property Tab As UltraTab
+            Get
+                Return mTab
+            End Get
+        End Property
+
+        Public ReadOnly Property PreviousSelectedTab As UltraTab
+            Get
+                Return mPrevious
+            End Get
+        End Property
+    End Class
+
+    Public Delegate Sub SelectedTabChangedEventHandler(sender As Object, e As SelectedTabChangedEventArgs)
+
+    ''' <summary>The page of a tab: the controls it shows when its tab is selected.</summary>
+    Public Class UltraTabPageControl
+        Inherits TabPage
+    End Class
+
+    ''' <summary>The page of the controls common to every tab; it is kept off the tab row.</summary>
+    Public Class UltraTabSharedControlsPage
+        Inherits UltraTabPageControl
+    End Class
+
+    Public Class UltraTab
+        Private mKey As String = ""
+        Private mText As String = ""
+        Private mVisible As Boolean = True
+        Private mEnabled As Boolean = True
+        Private mPage As TabPage
+        Friend Owner As UltraTabControlBase
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(key As String)
+            mKey = If(key, "")
+        End Sub
+
+        Public Property Key As String
+            Get
+                Return mKey
+            End Get
+            Set(value As String)
+                mKey = If(value, "")
+            End Set
+        End Property
+
+        Public Property Text As String
+            Get
+                Return mText
+            End Get
+            Set(value As String)
+                mText = If(value, "")
+                Page.Text = mText
+            End Set
+        End Property
+
+        Public Property FixedWidth As Integer
+
+        ''' <summary>The page the tab shows; a tab without one gets an empty page of its own.</summary>
+        Public Property TabPage As UltraTabPageControl
+            Get
+                Return TryCast(mPage, UltraTabPageControl)
+            End Get
+            Set(value As UltraTabPageControl)
+                mPage = value
+                If mPage IsNot Nothing Then
+                    mPage.Text = mText
+                    mPage.Enabled = mEnabled
+                End If
+                If Owner IsNot Nothing Then Owner.RebuildPages()
+            End Set
+        End Property
+
+        Friend ReadOnly Property Page As TabPage
+            Get
+                If mPage Is Nothing Then mPage = New TabPage(mText) With {.Enabled = mEnabled}
+                Return mPage
+            End Get
+        End Property
+
+        Public Property Visible As Boolean
+            Get
+                Return mVisible
+            End Get
+            Set(value As Boolean)
+                mVisible = value
+                If Owner IsNot Nothing Then Owner.RebuildPages()
+            End Set
+        End Property
+
+        ''' <summary>A disabled tab can't be selected and its page's controls don't respond.</summary>
+        Public Property Enabled As Boolean
+            Get
+                Return mEnabled
+            End Get
+            Set(value As Boolean)
+                mEnabled = value
+                Page.Enabled = value
+            End Set
+        End Property
+
+        Public Property Selected As Boolean
+            Get
+                Return Owner IsNot Nothing AndAlso Owner.SelectedTab Is Me
+            End Get
+            Set(value As Boolean)
+                If value AndAlso Owner IsNot Nothing Then Owner.SelectedTab = Me
+            End Set
+        End Property
+
+        Public ReadOnly Property Index As Integer
+            Get
+                Return If(Owner Is Nothing, -1, Owner.Tabs.IndexOf(Me))
+            End Get
+        End Property
+    End Class
+
+    Public Class UltraTabsCollection
+        Implements IEnumerable(Of UltraTab)
+
+        Private ReadOnly mOwner As UltraTabControlBase
+        Private ReadOnly mList As New List(Of UltraTab)
+
+        Friend Sub New(owner As UltraTabControlBase)
+            mOwner = owner
+        End Sub
+
+        Public Sub AddRange(tabs As UltraTab())
+            For Each t As UltraTab In tabs
+                t.Owner = mOwner
+                mList.Add(t)
+            Next
+            mOwner.RebuildPages()
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return mList.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As UltraTab
+            Get
+                Return mList(index)
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(key As String) As UltraTab
+            Get
+                For Each t As UltraTab In mList
+                    If String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase) Then Return t
+                Next
+                Throw New KeyNotFoundException("Tab not found: " & key)
+            End Get
+        End Property
+
+        Public Function IndexOf(tab As UltraTab) As Integer
+            Return mList.IndexOf(tab)
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator(Of UltraTab) Implements IEnumerable(Of UltraTab).GetEnumerator
+            Return mList.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return mList.GetEnumerator()
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A TabControl whose pages are those of its visible UltraTabs, in the order of Tabs.
+    ''' SelectedTabChanged is raised when the user or the code selects another tab, not while
+    ''' the control is being initialized.
+    ''' </summary>
+    Public MustInherit Class UltraTabControlBase
+        Inherits System.Windows.Forms.TabControl
+        Implements ISupportInitialize
+
+        Private ReadOnly mTabs As UltraTabsCollection
+        Private mShared As UltraTabSharedControlsPage
+        Private mInitializing As Boolean
+        Private mRebuilding As Boolean
+        Private mLastSelected As UltraTab
+
+        Public Event SelectedTabChanged As SelectedTabChangedEventHandler
+
+        Protected Sub New()
+            mTabs = New UltraTabsCollection(Me)
+        End Sub
+
+        Public ReadOnly Property Tabs As UltraTabsCollection
+            Get
+                Return mTabs
+            End Get
+        End Property
+
+        Public Property SharedControlsPage As UltraTabSharedControlsPage
+            Get
+                Return mShared
+            End Get
+            Set(value As UltraTabSharedControlsPage)
+                mShared = value
+                RebuildPages()
+            End Set
+        End Property
+
+        Public Property TabLayoutStyle As TabLayoutStyle
+        Public Property ViewStyle As ViewStyle
+
+        Public Shadows Property SelectedTab As UltraTab
+            Get
+                Dim page As TabPage = MyBase.SelectedTab
+                If page Is Nothing Then Return Nothing
+                For Each t As UltraTab In mTabs
+                    If t.Page Is page Then Return t
+                Next
+                Return Nothing
+            End Get
+            Set(value As UltraTab)
+                If value Is Nothing OrElse Not value.Visible OrElse Not TabPages.Contains(value.Page) Then Return
+                MyBase.SelectedTab = value.Page
+                CheckSelection()
+            End Set
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            mInitializing = True
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            mInitializing = False
+            RebuildPages()
+            mLastSelected = SelectedTab
+        End Sub
+
+        ''' <summary>Puts on the tab row the pages of the visible tabs, keeping the selection.</summary>
+        Friend Sub RebuildPages()
+            Dim wanted As New List(Of TabPage)
+            For Each t As UltraTab In mTabs
+                If t.Visible Then wanted.Add(t.Page)
+            Next
+            Dim same As Boolean = wanted.Count = TabPages.Count
+            For i As Integer = 0 To wanted.Count - 1
+                If Not same Then Exit For
+                same = TabPages(i) Is wanted(i)
+            Next
+            If same Then Return
+            Dim selected As TabPage = MyBase.SelectedTab
+            mRebuilding = True
+            Try
+                SuspendLayout()
+                TabPages.Clear()
+                TabPages.AddRange(wanted.ToArray())
+                If selected IsNot Nothing AndAlso wanted.Contains(selected) Then MyBase.SelectedTab = selected
+                ResumeLayout()
+            Finally
+                mRebuilding = False
+            End Try
+            CheckSelection()
+        End Sub
+
+        Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
+            MyBase.OnSelecting(e)
+            If mRebuilding OrElse e.TabPage Is Nothing Then Return
+            For Each t As UltraTab In mTabs
+                If t.Page Is e.TabPage AndAlso Not t.Enabled Then e.Cancel = True
+            Next
+        End Sub
+
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            MyBase.OnSelectedIndexChanged(e)
+            CheckSelection()
+        End Sub
+
+        Private Sub CheckSelection()
+            If mRebuilding Then Return
+            Dim current As UltraTab = SelectedTab
+            If current Is mLastSelected Then Return
+            Dim previous As UltraTab = mLastSelected
+            mLastSelected = current
+            If Not mInitializing Then OnSelectedTabChanged(New SelectedTabChangedEventArgs(current, previous))
+        End Sub
+
+        Protected Overridable Sub OnSelectedTabChanged(e As SelectedTabChangedEventArgs)
+            RaiseEvent SelectedTabChanged(Me, e)
+        End Sub
+    End Class
+
+    Public Class UltraTabControl
+        Inherits UltraTabControlBase
+    End Class
+
+    ''' <summary>A row of tabs with no page area of its own.</summary>
+    Public Class UltraTabStripControl
+        Inherits UltraTabControlBase
+    End Class
+
+End Namespace
