@@ -484,4 +484,191 @@ Public Class PrestazioniR
     Private Sub UltraGrid1_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles UltraGrid1.InitializeLayout
 
     End Sub
+
+    ''' <summary>
+    ''' Checks each ticked provisional service and makes the valid ones definitive. The Esito column
+    ''' shows the outcome as the legend explains (image 1 inserted, image 2 missing data, image 3
+    ''' linked to names with missing data); the rows stay until Aggiorna reloads them.
+    ''' </summary>
+    Private Sub TSBDefinitivo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Dim wfinder As System.Windows.Forms.Cursor = Cursor.Current
+            Cursor.Current = Cursors.WaitCursor
+            For Each Riga As DataRow In DT.Tables(0).Rows
+                If Riga("Definitivo") = True Then
+                    Select Case ControlloValiditàPrestazione(Riga("NumRegistrazione"), Riga("Progressivo"))
+                        Case "OK"
+                            RendiPrestazioneDefinitiva(Riga("NumRegistrazione"), Riga("Progressivo"))
+                            Riga("Esito") = ImageList1.Images(1)
+                        Case "NM"
+                            Riga("Esito") = ImageList1.Images(3)
+                        Case Else
+                            Riga("Esito") = ImageList1.Images(2)
+                    End Select
+                End If
+            Next
+            ToolLegenda.Visible = True
+            TSBDefinitivo.Enabled = False
+            UltraGrid1.Refresh()
+            Cursor.Current = wfinder
+        Catch ex As Exception
+            Dim f As New Errore
+            f.ex = ex
+            f.ShowDialog()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Returns "OK" when the provisional service has the fields the service form marks in yellow
+    ''' (required for UIF: registration date, contract or financing date, value, amount, currency)
+    ''' and every party of all its rows passes ControlloValiditàNominativoERappresentanti. It
+    ''' returns "RM" when the service is not found, "DM" for missing service data and "NM" for a
+    ''' party with missing data.
+    ''' </summary>
+    Private Function ControlloValiditàPrestazione(ByVal NumRegistrazione As Long, ByVal Progressivo As Long) As String
+        ControlloValiditàPrestazione = "OK"
+        Dim TabProv As Tabella = DBMain.OpenTable("PrestazioniProvvisorie", "")
+        TabProv.Index = "Primarykey"
+        TabProv.Seek(">=", NumRegistrazione, Progressivo, 1, -1, -1, -1, -1, -1, -1, -1)
+        If TabProv.Eof OrElse Convertnulls(TabProv.Campi("NumRegistrazione"), 0) <> NumRegistrazione OrElse Convertnulls(TabProv.Campi("Progressivo"), 0) <> Progressivo Then
+            TabProv.Close()
+            Return "RM"
+        End If
+        If Not IsDate(TabProv.Campi("DataRegistrazione")) Or Not IsDate(TabProv.Campi("DataPrestazione")) _
+            Or Convertnulls(TabProv.Campi("ValoreImmobile"), 0) = 0 Or Convertnulls(TabProv.Campi("ImportoVersato"), 0) = 0 _
+            Or Convertnulls(TabProv.Campi("Divisa"), 0) = 0 Then
+            TabProv.Close()
+            Return "DM"
+        End If
+        ' The following rows of the same service only add parties.
+        Do While Not TabProv.Eof
+            If Convertnulls(TabProv.Campi("NumRegistrazione"), 0) <> NumRegistrazione Or Convertnulls(TabProv.Campi("Progressivo"), 0) <> Progressivo Then Exit Do
+            For Each Parte As String In New String() {"Cliente", "PerContoDi", "Controparte"}
+                If Convertnulls(TabProv.Campi(Parte), 0) > 0 Then
+                    If ControlloValiditàNominativoERappresentanti(TabProv.Campi(Parte)) <> "OK" Then ControlloValiditàPrestazione = "NM"
+                End If
+            Next
+            TabProv.MoveNext()
+        Loop
+        TabProv.Close()
+    End Function
+
+    ''' <summary>
+    ''' Copies the provisional service (all its rows), its split payments and its risk assessment
+    ''' into a new version in Prestazioni, PrestazioniFrazionate and PrestazioniValutazioneRischio,
+    ''' numbered after the highest Progressivo stored for the registration, and then deletes the
+    ''' provisional rows, all in one transaction. Anomalies and attachments are keyed by
+    ''' NumRegistrazione alone and stay as they are.
+    ''' </summary>
+    Private Sub RendiPrestazioneDefinitiva(ByVal NumRegistrazione As Long, ByVal Progressivo As Long)
+        Dim Rec As Recordset
+        Dim SQL As String
+        DBMain.BeginTrans()
+        Try
+            Dim Prog As Long = 0
+            SQL = "SELECT MAX(Progressivo) AS Ultimo FROM Prestazioni WHERE NumRegistrazione = " & NumRegistrazione
+            Rec = DBMain.OpenRecordset(SQL, "")
+            If Not Rec.Eof Then Prog = Convertnulls(Rec("Ultimo"), 0)
+            Rec.Close()
+            Prog = Prog + 1
+
+            Dim Tab As Tabella = DBMain.OpenTable("Prestazioni", "")
+            Tab.Index = "Primarykey"
+            Dim TabProv As Tabella = DBMain.OpenTable("PrestazioniProvvisorie", "")
+            TabProv.Index = "Primarykey"
+            TabProv.Seek(">=", NumRegistrazione, Progressivo, 1, -1, -1, -1, -1, -1, -1, -1)
+            Do While Not TabProv.Eof
+                If Convertnulls(TabProv.Campi("NumRegistrazione"), 0) <> NumRegistrazione Or Convertnulls(TabProv.Campi("Progressivo"), 0) <> Progressivo Then Exit Do
+                Tab.AddNew()
+                Tab.Campi("NumRegistrazione") = NumRegistrazione
+                Tab.Campi("Progressivo") = Prog
+                Tab.Campi("ProgressivoRegistrazione") = TabProv.Campi("ProgressivoRegistrazione")
+                Tab.Campi("DataRegistrazione") = TabProv.Campi("DataRegistrazione")
+                Tab.Campi("DataPrestazione") = TabProv.Campi("DataPrestazione")
+                Tab.Campi("CodiceTipoOperatore") = TabProv.Campi("CodiceTipoOperatore")
+                Tab.Campi("Causale") = TabProv.Campi("Causale")
+                Tab.Campi("CodiceDipendenza") = TabProv.Campi("CodiceDipendenza")
+                Tab.Campi("Collaboratore") = TabProv.Campi("Collaboratore")
+                Tab.Campi("Cliente") = TabProv.Campi("Cliente")
+                Tab.Campi("PerContoDi") = TabProv.Campi("PerContoDi")
+                Tab.Campi("Controparte") = TabProv.Campi("Controparte")
+                Tab.Campi("Acquirentecheoperapercontodi") = TabProv.Campi("Acquirentecheoperapercontodi")
+                Tab.Campi("ValoreImmobile") = TabProv.Campi("ValoreImmobile")
+                Tab.Campi("ImportoVersato") = TabProv.Campi("ImportoVersato")
+                Tab.Campi("DiCuiInContanti") = TabProv.Campi("DiCuiInContanti")
+                Tab.Campi("DiCuiAltriTitoli") = TabProv.Campi("DiCuiAltriTitoli")
+                Tab.Campi("Divisa") = TabProv.Campi("Divisa")
+                Tab.Campi("TipoPagamento") = TabProv.Campi("TipoPagamento")
+                Tab.Campi("TipoFinanziamento") = TabProv.Campi("TipoFinanziamento")
+                Tab.Campi("IndirizzoImmobile") = TabProv.Campi("IndirizzoImmobile")
+                Tab.Campi("Note") = TabProv.Campi("Note")
+                Tab.Campi("Frazionata") = TabProv.Campi("Frazionata")
+                Tab.Campi("IDSegnalazione") = TabProv.Campi("IDSegnalazione")
+                Tab.Campi("IDUtente") = TabProv.Campi("IDUtente")
+                ' As for names: the new version is active, with no rectification date; the first
+                ' version gets StatoRegistrazione "0" and every later one "1".
+                Tab.Campi("Attivo") = True
+                Tab.Campi("DataRettifica") = DBNull.Value
+                If Prog = 1 Then
+                    Tab.Campi("StatoRegistrazione") = "0"
+                Else
+                    Tab.Campi("StatoRegistrazione") = "1"
+                End If
+                Tab.Update()
+                TabProv.MoveNext()
+            Loop
+            TabProv.Close()
+            Tab.Close()
+
+            'GESTIONE FRAZIONAMENTI
+            Dim TabFraz As Tabella = DBMain.OpenTable("PrestazioniFrazionate", "")
+            SQL = "SELECT * FROM PrestazioniProvvisorieFrazionate WHERE NumRegistrazione = " & NumRegistrazione & " AND Progressivo = " & Progressivo
+            Rec = DBMain.OpenRecordset(SQL, "")
+            Do While Not Rec.Eof
+                TabFraz.AddNew()
+                TabFraz.Campi("NumRegistrazione") = NumRegistrazione
+                TabFraz.Campi("Progressivo") = Prog
+                TabFraz.Campi("DataRegistrazione") = Rec("DataRegistrazione")
+                TabFraz.Campi("ImportoVersato") = Rec("ImportoVersato")
+                TabFraz.Campi("DiCuiInContanti") = Rec("DiCuiInContanti")
+                TabFraz.Campi("DiCuiAltriTitoli") = Rec("DiCuiAltriTitoli")
+                TabFraz.Campi("Note") = Rec("Note")
+                TabFraz.Update()
+                Rec.MoveNext()
+            Loop
+            Rec.Close()
+            TabFraz.Close()
+
+            'GESTIONE VALUTAZIONE RISCHIO
+            Dim TabVRProv As Tabella = DBMain.OpenTable("PrestazioniProvvisorieValutazioneRischio", "")
+            TabVRProv.Index = "Primarykey"
+            TabVRProv.Seek("=", NumRegistrazione, Progressivo, -1, -1, -1, -1, -1, -1, -1, -1)
+            If Not TabVRProv.NoMatch Then
+                Dim TabVR As Tabella = DBMain.OpenTable("PrestazioniValutazioneRischio", "")
+                TabVR.Index = "Primarykey"
+                TabVR.AddNew()
+                TabVR.Campi("NumRegistrazione") = NumRegistrazione
+                TabVR.Campi("Progressivo") = Prog
+                For Each Campo As String In New String() {"Tipologia", "Svolgimento", "Ammontare", "FrequenzaDurata", "Ragionevolezza", "AreaGeografica"}
+                    TabVR.Campi(Campo) = TabVRProv.Campi(Campo)
+                    TabVR.Campi("Valutazione" & Campo) = TabVRProv.Campi("Valutazione" & Campo)
+                Next
+                TabVR.Update()
+                TabVR.Close()
+            End If
+            TabVRProv.Close()
+
+            ' The provisional rows go only after every definitive row has been written.
+            SQL = "DELETE * FROM PrestazioniProvvisorieFrazionate WHERE NumRegistrazione = " & NumRegistrazione & " AND Progressivo = " & Progressivo
+            DBMain.Execute(SQL)
+            SQL = "DELETE * FROM PrestazioniProvvisorieValutazioneRischio WHERE NumRegistrazione = " & NumRegistrazione & " AND Progressivo = " & Progressivo
+            DBMain.Execute(SQL)
+            SQL = "DELETE * FROM PrestazioniProvvisorie WHERE NumRegistrazione = " & NumRegistrazione & " AND Progressivo = " & Progressivo
+            DBMain.Execute(SQL)
+            DBMain.CommitTrans()
+        Catch
+            DBMain.RollBackTrans()
+            Throw
+        End Try
+    End Sub
 End Class

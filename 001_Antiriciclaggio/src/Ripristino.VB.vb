@@ -173,4 +173,109 @@ Public Class Ripristino
             obj.ShowDialog()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Lists the backups of the salvataggi table, newest first, with the user's name, the size in
+    ''' KB and the state of the file: 1 available and intact (its MD5 still matches Impronta), 2
+    ''' available but changed since the backup, 0 not found.
+    ''' </summary>
+    Private Sub RiempiGrid()
+        Try
+            Dim CursoreAttuale As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+            DT.Tables.Clear()
+            DT.Tables.Add("Salvataggi")
+            DT.Tables(0).Columns.Add("Stato", System.Type.GetType("System.Object"))
+            DT.Tables(0).Columns.Add("Data", System.Type.GetType("System.DateTime"))
+            DT.Tables(0).Columns.Add("Utente", System.Type.GetType("System.String"))
+            DT.Tables(0).Columns.Add("Dimensione", System.Type.GetType("System.Double"))
+            DT.Tables(0).Columns.Add("NomeFile", System.Type.GetType("System.String"))
+            DT.Tables(0).Columns.Add("id", System.Type.GetType("System.Int32"))
+            DT.Tables(0).Columns.Add("StatoFile", System.Type.GetType("System.Int32"))
+
+            Dim dvm As New DataViewManager(DT)
+            DV = dvm.CreateDataView(DT.Tables(0))
+            UltraGrid1.DataSource = DV
+
+            Dim Rec As CometaClass.Recordset = DBMain.OpenRecordset("SELECT ID, Data, Utente, Impronta, NomeFile FROM Salvataggi ORDER BY Data DESC", "")
+            If Not Rec.Eof Then
+                Dim RecU As CometaClass.Recordset = DBMain.OpenRecordset("SELECT ID, Nome FROM Utenti", "")
+                Dim Riga As DataRow
+                Dim NomeFile As String
+                Do While Not Rec.Eof
+                    Dim r(6) As Object
+                    NomeFile = Convertnulls(Rec("NomeFile"), "")
+                    If NomeFile <> "" AndAlso System.IO.File.Exists(NomeFile) Then
+                        r(3) = Int(New System.IO.FileInfo(NomeFile).Length / 1024)
+                        If String.Compare(Attivazione.CalcolaImprontadaFile(NomeFile), Convertnulls(Rec("Impronta"), ""), True) = 0 Then
+                            r(0) = ImageList1.Images(0)
+                            r(6) = 1
+                        Else
+                            r(0) = ImageList1.Images(2)
+                            r(6) = 2
+                        End If
+                    Else
+                        r(0) = ImageList1.Images(1)
+                        r(3) = DBNull.Value
+                        r(6) = 0
+                    End If
+                    r(1) = Rec("Data")
+                    Riga = RecU.FindRow("ID = " & Convertnulls(Rec("Utente"), 0))
+                    If Not Riga Is Nothing Then r(2) = Convertnulls(Riga("Nome"), "")
+                    r(4) = NomeFile
+                    r(5) = Rec("ID")
+                    DT.Tables(0).Rows.Add(r)
+                    Rec.MoveNext()
+                Loop
+                RecU.Close()
+            End If
+            Rec.Close()
+
+            System.Windows.Forms.Cursor.Current = CursoreAttuale
+        Catch ex As Exception
+            Dim obj As New Errore
+            obj.ex = ex
+            obj.ShowDialog()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' After confirmation, deletes the selected backup: its salvataggi row and its zip file, in one
+    ''' transaction, then reloads the list.
+    ''' </summary>
+    Private Sub TsbElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            If UltraGrid1.ActiveRow Is Nothing Then Exit Sub
+            If UltraGrid1.Rows.Count = 0 Then Exit Sub
+            If UltraGrid1.ActiveRow.Cells Is Nothing Then Exit Sub
+            If UltraGrid1.Selected.Rows.Count > 1 Then Exit Sub
+            If UltraGrid1.ActiveRow.Index = -1 Then Exit Sub
+            If UltraGrid1.ActiveRow.Band.Index > 0 Then Exit Sub
+
+            ' DefaultButton2 makes No the default, so pressing Enter does not delete.
+            If MsgBox("Sei sicuro di volere eliminare il salvataggio selezionato ?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.No Then Exit Sub
+
+            Dim NomeFile As String = Convertnulls(UltraGrid1.ActiveRow.Cells("NomeFile").Value, "")
+            DBMain.BeginTrans()
+            Try
+                Dim TBSalvataggi As CometaClass.Tabella = DBMain.OpenTable("salvataggi", "")
+                TBSalvataggi.Index = "Primarykey"
+                TBSalvataggi.Seek("=", CLng(UltraGrid1.ActiveRow.Cells("id").Value))
+                If Not TBSalvataggi.NoMatch Then TBSalvataggi.Delete()
+                TBSalvataggi.Close()
+                If NomeFile <> "" AndAlso System.IO.File.Exists(NomeFile) Then System.IO.File.Delete(NomeFile)
+            Catch
+                DBMain.RollBackTrans()
+                Throw
+            End Try
+            DBMain.CommitTrans()
+
+            RiempiGrid()
+        Catch ex As Exception
+            Dim obj As New Errore
+            obj.ex = ex
+            obj.ShowDialog()
+        End Try
+    End Sub
 End Class

@@ -88,4 +88,121 @@ Partial Public Class RipristinoEsegui
         End Try
     End Function
 
+    ''' <summary>
+    ''' Runs the four checks of the Verifiche box on the file in lblFileZip. Every window of Main
+    ''' closed, no other user on the register and a database in the zip are required; a file that
+    ''' is not among the backups of the salvataggi table is only a warning.
+    ''' </summary>
+    Private Sub RipristinoEsegui_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            Dim Verificato As Boolean = True
+
+            If Not frmMain Is Nothing AndAlso frmMain.MdiChildren.Length > 0 Then
+                Verificato = False
+                lblNo1.Visible = True
+                ico1.Image = ImageList1.Images(0)
+            Else
+                ico1.Image = ImageList1.Images(1)
+            End If
+
+            If AltriUtentiCollegati() Then
+                Verificato = False
+                LblNo2.Visible = True
+                ico2.Image = ImageList1.Images(0)
+            Else
+                ico2.Image = ImageList1.Images(1)
+            End If
+
+            Dim Conosciuto As Boolean = False
+            Dim Rec As CometaClass.Recordset = DBMain.OpenRecordset("SELECT NomeFile FROM Salvataggi", "")
+            Do While Not Rec.Eof
+                If String.Compare(Convertnulls(Rec("NomeFile"), ""), lblFileZip.Text, True) = 0 Then Conosciuto = True
+                Rec.MoveNext()
+            Loop
+            Rec.Close()
+            If Conosciuto Then
+                Ico3.Image = ImageList1.Images(1)
+            Else
+                LblNo3.Visible = True
+                Ico3.Image = ImageList1.Images(2)
+            End If
+
+            If TrovatoMdb() Then
+                ico4.Image = ImageList1.Images(1)
+            Else
+                Verificato = False
+                LblNo4.Visible = True
+                ico4.Image = ImageList1.Images(0)
+            End If
+
+            TSBRegistra.Enabled = Verificato
+        Catch ex As Exception
+            Dim edlg As New Errore
+            edlg.ex = ex
+            edlg.ShowDialog()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' True when the register cannot be opened for this program alone, because another user has it
+    ''' open. DBMain is closed for the test and reopened afterwards.
+    ''' </summary>
+    Private Function AltriUtentiCollegati() As Boolean
+        DBMain.Close()
+        Try
+            Dim Prova As New CometaClass.Database
+            Prova.Open(comododatabase, comodopercorso, True)
+            Prova.Close()
+            Return False
+        Catch ex As Exception
+            Return True
+        Finally
+            DBMain = New CometaClass.Database
+            DBMain.Open(comododatabase, comodopercorso, False)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Closes the register, unzips the backup over its folder (the backup holds the folder's files
+    ''' with their sub-folders) and reopens it. The zip component's licence check must pass first.
+    ''' </summary>
+    Private Sub TSBRegistra_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            Dim CursoreCorrente As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
+            System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+
+            Dim Zip As New Chilkat.Zip
+            If Not Zip.UnlockComponent("YOUR_CHILKAT_UNLOCK_CODE") Then
+                System.Windows.Forms.Cursor.Current = CursoreCorrente
+                MsgBox(Zip.LastErrorText, MsgBoxStyle.Critical, Me.Text)
+                Exit Sub
+            End If
+
+            Dim Ripristinato As Boolean = False
+            DBMain.Close()
+            Try
+                If Zip.OpenZip(lblFileZip.Text) Then
+                    Ripristinato = Zip.Unzip(comodopercorso) >= 0
+                End If
+                If Not Ripristinato Then MsgBox(Zip.LastErrorText, MsgBoxStyle.Critical, Me.Text)
+                Zip.CloseZip()
+            Finally
+                ' *** Riapre il database ***
+                DBMain = New CometaClass.Database
+                DBMain.Open(comododatabase, comodopercorso, False)
+                System.Windows.Forms.Cursor.Current = CursoreCorrente
+            End Try
+
+            If Ripristinato Then
+                ' Only one restore can be run per opening of this dialog.
+                TSBRegistra.Enabled = False
+                MsgBox("Il ripristino è terminato correttamente.", MsgBoxStyle.Information, Me.Text)
+            End If
+        Catch ex As Exception
+            Dim edlg As New Errore
+            edlg.ex = ex
+            edlg.ShowDialog()
+        End Try
+    End Sub
+
 End Class

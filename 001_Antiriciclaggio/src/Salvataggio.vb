@@ -40,6 +40,61 @@ Public Class Salvataggio
 #End Region
 
 
+    ''' <summary>
+    ''' Runs the two checks of the Verifiche box (every window of Main closed, no other user on the
+    ''' register); only when both pass can the backup start. Then the backups are counted and the
+    ''' date to delete up to is left empty, to be chosen.
+    ''' </summary>
+    Private Sub Salvataggio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Dim Verificato As Boolean = True
+
+            If Not main Is Nothing AndAlso main.MdiChildren.Length > 0 Then
+                Verificato = False
+                lblNo1.Visible = True
+                ico1.Image = ImageList1.Images(0)
+            Else
+                ico1.Image = ImageList1.Images(1)
+            End If
+
+            If AltriUtentiCollegati() Then
+                Verificato = False
+                LblNo2.Visible = True
+                ico2.Image = ImageList1.Images(0)
+            Else
+                ico2.Image = ImageList1.Images(1)
+            End If
+
+            TSBRegistra.Enabled = Verificato
+
+            CalcolaSalvataggi()
+            DataEliminazioneSalvataggi.Value = Nothing
+        Catch ex As Exception
+            Dim Errore As New Errore
+            Errore.ex = ex
+            Errore.ShowDialog()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' True when the register cannot be opened for this program alone, because another user has it
+    ''' open. DBMain is closed for the test and reopened afterwards.
+    ''' </summary>
+    Private Function AltriUtentiCollegati() As Boolean
+        DBMain.Close()
+        Try
+            Dim Prova As New Database
+            Prova.Open(ComodoDatabase, ComodoPercorso, True)
+            Prova.Close()
+            Return False
+        Catch ex As Exception
+            Return True
+        Finally
+            DBMain = New Database
+            DBMain.Open(ComodoDatabase, ComodoPercorso, False)
+        End Try
+    End Function
+
     Private Sub CalcolaSalvataggi()
 
         Dim DirDaAnalizzare As String

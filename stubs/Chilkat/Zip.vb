@@ -167,25 +167,39 @@ Namespace Chilkat
         End Function
 
         ''' <summary>
+        ''' Unzips every file into dirPath, each in the folder its entry names. Returns the number of
+        ''' files written, or -1 on failure (reason in LastErrorText).
+        ''' </summary>
+        Public Function Unzip(ByVal dirPath As String) As Integer
+            Return Estrai(dirPath, True, "Unzip")
+        End Function
+
+        ''' <summary>
         ''' Unzips every file into dirPath itself, leaving out the folders of the entries. Returns
         ''' the number of files written, or -1 on failure (reason in LastErrorText).
         ''' </summary>
         Public Function UnzipInto(ByVal dirPath As String) As Integer
+            Return Estrai(dirPath, False, "UnzipInto")
+        End Function
+
+        Private Function Estrai(ByVal dirPath As String, ByVal conCartelle As Boolean, ByVal metodo As String) As Integer
             Try
                 Directory.CreateDirectory(dirPath)
                 Dim count As Integer = 0
                 For Each ze As ZipEntry In _Entries
-                    Dim name As String = ze.FileName
-                    Dim fileOnly As String = name.Substring(Math.Max(name.LastIndexOf("/"c), name.LastIndexOf("\"c)) + 1)
+                    Dim name As String = ze.FileName.Replace("\"c, "/"c)
+                    Dim fileOnly As String = name.Substring(name.LastIndexOf("/"c) + 1)
                     If fileOnly = "" Then Continue For
-                    Using src As Stream = ze.OpenData(), dst As FileStream = File.Create(Path.Combine(dirPath, fileOnly))
+                    Dim target As String = Path.Combine(dirPath, If(conCartelle, name, fileOnly))
+                    Directory.CreateDirectory(Path.GetDirectoryName(target))
+                    Using src As Stream = ze.OpenData(), dst As FileStream = File.Create(target)
                         src.CopyTo(dst)
                     End Using
                     count += 1
                 Next
                 Return count
             Catch ex As Exception
-                _LastErrorText = "UnzipInto: " & ex.Message
+                _LastErrorText = metodo & ": " & ex.Message
                 Return -1
             End Try
         End Function

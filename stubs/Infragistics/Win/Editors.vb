@@ -380,6 +380,12 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.OnSelectedIndexChanged(e)
         End Sub
 
+        ''' <summary>The value is the chosen entry's before the handlers of a committed choice run.</summary>
+        Protected Overrides Sub OnSelectionChangeCommitted(e As EventArgs)
+            If SelectedIndex >= 0 Then SetValue(DirectCast(MyBase.Items(SelectedIndex), ValueListItem).DataValue)
+            MyBase.OnSelectionChangeCommitted(e)
+        End Sub
+
         ''' <summary>In DropDown style typed text picks the entry showing it, or else is the value itself.</summary>
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             If Not mSyncing AndAlso mStyle <> DropDownStyle.DropDownList Then
@@ -457,7 +463,7 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Public Sub New()
             mLook = New AppearanceHolder(Me)
-            Format = DateTimePickerFormat.Short
+            ShowState()
         End Sub
 
         Public Property Appearance As Appearance
@@ -568,18 +574,11 @@ Namespace Infragistics.Win.UltraWinEditors
 
         ''' <summary>An empty editor shows a blank; otherwise the mask's format, or the short date.</summary>
         Private Sub ShowState()
+            Format = DateTimePickerFormat.Custom
             If mEmpty Then
-                Format = DateTimePickerFormat.Custom
                 CustomFormat = " "
             Else
-                Dim f As String = MaskToFormat(mMaskInput)
-                If f Is Nothing Then
-                    Format = DateTimePickerFormat.Custom
-                    CustomFormat = Culture.DateTimeFormat.ShortDatePattern
-                Else
-                    Format = DateTimePickerFormat.Custom
-                    CustomFormat = f
-                End If
+                CustomFormat = If(MaskToFormat(mMaskInput), Culture.DateTimeFormat.ShortDatePattern)
             End If
         End Sub
 

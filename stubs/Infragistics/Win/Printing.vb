@@ -32,6 +32,7 @@ Namespace Infragistics.Win.Printing
         Private ReadOnly mTools As New ToolStrip
         Private ReadOnly mStatus As New StatusStrip
         Private ReadOnly mPageLabel As New ToolStripStatusLabel
+        Private ReadOnly mPrint As New ToolStripButton
         Private ReadOnly mZoom As New ToolStripComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
         Private ReadOnly mZoomValues As Double() = {0, 0.5, 0.75, 1, 1.5, 2}
         Private mDocument As PrintDocument
@@ -53,8 +54,8 @@ Namespace Infragistics.Win.Printing
             AddHandler mPreview.StartPageChanged, Sub(s, e) ShowPageNumber()
             mStatus.Items.Add(mPageLabel)
 
-            Dim print As New ToolStripButton(T("PrintPreview_Tool_Print", "&Print"))
-            AddHandler print.Click, Sub(s, e) PrintDocument()
+            mPrint.Text = T("PrintPreview_Tool_Print", "&Print")
+            AddHandler mPrint.Click, Sub(s, e) PrintDocument()
             Dim first As New ToolStripButton(T("PrintPreview_Tool_First_Page", "First Page"))
             AddHandler first.Click, Sub(s, e) GoToPage(0)
             Dim previous As New ToolStripButton(T("PrintPreview_Tool_Previous_Page", "Previous Page"))
@@ -73,7 +74,7 @@ Namespace Infragistics.Win.Printing
                 End Sub
             Dim close As New ToolStripButton(T("PrintPreview_Tool_ClosePreview", "&Close"))
             AddHandler close.Click, Sub(s, e) Me.Close()
-            mTools.Items.AddRange(New ToolStripItem() {print, New ToolStripSeparator, first, previous, [next], last,
+            mTools.Items.AddRange(New ToolStripItem() {mPrint, New ToolStripSeparator, first, previous, [next], last,
                                                        New ToolStripSeparator, New ToolStripLabel(T("PrintPreview_Tool_Zoom", "Zoom:")), mZoom,
                                                        New ToolStripSeparator, close})
             Controls.Add(mPreview)
@@ -108,7 +109,7 @@ Namespace Infragistics.Win.Printing
                     AddHandler mDocument.EndPrint, AddressOf Document_EndPrint
                 End If
                 mPageCount = 0
-                mPreview.Document = value
+                If value Is Nothing Then mPreview.Document = Nothing
             End Set
         End Property
 
@@ -143,11 +144,22 @@ Namespace Infragistics.Win.Printing
             mDocument.Print()
         End Sub
 
+        ''' <summary>
+        ''' Lays out the pages anew. Pages are laid out for the document's printer; with no
+        ''' printer installed there is nothing to lay them out for, and the status bar says so.
+        ''' </summary>
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
+            Dim usable As Boolean = mDocument IsNot Nothing AndAlso mDocument.PrinterSettings.IsValid
+            mPrint.Enabled = usable
+            mPreview.Document = If(usable, mDocument, Nothing)
             mPreview.StartPage = 0
-            mPreview.InvalidatePreview()
-            ShowPageNumber()
+            If usable Then
+                mPreview.InvalidatePreview()
+                ShowPageNumber()
+            ElseIf mDocument IsNot Nothing Then
+                mPageLabel.Text = New InvalidPrinterException(mDocument.PrinterSettings).Message
+            End If
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
