@@ -1,0 +1,95 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The start jobs through Login's own code, on an archive folder holding a copy of the Master register
+''' that the build writes beside Antiriciclaggio.exe. A timer answers every message box Yes and counts them.
+''' </summary>
+Public Class LoginTests
+    Implements IDisposable
+
+    Private ReadOnly Archivi As String = Path.Combine(Path.GetTempPath(), "Archivi" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly VecchiaCartella As String = GetSetting("CometaAntiriciclaggio", "Settings", "Dirlav", "")
+    ' Login reads its own version from Application.StartupPath, the runner's folder here.
+    Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
+    Private ReadOnly EseguibileCopiato As Boolean = Not File.Exists(Eseguibile)
+    Private Messaggi As Integer
+    Private WithEvents Risponditore As New Timer With {.Interval = 200}
+
+    Public Sub New()
+        Dim test As String = Path.GetDirectoryName(New Uri(GetType(LoginTests).Assembly.CodeBase).LocalPath)
+        Dim master As String = Path.Combine(test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48", "Archivi", "Master")
+        FileIO.FileSystem.CopyDirectory(master, Path.Combine(Archivi, "Master"))
+        If EseguibileCopiato Then File.Copy(Path.Combine(test, "Antiriciclaggio.exe"), Eseguibile)
+        SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", Archivi)
+        Risponditore.Start()
+    End Sub
+
+    Private Sub Risponditore_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Risponditore.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If f.GetType().Name = "MessageBoxForm" Then Messaggi += 1 : f.DialogResult = DialogResult.Yes
+        Next
+    End Sub
+
+    Private Shared Function Membro(ByVal o As Object, ByVal nome As String) As Object
+        Return o.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o, Nothing)
+    End Function
+
+    Private Shared Sub Premi(ByVal o As Object, ByVal metodo As String, ByVal ParamArray argomenti() As Object)
+        o.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(o, argomenti)
+    End Sub
+
+    Private Shared Function Globale(ByVal nome As String) As Object
+        Return GetType(Antiriciclaggio.Login).Assembly.GetType("Antiriciclaggio.Module1").GetField(nome).GetValue(Nothing)
+    End Function
+
+    ''' <summary>Crea nuovo Registro, answered Yes, copies Master to Registro01, which Login then lists and chooses.</summary>
+    Private Function LoginConRegistro() As Antiriciclaggio.Login
+        Dim login As New Antiriciclaggio.Login
+        login.Show()
+        Premi(login, "BTNNuovaSocietà_Click", Nothing, EventArgs.Empty)
+        Assert.True(File.Exists(Path.Combine(Archivi, "Registro01", "Antiriciclaggio.mdb")))
+        Assert.True(File.Exists(Path.Combine(Archivi, "Registro01", "Layout", "Default.xml")))
+        Assert.True(Directory.Exists(Path.Combine(Archivi, "Registro01", "Allegati")))
+        Assert.Equal("01 - VERSIONE DIMOSTRATIVA", CStr(Membro(Membro(login, "Società"), "Text")))
+        Return login
+    End Function
+
+    <Fact> Public Sub Crea_un_registro_e_lo_sceglie_in_demo()
+        Dim login As Antiriciclaggio.Login = LoginConRegistro()
+        Assert.Equal("ADMIN", CStr(Membro(Membro(login, "Nome"), "Text")))
+        Assert.Equal(2, Messaggi)
+        login.Close()
+    End Sub
+
+    <Fact> Public Sub La_password_giusta_apre_Main_quella_sbagliata_no()
+        Dim login As Antiriciclaggio.Login = LoginConRegistro()
+        Dim password As Object = Membro(login, "Password")
+        password.Text = "sbagliata"
+        Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(3, Messaggi)
+        Assert.Null(Globale("DBMain"))
+        password.Text = "admin"
+        Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
+        Dim main As Form = CType(Globale("frmMain"), Form)
+        Try
+            Assert.Equal(3, Messaggi)
+            Assert.Equal(1, CInt(Globale("IDLoggato")))
+            Assert.True(main.Visible)
+            Assert.False(login.Visible)
+        Finally
+            ' Change user, the program's own way out of Main without ending the process.
+            Premi(main, "CambiaUtente")
+        End Try
+        login.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Risponditore.Dispose()
+        SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
+        If EseguibileCopiato Then File.Delete(Eseguibile)
+        Directory.Delete(Archivi, True)
+    End Sub
+End Class
