@@ -10,7 +10,8 @@ Imports Xunit
 Public Class LoginTests
     Implements IDisposable
 
-    Private ReadOnly Archivi As String = Path.Combine(Path.GetTempPath(), "Archivi" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Registro As New Registro
+    Private ReadOnly Archivi As String = Registro.Archivi
     Private ReadOnly VecchiaCartella As String = GetSetting("CometaAntiriciclaggio", "Settings", "Dirlav", "")
     ' Login reads its own version from Application.StartupPath, the runner's folder here.
     Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
@@ -19,10 +20,7 @@ Public Class LoginTests
     Private WithEvents Risponditore As New Timer With {.Interval = 200}
 
     Public Sub New()
-        Dim test As String = Path.GetDirectoryName(New Uri(GetType(LoginTests).Assembly.CodeBase).LocalPath)
-        Dim master As String = Path.Combine(test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48", "Archivi", "Master")
-        FileIO.FileSystem.CopyDirectory(master, Path.Combine(Archivi, "Master"))
-        If EseguibileCopiato Then File.Copy(Path.Combine(test, "Antiriciclaggio.exe"), Eseguibile)
+        If EseguibileCopiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", Archivi)
         Risponditore.Start()
     End Sub
@@ -33,17 +31,9 @@ Public Class LoginTests
         Next
     End Sub
 
-    Private Shared Function Membro(ByVal o As Object, ByVal nome As String) As Object
-        Return o.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o, Nothing)
-    End Function
-
     Private Shared Sub Premi(ByVal o As Object, ByVal metodo As String, ByVal ParamArray argomenti() As Object)
         o.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(o, argomenti)
     End Sub
-
-    Private Shared Function Globale(ByVal nome As String) As Object
-        Return GetType(Antiriciclaggio.Login).Assembly.GetType("Antiriciclaggio.Module1").GetField(nome).GetValue(Nothing)
-    End Function
 
     ''' <summary>Crea nuovo Registro, answered Yes, copies Master to Registro01, which Login then lists and chooses.</summary>
     Private Function LoginConRegistro() As Antiriciclaggio.Login
@@ -53,30 +43,29 @@ Public Class LoginTests
         Assert.True(File.Exists(Path.Combine(Archivi, "Registro01", "Antiriciclaggio.mdb")))
         Assert.True(File.Exists(Path.Combine(Archivi, "Registro01", "Layout", "Default.xml")))
         Assert.True(Directory.Exists(Path.Combine(Archivi, "Registro01", "Allegati")))
-        Assert.Equal("01 - VERSIONE DIMOSTRATIVA", CStr(Membro(Membro(login, "Società"), "Text")))
+        Assert.Equal("01 - VERSIONE DIMOSTRATIVA", login.Società.Text)
         Return login
     End Function
 
     <Fact> Public Sub Crea_un_registro_e_lo_sceglie_in_demo()
         Dim login As Antiriciclaggio.Login = LoginConRegistro()
-        Assert.Equal("ADMIN", CStr(Membro(Membro(login, "Nome"), "Text")))
+        Assert.Equal("ADMIN", login.Nome.Text)
         Assert.Equal(2, Messaggi)
         login.Close()
     End Sub
 
     <Fact> Public Sub La_password_giusta_apre_Main_quella_sbagliata_no()
         Dim login As Antiriciclaggio.Login = LoginConRegistro()
-        Dim password As Object = Membro(login, "Password")
-        password.Text = "sbagliata"
+        login.Password.Text = "sbagliata"
         Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
         Assert.Equal(3, Messaggi)
-        Assert.Null(Globale("DBMain"))
-        password.Text = "admin"
+        Assert.Null(Antiriciclaggio.DBMain)
+        login.Password.Text = "admin"
         Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
-        Dim main As Form = CType(Globale("frmMain"), Form)
+        Dim main As Antiriciclaggio.Main = Antiriciclaggio.frmMain
         Try
             Assert.Equal(3, Messaggi)
-            Assert.Equal(1, CInt(Globale("IDLoggato")))
+            Assert.Equal(1, Antiriciclaggio.IDLoggato)
             Assert.True(main.Visible)
             Assert.False(login.Visible)
         Finally
@@ -90,6 +79,6 @@ Public Class LoginTests
         Risponditore.Dispose()
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
         If EseguibileCopiato Then File.Delete(Eseguibile)
-        Directory.Delete(Archivi, True)
+        Registro.Dispose()
     End Sub
 End Class

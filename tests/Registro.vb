@@ -1,0 +1,41 @@
+Imports System.IO
+
+''' <summary>
+''' A register for the tests: a copy of the Master archive that the build writes beside Antiriciclaggio.exe,
+''' in a temporary archive folder. Aperto opens it as the program's DBMain, as Login does after OK.
+''' </summary>
+Friend Class Registro
+    Implements IDisposable
+
+    Public ReadOnly Archivi As String = Path.Combine(Path.GetTempPath(), "Archivi" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Master As String = Path.Combine(Archivi, "Master")
+
+    Public Sub New()
+        Dim test As String = Path.GetDirectoryName(New Uri(GetType(Registro).Assembly.CodeBase).LocalPath)
+        FileIO.FileSystem.CopyDirectory(Path.Combine(test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48", "Archivi", "Master"), Master)
+    End Sub
+
+    ''' <summary>Opens the Master copy as DBMain, with the folders OpenMain sets.</summary>
+    Public Function Aperto() As Registro
+        Antiriciclaggio.DBMain = New CometaClass.Database
+        Antiriciclaggio.DBMain.Open("Antiriciclaggio.mdb", Master & "\", False)
+        Antiriciclaggio.DirLayout = Antiriciclaggio.DBMain.Percorso & "Layout"
+        Antiriciclaggio.DirMasterRTF = Antiriciclaggio.DBMain.Percorso & "MasterRTF"
+        Antiriciclaggio.DirMasterAllegati = Antiriciclaggio.DBMain.Percorso & "Allegati"
+        Antiriciclaggio.IDLoggato = 1
+        Return Me
+    End Function
+
+    ''' <summary>The first field of the first row a query gives, read through the program's own Recordset.</summary>
+    Public Function Valore(ByVal sql As String) As Object
+        Dim rs As CometaClass.Recordset = Antiriciclaggio.DBMain.OpenRecordset(sql, "")
+        Valore = If(rs.Eof, Nothing, rs.Campi(0))
+        rs.Close()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Antiriciclaggio.DBMain IsNot Nothing Then Antiriciclaggio.DBMain.Close()
+        Antiriciclaggio.DBMain = Nothing
+        Directory.Delete(Archivi, True)
+    End Sub
+End Class
