@@ -5,7 +5,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The start jobs through Login's own code, on an archive folder holding a copy of the Master register
-''' that the build writes beside Antiriciclaggio.exe. A timer answers every message box Yes and counts them.
+''' that the build writes beside Antiriciclaggio.exe; the register's timer answers the message boxes.
 ''' </summary>
 Public Class LoginTests
     Implements IDisposable
@@ -16,19 +16,10 @@ Public Class LoginTests
     ' Login reads its own version from Application.StartupPath, the runner's folder here.
     Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
     Private ReadOnly EseguibileCopiato As Boolean = Not File.Exists(Eseguibile)
-    Private Messaggi As Integer
-    Private WithEvents Risponditore As New Timer With {.Interval = 200}
 
     Public Sub New()
         If EseguibileCopiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", Archivi)
-        Risponditore.Start()
-    End Sub
-
-    Private Sub Risponditore_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Risponditore.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then Messaggi += 1 : f.DialogResult = DialogResult.Yes
-        Next
     End Sub
 
     Private Shared Sub Premi(ByVal o As Object, ByVal metodo As String, ByVal ParamArray argomenti() As Object)
@@ -50,7 +41,7 @@ Public Class LoginTests
     <Fact> Public Sub Crea_un_registro_e_lo_sceglie_in_demo()
         Dim login As Antiriciclaggio.Login = LoginConRegistro()
         Assert.Equal("ADMIN", login.Nome.Text)
-        Assert.Equal(2, Messaggi)
+        Assert.Equal(2, Registro.Messaggi)
         login.Close()
     End Sub
 
@@ -58,13 +49,13 @@ Public Class LoginTests
         Dim login As Antiriciclaggio.Login = LoginConRegistro()
         login.Password.Text = "sbagliata"
         Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
-        Assert.Equal(3, Messaggi)
+        Assert.Equal(3, Registro.Messaggi)
         Assert.Null(Antiriciclaggio.DBMain)
         login.Password.Text = "admin"
         Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
         Dim main As Antiriciclaggio.Main = Antiriciclaggio.frmMain
         Try
-            Assert.Equal(3, Messaggi)
+            Assert.Equal(3, Registro.Messaggi)
             Assert.Equal(1, Antiriciclaggio.IDLoggato)
             Assert.True(main.Visible)
             Assert.False(login.Visible)
@@ -76,7 +67,6 @@ Public Class LoginTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Risponditore.Dispose()
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
         If EseguibileCopiato Then File.Delete(Eseguibile)
         Registro.Dispose()
