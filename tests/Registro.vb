@@ -1,6 +1,9 @@
 Imports System.IO
 Imports System.Windows.Forms
 
+' The tests share the program's globals (DBMain, the open forms), so they run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' A register for the tests: a copy of the Master archive that the build writes beside Antiriciclaggio.exe,
 ''' in a temporary archive folder. Aperto opens it as the program's DBMain, as Login does after OK.

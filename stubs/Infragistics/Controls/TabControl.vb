@@ -207,6 +207,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         Private mInitializing As Boolean
         Private mRebuilding As Boolean
         Private mLastSelected As UltraTab
+        Private mPagesCreated As Boolean
 
         Public Event SelectedTabChanged As SelectedTabChangedEventHandler
 
@@ -283,6 +284,22 @@ Namespace Infragistics.Win.UltraWinTabControl
                 mRebuilding = False
             End Try
             CheckSelection()
+        End Sub
+
+        ''' <summary>
+        ''' The controls of every page are made when the tab control first shows, not when their page is
+        ''' first chosen: a user control on a later page runs its Load with the form, as the forms expect.
+        ''' </summary>
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If mPagesCreated OrElse Not Visible OrElse Not Created Then Return
+            mPagesCreated = True
+            For Each page As Control In TabPages
+                If page Is MyBase.SelectedTab OrElse page.Created Then Continue For
+                page.Visible = True
+                page.CreateControl()
+                page.Visible = False
+            Next
         End Sub
 
         Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
