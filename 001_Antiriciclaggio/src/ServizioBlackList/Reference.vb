@@ -25,10 +25,9 @@ Namespace ServizioBlackList
         
         Public Sub New()
             MyBase.New
-            ' The address is fixed here, unlike the activation client, which reads it from
-            ' settings. To use another host, set Url after construction. While no Url has been set
+            ' The address comes from settings, as for the activation client. While no Url has been set
             ' before this line, the setter's local-address check cannot pass.
-            Me.Url = "http://blacklist.example/BlackListService/service.asmx"
+            Me.Url = My.MySettings.Default.Antiriciclaggio_ServizioBlackList_Service
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 Me.UseDefaultCredentials = true
                 ' This must come after the line above, which marks the setting as explicit through
