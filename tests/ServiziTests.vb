@@ -4,8 +4,8 @@ Imports System.Net.Sockets
 Imports Xunit
 
 ''' <summary>
-''' The stand-in web services (stubs/Servizi, started here on a free port) answering the program's own
-''' black-list proxy: it finds a name of the list file written here and not another.
+''' The black-list search of the BlackList form against the stand-in web services (stubs/Servizi, started
+''' here on a free port): it finds a name of the list file written here and not another.
 ''' </summary>
 Public Class ServiziTests
     Implements IDisposable
@@ -31,22 +31,29 @@ Public Class ServiziTests
     End Sub
 
     <Fact> Public Sub La_black_list_trova_un_nome_in_lista_e_non_un_altro()
-        Dim servizio As New Antiriciclaggio.ServizioBlackList.Service With {.Url = Indirizzo & "BlackList"}
-        Dim trovato As Antiriciclaggio.ServizioBlackList.StrutturaRisposta_Lista = servizio.InterrogaListe("Mario Fittizio", "")
-        Assert.Equal("OK", trovato.Esito)
-        Assert.Equal(New Date(2024, 1, 31), trovato.UltimoAggiornamentoEU)
-        Dim voce As Antiriciclaggio.ServizioBlackList.Struttura_Lista = Assert.Single(trovato.Lista)
-        Assert.Equal("UE", voce.Tipo)
-        Assert.Equal("UE-1", voce.ID)
-        Dim dettaglio As Antiriciclaggio.ServizioBlackList.StrutturaRisposta_Dettaglio = servizio.Dettaglio(voce.Tipo, voce.ID)
-        Assert.Equal("OK", dettaglio.Esito)
-        Assert.Contains(dettaglio.Dati, Function(d) d.Titolo = "Nota" AndAlso d.Valore = "di prova")
-
-        Dim mancato As Antiriciclaggio.ServizioBlackList.StrutturaRisposta_Lista = servizio.InterrogaListe("Rossi Mario", "")
-        Assert.Equal("OK", mancato.Esito)
-        Assert.Null(mancato.Lista)
-        Assert.Null(servizio.InterrogaListe("", "ZZ2").Lista)
-        Assert.Equal("UE-1", Assert.Single(servizio.InterrogaListe("", "zz 1").Lista).ID)
+        Using registro As Registro = New Registro().Aperto()
+            ' The address the program reads from its settings (app.config), here the server's port.
+            Antiriciclaggio.My.MySettings.Default("Antiriciclaggio_ServizioBlackList_Service") = Indirizzo & "BlackList"
+            ' A licensed register: in demo the search is fixed to a preset name.
+            Antiriciclaggio.Demo = False
+            Dim f As New Antiriciclaggio.BlackList
+            Try
+                f.Show()
+                f.TSTNominativo.Text = "Mario Fittizio"
+                f.TSBRicerca.PerformClick()
+                Assert.Equal(1, f.UltraGrid1.Rows.Count)
+                Assert.Equal("UE-1", f.UltraGrid1.Rows(0).Cells("ID").Value)
+                Assert.Equal("ESEMPIO FITTIZIO MARIO", f.UltraGrid1.Rows(0).Cells("Nominativo").Value)
+                f.TSTNominativo.Text = "Rossi Mario"
+                f.TSBRicerca.PerformClick()
+                Assert.Equal(1, f.UltraGrid1.Rows.Count)
+                Assert.Equal("", f.UltraGrid1.Rows(0).Cells("ID").Value)
+                Assert.Equal(0, registro.Messaggi)
+            Finally
+                Antiriciclaggio.Demo = True
+                f.Close()
+            End Try
+        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
