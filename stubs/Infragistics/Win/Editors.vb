@@ -299,6 +299,16 @@ Namespace Infragistics.Win.UltraWinEditors
             Value = Nothing
         End Sub
 
+        ''' <summary>An index past the end of the list, such as 0 on an empty list, selects nothing.</summary>
+        Public Overrides Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                MyBase.SelectedIndex = If(value < MyBase.Items.Count, value, -1)
+            End Set
+        End Property
+
         ''' <summary>The data value of the chosen entry; Nothing when there is none.</summary>
         Public Property Value As Object
             Get
