@@ -51,60 +51,28 @@ Partial Public Class Segnalazione
             End If
             rsS("QB-DATANASCITA") = ValoreONull(Me.QBDATANASCITA.Value)
 
-            ' As in Edit, the municipality combo holds a Comuni code when the state is Italia and
-            ' the free-text foreign town otherwise; the column of the other case is emptied.
             rsS("QB-STATONASCITA") = ValoreONull(Me.QBSTATONASCITA.Value)
-            If UCase(Me.QBSTATONASCITA.Text) = "ITALIA" Then
-                rsS("QB-COMUNENASCITA") = ValoreONull(Me.QBCOMUNENASCITA.Value)
-                rsS("QB-COMUNEESTERONASCITA") = DBNull.Value
-            Else
-                rsS("QB-COMUNENASCITA") = DBNull.Value
-                rsS("QB-COMUNEESTERONASCITA") = SetNull(Me.QBCOMUNENASCITA.Text)
-            End If
+            ScriviComune(rsS, Me.QBSTATONASCITA, Me.QBCOMUNENASCITA, "QB-COMUNENASCITA", "QB-COMUNEESTERONASCITA")
             rsS("QB-SESSO") = IIf(Me.QBSESSOM.Checked, "M", "F")
 
             rsS("QB-INDIRIZZOSEDELEGALE") = SetNull(Me.QBINDIRIZZOSEDELEGALE.Text)
             rsS("QB-STATOSEDELEGALE") = ValoreONull(Me.QBSTATOSEDELEGALE.Value)
-            If UCase(Me.QBSTATOSEDELEGALE.Text) = "ITALIA" Then
-                rsS("QB-COMUNESEDELEGALE") = ValoreONull(Me.QBCOMUNESEDELEGALE.Value)
-                rsS("QB-COMUNESEDELEGALEESTERO") = DBNull.Value
-            Else
-                rsS("QB-COMUNESEDELEGALE") = DBNull.Value
-                rsS("QB-COMUNESEDELEGALEESTERO") = SetNull(Me.QBCOMUNESEDELEGALE.Text)
-            End If
+            ScriviComune(rsS, Me.QBSTATOSEDELEGALE, Me.QBCOMUNESEDELEGALE, "QB-COMUNESEDELEGALE", "QB-COMUNESEDELEGALEESTERO")
 
             rsS("QB-NOMELEGALERAPPR") = SetNull(Me.QBNOMELEGALERAPPR.Text)
             rsS("QB-COGNOMELEGALERAPPR") = SetNull(Me.QBCOGNOMELEGALERAPPR.Text)
             rsS("QB-DATANASCITALEGALERAPPR") = ValoreONull(Me.QBDATANASCITALEGALERAPPR.Value)
             rsS("QB-STATONASCITALEGALERAPPR") = ValoreONull(Me.QBSTATONASCITALEGALERAPPR.Value)
-            If UCase(Me.QBSTATONASCITALEGALERAPPR.Text) = "ITALIA" Then
-                rsS("QB-COMUNENASCITALEGALERAPPR") = ValoreONull(Me.QBCOMUNENASCITALEGALERAPPR.Value)
-                rsS("QB-COMUNEESTERONASCITALEGALERAPPR") = DBNull.Value
-            Else
-                rsS("QB-COMUNENASCITALEGALERAPPR") = DBNull.Value
-                rsS("QB-COMUNEESTERONASCITALEGALERAPPR") = SetNull(Me.QBCOMUNENASCITALEGALERAPPR.Text)
-            End If
+            ScriviComune(rsS, Me.QBSTATONASCITALEGALERAPPR, Me.QBCOMUNENASCITALEGALERAPPR, "QB-COMUNENASCITALEGALERAPPR", "QB-COMUNEESTERONASCITALEGALERAPPR")
             rsS("QB-SESSOLEGALERAPPR") = IIf(Me.QBSESSOLEGALERAPPRM.Checked, "M", "F")
             rsS("QB-CODICEFISCALELEGALERAPPR") = SetNull(Me.QBCODICEFISCALELEGALERAPPR.Text)
 
             rsS("QB-INDIRIZZOLEGALERAPPR") = SetNull(Me.QBINDIRIZZOLEGALERAPPR.Text)
             rsS("QB-STATORESLEGALERAPPR") = ValoreONull(Me.QBSTATORESLEGALERAPPR.Value)
-            If UCase(Me.QBSTATORESLEGALERAPPR.Text) = "ITALIA" Then
-                rsS("QB-COMUNERESIDENZALEGALERAPPR") = ValoreONull(Me.QBCOMUNERESIDENZALEGALERAPPR.Value)
-                rsS("QB-COMUNERESIDENZAESTEROLEGALERAPPR") = DBNull.Value
-            Else
-                rsS("QB-COMUNERESIDENZALEGALERAPPR") = DBNull.Value
-                rsS("QB-COMUNERESIDENZAESTEROLEGALERAPPR") = SetNull(Me.QBCOMUNERESIDENZALEGALERAPPR.Text)
-            End If
+            ScriviComune(rsS, Me.QBSTATORESLEGALERAPPR, Me.QBCOMUNERESIDENZALEGALERAPPR, "QB-COMUNERESIDENZALEGALERAPPR", "QB-COMUNERESIDENZAESTEROLEGALERAPPR")
 
             rsS("QB-STATOUNITAOPERATIVA") = ValoreONull(Me.QBSTATOUNITAOPERATIVA.Value)
-            If UCase(Me.QBSTATOUNITAOPERATIVA.Text) = "ITALIA" Then
-                rsS("QB-COMUNEUNITAOPERATIVA") = ValoreONull(Me.QBCOMUNEUNITAOPERATIVA.Value)
-                rsS("QB-COMUNEESTEROUNITAOPERATIVA") = DBNull.Value
-            Else
-                rsS("QB-COMUNEUNITAOPERATIVA") = DBNull.Value
-                rsS("QB-COMUNEESTEROUNITAOPERATIVA") = SetNull(Me.QBCOMUNEUNITAOPERATIVA.Text)
-            End If
+            ScriviComune(rsS, Me.QBSTATOUNITAOPERATIVA, Me.QBCOMUNEUNITAOPERATIVA, "QB-COMUNEUNITAOPERATIVA", "QB-COMUNEESTEROUNITAOPERATIVA")
 
             rsS("QC-STATO") = ValoreONull(Me.QCSTATO.Value)
             rsS("QC-DATA") = ValoreONull(Me.QCDATA.Value)
@@ -137,6 +105,20 @@ Partial Public Class Segnalazione
     ''' The inverse of Edit's Convertnulls for dates and codes: an empty editor (Nothing), an empty
     ''' text or the blank code 0 of the lists becomes DBNull; any other value is kept.
     ''' </summary>
+    ''' <summary>
+    ''' As in Edit, the municipality combo holds a Comuni code when the state is Italia and the
+    ''' free-text foreign town otherwise; the column of the other case is emptied.
+    ''' </summary>
+    Private Sub ScriviComune(ByVal rsS As Tabella, ByVal Stato As Object, ByVal Comune As Object, ByVal ColonnaComune As String, ByVal ColonnaEstero As String)
+        If UCase(Stato.Text) = "ITALIA" Then
+            rsS(ColonnaComune) = ValoreONull(Comune.Value)
+            rsS(ColonnaEstero) = DBNull.Value
+        Else
+            rsS(ColonnaComune) = DBNull.Value
+            rsS(ColonnaEstero) = SetNull(Comune.Text)
+        End If
+    End Sub
+
     Private Function ValoreONull(ByVal v As Object) As Object
         If v Is Nothing OrElse IsDBNull(v) Then Return DBNull.Value
         If TypeOf v Is String Then Return SetNull(v)
