@@ -77,6 +77,7 @@ Public Class AnaditRegistraTests
             Assert.Equal(1, Telefonate)
             Assert.Equal(0, Registro.Messaggi)
             Assert.False(f.Chiusa)
+            Assert.True(f.Enabled)
             Assert.Null(Antiriciclaggio.DBMain.Trans)
             Assert.Equal("VERSIONE DIMOSTRATIVA", Registro.Valore("SELECT CognomeDitta FROM Anadit"))
             Assert.True(IsDBNull(Registro.Valore("SELECT CodiceAttivazione FROM Anadit")))
@@ -87,10 +88,8 @@ Public Class AnaditRegistraTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Dispose, not Close: under Mono the form stays disabled after the telephone form disposes itself
-        ' inside ShowDialog, and a disabled form ignores Close. Mono also leaves the form's
-        ' ToolStripTextBoxes undisposed; their finalizers would lay out the toolbar while the runner
-        ' unloads and make it fail.
+        ' Mono leaves the form's ToolStripTextBoxes undisposed; their finalizers would lay out the toolbar
+        ' while the runner unloads and make it fail.
         For Each f As Antiriciclaggio.Anadit In Aperte
             f.Dispose()
             For Each k As ToolStripTextBox In {f.TLTKey1, f.TLTKey2, f.TLTKey3, f.TLTKey4}

@@ -11,12 +11,12 @@ Public Class AttivazioneTelefonica
 
   Private Sub UlbAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UlbAnnulla.Click
     Ritorno = "AN"
-    Me.Dispose()
+    Me.Close()
   End Sub
 
   Private Sub UlbRiprova_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UlbRiprova.Click
     Ritorno = "RI"
-    Me.Dispose()
+    Me.Close()
   End Sub
 
   Private Sub Ulbtelefono_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ulbtelefono.Click
@@ -74,7 +74,7 @@ Public Class AttivazioneTelefonica
     r.Messaggio = "OK"
     ' The caller reads Ritorno ("OK", "AN", "RI") after the form is disposed.
     Ritorno = "OK"
-    Me.Dispose()
+    Me.Close()
 
   End Sub
 End Class

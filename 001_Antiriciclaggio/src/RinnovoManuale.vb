@@ -36,7 +36,7 @@ Public Class RinnovoManuale
             r.DataScadenza = DataScadenza.Value
             r.Messaggio = "OK"
             Ritorno = "OK"
-            Me.Dispose()
+            Me.Close()
         Catch ex As Exception
             Dim err As New Errore
             err.ex = ex

@@ -6,8 +6,8 @@ Public Class VisualizzaCF
     End Sub
 
     Private Sub BtnRiporta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRiporta.Click
-        ' Set before Dispose so the caller can read it after closing.
+        ' Set before Close so the caller can read it after closing.
         Riporta = True
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class
