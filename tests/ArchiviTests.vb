@@ -1,0 +1,243 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Security.Cryptography
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The register's files around its records: the backup (Salvataggio), the restore list (Ripristino),
+''' the attachments of a customer (Allegati in Nominativo) and the notices (Avvisi), each on a fresh
+''' copy of the Master register.
+''' </summary>
+Public Class ArchiviTests
+    Implements IDisposable
+
+    ' An exception opens the program's Errore dialog, which would wait for ever: it is closed here
+    ' and its exception kept. A file dialog of the attachments is answered with the file in Scelto.
+    Private Errori As String = ""
+    Private Scelto As String
+    Private Dialogo As OpenFileDialog
+    Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
+
+    Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If TypeOf f Is Antiriciclaggio.Errore Then Errori &= CType(f, Antiriciclaggio.Errore).ex.ToString() & vbLf : f.Close()
+            ' Mono's file dialog: the name typed in its box, then Apri.
+            If f.GetType().Name = "DialogForm" AndAlso Dialogo IsNot Nothing Then
+                Dim privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                CType(GetType(FileDialog).GetField("fileNameComboBox", privato).GetValue(Dialogo), ComboBox).Text = Scelto
+                CType(GetType(FileDialog).GetField("openSaveButton", privato).GetValue(Dialogo), Button).PerformClick()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The register copied into a RegistroNN folder of the archive folder, as the program keeps one, and opened as DBMain.</summary>
+    Private Shared Sub Registro01(ByVal r As Registro)
+        Dim cartella As String = Path.Combine(r.Archivi, "Registro01")
+        Antiriciclaggio.DBMain.Close()
+        FileIO.FileSystem.CopyDirectory(r.Master, cartella)
+        Antiriciclaggio.DBMain = New CometaClass.Database
+        Antiriciclaggio.DBMain.Open("Antiriciclaggio.mdb", cartella & "\", False)
+        Antiriciclaggio.DirArchivi = r.Archivi
+    End Sub
+
+    Private Shared Sub Aggiungi(ByVal NomeTabella As String, ByVal ParamArray Coppie() As Object)
+        Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable(NomeTabella, "")
+        t.AddNew()
+        For i As Integer = 0 To Coppie.Length - 1 Step 2
+            t(CStr(Coppie(i))) = Coppie(i + 1)
+        Next
+        t.Update()
+        t.Close()
+    End Sub
+
+    <Fact> Public Sub Il_salvataggio_si_ferma_alla_licenza_del_componente_zip()
+        Dim DirArchivi As String = Antiriciclaggio.DirArchivi
+        Using r As Registro = New Registro().Aperto()
+            Try
+                Registro01(r)
+                ' An earlier backup of this register, counted when the form opens.
+                Dim salvataggi As String = Path.Combine(r.Archivi, "Salvataggi", "Registro01")
+                Directory.CreateDirectory(salvataggi)
+                File.WriteAllText(Path.Combine(salvataggi, "Registro01-01.05.2024 10.00.00.zip"), "zip")
+                Dim destinazione As String = Path.Combine(Path.GetPathRoot(r.Archivi), "SalvataggiAntiriciclaggio", "Registro01")
+                Dim prima As Integer = If(Directory.Exists(destinazione), Directory.GetFiles(destinazione).Length, 0)
+
+                Dim f As New Antiriciclaggio.Salvataggio
+                f.Show()
+                Assert.True(f.TSBRegistra.Enabled)
+                Assert.Equal("1", f.lblTotale.Text)
+                f.TSBRegistra.PerformClick()
+                f.Close()
+
+                Assert.Equal("", Errori)
+                Assert.Equal(1, r.Messaggi)
+                Assert.Equal(prima, If(Directory.Exists(destinazione), Directory.GetFiles(destinazione).Length, 0))
+                Assert.Equal(0L, CLng(r.Valore("SELECT COUNT(*) FROM Salvataggi")))
+            Finally
+                Antiriciclaggio.DirArchivi = DirArchivi
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A backup file as TSBRegistra names it, recorded in Salvataggi with the given fingerprint or its own.</summary>
+    Private Shared Function Salvataggio(ByVal r As Registro, ByVal ID As Integer, ByVal Nome As String, ByVal Scrivi As Boolean, Optional ByVal Impronta As String = Nothing) As String
+        Dim file As String = Path.Combine(r.Archivi, "SalvataggiAntiriciclaggio", "Registro01", Nome)
+        If Scrivi Then
+            Directory.CreateDirectory(Path.GetDirectoryName(file))
+            IO.File.WriteAllText(file, "salvataggio " & ID)
+            If Impronta Is Nothing Then Impronta = BitConverter.ToString(MD5.Create().ComputeHash(IO.File.ReadAllBytes(file))).Replace("-", "")
+        End If
+        Aggiungi("Salvataggi", "ID", ID, "Data", DateSerial(2024, 5, ID), "Utente", 1, "Impronta", Impronta, "NomeFile", file)
+        Return file
+    End Function
+
+    <Fact> Public Sub Il_ripristino_elenca_i_salvataggi_con_lo_stato_del_file()
+        Using r As Registro = New Registro().Aperto()
+            Salvataggio(r, 1, "Registro01-01.05.2024 10.00.00.zip", True)
+            Salvataggio(r, 2, "Registro01-02.05.2024 10.00.00.zip", False, "0123456789ABCDEF0123456789ABCDEF")
+            Salvataggio(r, 3, "Registro01-03.05.2024 10.00.00.zip", True, "0123456789ABCDEF0123456789ABCDEF")
+
+            Dim f As New Antiriciclaggio.Ripristino
+            f.Show()
+            Try
+                Assert.Equal("", Errori)
+                ' Newest first: changed since the backup, missing, intact.
+                Assert.Equal(3, f.UltraGrid1.Rows.Count)
+                Assert.Equal({2, 0, 1}, f.UltraGrid1.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().Select(Function(x) CInt(x.Cells("StatoFile").Value)).ToArray())
+                Assert.Equal("ADMIN", f.UltraGrid1.Rows(2).Cells("Utente").Value)
+                Assert.Equal(0, r.Messaggi)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact> Public Sub Elimina_Salvataggio_toglie_riga_e_file()
+        Using r As Registro = New Registro().Aperto()
+            Dim tenuto As String = Salvataggio(r, 1, "Registro01-01.05.2024 10.00.00.zip", True)
+            Dim eliminato As String = Salvataggio(r, 2, "Registro01-02.05.2024 10.00.00.zip", True)
+
+            Dim f As New Antiriciclaggio.Ripristino
+            f.Show()
+            Try
+                f.UltraGrid1.Rows(0).Activate()
+                f.TsbElimina.PerformClick()
+                Assert.Equal("", Errori)
+                Assert.Equal(1, r.Messaggi)
+                Assert.False(File.Exists(eliminato))
+                Assert.True(File.Exists(tenuto))
+                Assert.Equal(1L, CLng(r.Valore("SELECT ID FROM Salvataggi")))
+                Assert.Equal(1L, CLng(r.Valore("SELECT COUNT(*) FROM Salvataggi")))
+                Assert.Equal(1, f.UltraGrid1.Rows.Count)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new customer as Nominativi's Nuovo opens it (the yellow fields filled), with a PDF attached
+    ''' in the Allegati tab: type Acrobat Pdf, the file chosen in the dialog, Salva.
+    ''' </summary>
+    Private Function NuovoConAllegato(ByVal Pdf As String) As Antiriciclaggio.Nominativo
+        Antiriciclaggio.frmNominativi = New Antiriciclaggio.Nominativi
+        Antiriciclaggio.frmNominativi.Show()
+        Antiriciclaggio.frmNominativi.TSBInserimento.PerformClick()
+        Dim f As Antiriciclaggio.Nominativo = Antiriciclaggio.frmNominativo
+        f.Cognome.Text = "ROSSI"
+        f.Nome.Text = "MARIO"
+        f.CodiceFiscale.Text = "RSSMRA80A01L219X"
+        f.Natoil.Value = #1/1/1980#
+        f.Provincia2.Value = 1
+        f.ComuneNascita.Value = 1272
+        f.TipologiaOperatore1.Value = 34
+        f.Indirizzo.Text = "VIA ROMA 1"
+        f.CAP.Text = "10100"
+        f.Provincia.Value = 1
+        f.Comune.Value = 1272
+        f.TipoIdentificazione.Value = "0"
+
+        f.tabModelloValutazioneRischio.SelectedTab = f.tabModelloValutazioneRischio.Tabs(2)
+        Dim a As Antiriciclaggio.Allegati = f.Allegati1
+        a.pckTipoFoto.Value = "PDF"
+        a.txtDescriFoto.Text = "CARTA D'IDENTITA"
+        Scelto = Pdf
+        Dialogo = a.OpenFileDialog1
+        a.BtnAcrobat.PerformClick()
+        Dialogo = Nothing
+        a.btnSalvaImg.PerformClick()
+        Return f
+    End Function
+
+    <Fact> Public Sub Un_allegato_registrato_va_nella_cartella_Allegati()
+        Using r As Registro = New Registro().Aperto()
+            Dim pdf As String = Path.Combine(r.Archivi, "documento.pdf")
+            File.WriteAllText(pdf, "%PDF-1.4 documento")
+            Dim f As Antiriciclaggio.Nominativo = NuovoConAllegato(pdf)
+            f.TSBRegistra.PerformClick()
+
+            Assert.Equal("", Errori)
+            Assert.Equal(0, r.Messaggi)
+            Assert.True(f.Chiusa)
+            Assert.Equal("%PDF-1.4 documento", File.ReadAllText(Path.Combine(Antiriciclaggio.DirMasterAllegati, "NOM_1_1.pdf")))
+            Assert.Equal("NOM_1_1.pdf", r.Valore("SELECT Nome FROM DocumentiAllegati WHERE TipoGestione = 'NOM' AND ID = 1 AND Progressivo = 1"))
+            Assert.Equal("PDF", r.Valore("SELECT Tipo FROM DocumentiAllegati WHERE ID = 1"))
+            Assert.Equal("CARTA D'IDENTITA", r.Valore("SELECT Descrizione FROM DocumentiAllegati WHERE ID = 1"))
+            Antiriciclaggio.frmNominativi.Close()
+        End Using
+    End Sub
+
+    <Fact> Public Sub Un_allegato_sparito_dal_disco_non_registra()
+        Using r As Registro = New Registro().Aperto()
+            Dim pdf As String = Path.Combine(r.Archivi, "documento.pdf")
+            File.WriteAllText(pdf, "%PDF-1.4 documento")
+            Dim f As Antiriciclaggio.Nominativo = NuovoConAllegato(pdf)
+            ' The copy the attachment keeps until Registra is gone.
+            File.Delete(Path.GetTempPath() & CStr(f.Allegati1.UltraGrid1.Rows(0).Cells("Nome").Value))
+            f.TSBRegistra.PerformClick()
+
+            Assert.Equal("", Errori)
+            Assert.Equal(1, r.Messaggi)
+            Assert.False(f.Chiusa)
+            Assert.Equal(0L, CLng(r.Valore("SELECT COUNT(*) FROM NominativiProvvisori")))
+            Assert.Equal(0L, CLng(r.Valore("SELECT COUNT(*) FROM DocumentiAllegati")))
+            f.Close()
+            Antiriciclaggio.frmNominativi.Close()
+        End Using
+    End Sub
+
+    <Fact> Public Sub Gli_Avvisi_mostrano_la_prestazione_provvisoria_in_scadenza()
+        Using r As Registro = New Registro().Aperto()
+            ' Warn 10 days before the 30-day deadline; a service of 25 days ago has 5 days left.
+            Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable("Anadit", "")
+            t.MoveFirst()
+            t.Edit()
+            t("AvvisoScadenze") = 10
+            t.Update()
+            t.Close()
+            Aggiungi("NominativiProvvisori", "Codice", 7, "Progressivo", 1, "Tipo", "P", "Cognome", "ROSSI", "Nome", "MARIO")
+            ' Grid 2 lists only services registered up to 3 July 2017.
+            Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 1, "Progressivo", 1, "ProgressivoRegistrazione", 1,
+                     "DataRegistrazione", #6/1/2017#, "DataPrestazione", Today.AddDays(-25), "Cliente", 7)
+
+            Dim f As New Antiriciclaggio.Avvisi
+            f.InitLoad()
+            f.Show()
+            Try
+                Assert.Equal("", Errori)
+                Assert.Equal(1, f.UltraGrid2.Rows.Count)
+                Assert.Equal(5, CInt(f.UltraGrid2.Rows(0).Cells("Scadenza").Value))
+                Assert.Equal("ROSSI MARIO", f.UltraGrid2.Rows(0).Cells("Cliente").Value)
+                Assert.True(f.UltraExpandableGroupBox2.Expanded)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Sorveglia.Dispose()
+    End Sub
+
+End Class
