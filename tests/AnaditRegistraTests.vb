@@ -3,15 +3,14 @@ Imports Xunit
 
 ''' <summary>
 ''' Anadit's Registra, on a fresh copy of the Master register (a demo register), with the form opened as
-''' Main.OpenAnagrafica opens it. A timer closes any error dialog (counting it) and cancels the telephone
-''' activation.
+''' Main.OpenAnagrafica opens it. A timer cancels the telephone activation; the register's closes any
+''' error dialog.
 ''' </summary>
 Public Class AnaditRegistraTests
     Implements IDisposable
 
     Private ReadOnly Registro As Registro = New Registro().Aperto()
     Private WithEvents Guardiano As New Timer With {.Interval = 200}
-    Private Errori As String = ""
     Private Telefonate As Integer
     Private ReadOnly Aperte As New List(Of Antiriciclaggio.Anadit)
 
@@ -21,11 +20,7 @@ Public Class AnaditRegistraTests
 
     Private Sub Guardiano_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Guardiano.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If TypeOf f Is Antiriciclaggio.Errore Then
-                Errori &= DirectCast(f, Antiriciclaggio.Errore).ex.ToString() : f.Close()
-            ElseIf TypeOf f Is Antiriciclaggio.AttivazioneTelefonica Then
-                Telefonate += 1 : DirectCast(f, Antiriciclaggio.AttivazioneTelefonica).UlbAnnulla.PerformClick()
-            End If
+            If TypeOf f Is Antiriciclaggio.AttivazioneTelefonica Then Telefonate += 1 : DirectCast(f, Antiriciclaggio.AttivazioneTelefonica).UlbAnnulla.PerformClick()
         Next
     End Sub
 
@@ -48,7 +43,7 @@ Public Class AnaditRegistraTests
 
         f.TSBRegistra.PerformClick()
 
-        Assert.True(Errori = "", Errori)
+        Assert.True(Registro.Errori = "", Registro.Errori)
         Assert.Equal(1, Registro.Messaggi)
         Assert.True(f.Chiusa)
         Assert.Equal("privacy@studio.example", Registro.Valore("SELECT EmailPrivacy FROM Anadit"))
@@ -73,7 +68,7 @@ Public Class AnaditRegistraTests
 
             f.TSBRegistra.PerformClick()
 
-            Assert.True(Errori = "", Errori)
+            Assert.True(Registro.Errori = "", Registro.Errori)
             Assert.Equal(1, Telefonate)
             Assert.Equal(0, Registro.Messaggi)
             Assert.False(f.Chiusa)

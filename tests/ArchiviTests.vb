@@ -12,16 +12,13 @@ Imports Xunit
 Public Class ArchiviTests
     Implements IDisposable
 
-    ' An exception opens the program's Errore dialog, which would wait for ever: it is closed here
-    ' and its exception kept. A file dialog of the attachments is answered with the file in Scelto.
-    Private Errori As String = ""
+    ' A file dialog of the attachments is answered with the file in Scelto.
     Private Scelto As String
     Private Dialogo As OpenFileDialog
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
 
     Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If TypeOf f Is Antiriciclaggio.Errore Then Errori &= CType(f, Antiriciclaggio.Errore).ex.ToString() & vbLf : f.Close()
             ' Mono's file dialog: the name typed in its box, then Apri.
             If f.GetType().Name = "DialogForm" AndAlso Dialogo IsNot Nothing Then
                 Dim privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
@@ -39,16 +36,6 @@ Public Class ArchiviTests
         Antiriciclaggio.DBMain = New CometaClass.Database
         Antiriciclaggio.DBMain.Open("Antiriciclaggio.mdb", cartella & "\", False)
         Antiriciclaggio.DirArchivi = r.Archivi
-    End Sub
-
-    Private Shared Sub Aggiungi(ByVal NomeTabella As String, ByVal ParamArray Coppie() As Object)
-        Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable(NomeTabella, "")
-        t.AddNew()
-        For i As Integer = 0 To Coppie.Length - 1 Step 2
-            t(CStr(Coppie(i))) = Coppie(i + 1)
-        Next
-        t.Update()
-        t.Close()
     End Sub
 
     <Fact> Public Sub Il_salvataggio_si_ferma_alla_licenza_del_componente_zip()
@@ -70,7 +57,7 @@ Public Class ArchiviTests
                 f.TSBRegistra.PerformClick()
                 f.Close()
 
-                Assert.Equal("", Errori)
+                Assert.Equal("", r.Errori)
                 Assert.Equal(1, r.Messaggi)
                 Assert.Equal(prima, If(Directory.Exists(destinazione), Directory.GetFiles(destinazione).Length, 0))
                 Assert.Equal(0L, CLng(r.Valore("SELECT COUNT(*) FROM Salvataggi")))
@@ -88,7 +75,7 @@ Public Class ArchiviTests
             IO.File.WriteAllText(file, "salvataggio " & ID)
             If Impronta Is Nothing Then Impronta = BitConverter.ToString(MD5.Create().ComputeHash(IO.File.ReadAllBytes(file))).Replace("-", "")
         End If
-        Aggiungi("Salvataggi", "ID", ID, "Data", DateSerial(2024, 5, ID), "Utente", 1, "Impronta", Impronta, "NomeFile", file)
+        r.Aggiungi("Salvataggi", "ID", ID, "Data", DateSerial(2024, 5, ID), "Utente", 1, "Impronta", Impronta, "NomeFile", file)
         Return file
     End Function
 
@@ -101,7 +88,7 @@ Public Class ArchiviTests
             Dim f As New Antiriciclaggio.Ripristino
             f.Show()
             Try
-                Assert.Equal("", Errori)
+                Assert.Equal("", r.Errori)
                 ' Newest first: changed since the backup, missing, intact.
                 Assert.Equal(3, f.UltraGrid1.Rows.Count)
                 Assert.Equal({2, 0, 1}, f.UltraGrid1.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().Select(Function(x) CInt(x.Cells("StatoFile").Value)).ToArray())
@@ -123,7 +110,7 @@ Public Class ArchiviTests
             Try
                 f.UltraGrid1.Rows(0).Activate()
                 f.TsbElimina.PerformClick()
-                Assert.Equal("", Errori)
+                Assert.Equal("", r.Errori)
                 Assert.Equal(1, r.Messaggi)
                 Assert.False(File.Exists(eliminato))
                 Assert.True(File.Exists(tenuto))
@@ -137,32 +124,17 @@ Public Class ArchiviTests
     End Sub
 
     ''' <summary>
-    ''' A new customer as Nominativi's Nuovo opens it (the yellow fields filled), with a PDF attached
-    ''' in the Allegati tab: type Acrobat Pdf, the file chosen in the dialog, Salva.
+    ''' A new customer as Nominativi's Nuovo opens it (the yellow fields filled), with a PDF written in the
+    ''' archive folder attached in the Allegati tab: type Acrobat Pdf, the file chosen in the dialog, Salva.
     ''' </summary>
-    Private Function NuovoConAllegato(ByVal Pdf As String) As Antiriciclaggio.Nominativo
-        Antiriciclaggio.frmNominativi = New Antiriciclaggio.Nominativi
-        Antiriciclaggio.frmNominativi.Show()
-        Antiriciclaggio.frmNominativi.TSBInserimento.PerformClick()
-        Dim f As Antiriciclaggio.Nominativo = Antiriciclaggio.frmNominativo
-        f.Cognome.Text = "ROSSI"
-        f.Nome.Text = "MARIO"
-        f.CodiceFiscale.Text = "RSSMRA80A01L219X"
-        f.Natoil.Value = #1/1/1980#
-        f.Provincia2.Value = 1
-        f.ComuneNascita.Value = 1272
-        f.TipologiaOperatore1.Value = 34
-        f.Indirizzo.Text = "VIA ROMA 1"
-        f.CAP.Text = "10100"
-        f.Provincia.Value = 1
-        f.Comune.Value = 1272
-        f.TipoIdentificazione.Value = "0"
-
+    Private Function NuovoConAllegato(ByVal r As Registro) As Antiriciclaggio.Nominativo
+        Dim f As Antiriciclaggio.Nominativo = r.Nominativo("ROSSI")
+        Scelto = Path.Combine(r.Archivi, "documento.pdf")
+        File.WriteAllText(Scelto, "%PDF-1.4 documento")
         f.tabModelloValutazioneRischio.SelectedTab = f.tabModelloValutazioneRischio.Tabs(2)
         Dim a As Antiriciclaggio.Allegati = f.Allegati1
         a.pckTipoFoto.Value = "PDF"
         a.txtDescriFoto.Text = "CARTA D'IDENTITA"
-        Scelto = Pdf
         Dialogo = a.OpenFileDialog1
         a.BtnAcrobat.PerformClick()
         Dialogo = Nothing
@@ -172,12 +144,10 @@ Public Class ArchiviTests
 
     <Fact> Public Sub Un_allegato_registrato_va_nella_cartella_Allegati()
         Using r As Registro = New Registro().Aperto()
-            Dim pdf As String = Path.Combine(r.Archivi, "documento.pdf")
-            File.WriteAllText(pdf, "%PDF-1.4 documento")
-            Dim f As Antiriciclaggio.Nominativo = NuovoConAllegato(pdf)
+            Dim f As Antiriciclaggio.Nominativo = NuovoConAllegato(r)
             f.TSBRegistra.PerformClick()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, r.Messaggi)
             Assert.True(f.Chiusa)
             Assert.Equal("%PDF-1.4 documento", File.ReadAllText(Path.Combine(Antiriciclaggio.DirMasterAllegati, "NOM_1_1.pdf")))
@@ -190,14 +160,12 @@ Public Class ArchiviTests
 
     <Fact> Public Sub Un_allegato_sparito_dal_disco_non_registra()
         Using r As Registro = New Registro().Aperto()
-            Dim pdf As String = Path.Combine(r.Archivi, "documento.pdf")
-            File.WriteAllText(pdf, "%PDF-1.4 documento")
-            Dim f As Antiriciclaggio.Nominativo = NuovoConAllegato(pdf)
+            Dim f As Antiriciclaggio.Nominativo = NuovoConAllegato(r)
             ' The copy the attachment keeps until Registra is gone.
             File.Delete(Path.GetTempPath() & CStr(f.Allegati1.UltraGrid1.Rows(0).Cells("Nome").Value))
             f.TSBRegistra.PerformClick()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(1, r.Messaggi)
             Assert.False(f.Chiusa)
             Assert.Equal(0L, CLng(r.Valore("SELECT COUNT(*) FROM NominativiProvvisori")))
@@ -216,16 +184,16 @@ Public Class ArchiviTests
             t("AvvisoScadenze") = 10
             t.Update()
             t.Close()
-            Aggiungi("NominativiProvvisori", "Codice", 7, "Progressivo", 1, "Tipo", "P", "Cognome", "ROSSI", "Nome", "MARIO")
+            r.Aggiungi("NominativiProvvisori", "Codice", 7, "Progressivo", 1, "Tipo", "P", "Cognome", "ROSSI", "Nome", "MARIO")
             ' Grid 2 lists only services registered up to 3 July 2017.
-            Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 1, "Progressivo", 1, "ProgressivoRegistrazione", 1,
+            r.Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 1, "Progressivo", 1, "ProgressivoRegistrazione", 1,
                      "DataRegistrazione", #6/1/2017#, "DataPrestazione", Today.AddDays(-25), "Cliente", 7)
 
             Dim f As New Antiriciclaggio.Avvisi
             f.InitLoad()
             f.Show()
             Try
-                Assert.Equal("", Errori)
+                Assert.Equal("", r.Errori)
                 Assert.Equal(1, f.UltraGrid2.Rows.Count)
                 Assert.Equal(5, CInt(f.UltraGrid2.Rows(0).Cells("Scadenza").Value))
                 Assert.Equal("ROSSI MARIO", f.UltraGrid2.Rows(0).Cells("Cliente").Value)

@@ -8,61 +8,20 @@ Imports Xunit
 Public Class NominativiTests
     Implements IDisposable
 
-    ' An Errore dialog (an exception) is closed and its exception kept; the tax-code window is
-    ' answered with its Riporta button.
-    Private Errori As String = ""
+    ' The tax-code window is answered with its Riporta button.
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
 
     Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If TypeOf f Is Antiriciclaggio.Errore Then Errori &= DirectCast(f, Antiriciclaggio.Errore).ex.ToString() & vbLf : f.Close()
             If TypeOf f Is Antiriciclaggio.VisualizzaCF Then DirectCast(f, Antiriciclaggio.VisualizzaCF).BtnRiporta.PerformClick()
         Next
     End Sub
 
-    ''' <summary>Nominativi's TSBInserimento, with the list open as Main opens it.</summary>
-    Private Shared Function Nuovo() As Antiriciclaggio.Nominativo
-        If Antiriciclaggio.frmNominativi Is Nothing OrElse Antiriciclaggio.frmNominativi.Chiusa Then
-            Antiriciclaggio.frmNominativi = New Antiriciclaggio.Nominativi
-            Antiriciclaggio.frmNominativi.Show()
-        End If
-        Antiriciclaggio.frmNominativi.TSBInserimento.PerformClick()
-        Return Antiriciclaggio.frmNominativo
-    End Function
-
-    ''' <summary>A person born and living in Torino, identified without a document, saved by Registra.</summary>
-    Private Shared Sub Registra(ByVal Cognome As String)
-        Dim f As Antiriciclaggio.Nominativo = Nuovo()
-        f.Cognome.Text = Cognome
-        f.Nome.Text = "MARIO"
-        f.CodiceFiscale.Text = "RSSMRA80A01L219X"
-        f.Natoil.Value = #1/1/1980#
-        f.Provincia2.Value = 1
-        f.ComuneNascita.Value = 1272
-        f.TipologiaOperatore1.Value = 34
-        f.Indirizzo.Text = "VIA ROMA 1"
-        f.CAP.Text = "10100"
-        f.Provincia.Value = 1
-        f.Comune.Value = 1272
-        f.TipoIdentificazione.Value = "0"
-        f.TSBRegistra.PerformClick()
-    End Sub
-
-    Private Shared Sub Aggiungi(ByVal NomeTabella As String, ByVal ParamArray Coppie() As Object)
-        Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable(NomeTabella, "")
-        t.AddNew()
-        For i As Integer = 0 To Coppie.Length - 1 Step 2
-            t(CStr(Coppie(i))) = Coppie(i + 1)
-        Next
-        t.Update()
-        t.Close()
-    End Sub
-
     <Fact> Public Sub Rendi_definitivo_sposta_il_completo_e_trattiene_quello_con_dati_mancanti()
         Using r As Registro = New Registro().Aperto()
-            Registra("ROSSI")
+            r.Nominativo("ROSSI").TSBRegistra.PerformClick()
             ' A provisional customer with no first name, tax code or address.
-            Aggiungi("NominativiProvvisori", "Codice", 2, "Progressivo", 1, "Tipo", "P", "Cognome", "VERDI", "StampatoPrivacy", False)
+            r.Aggiungi("NominativiProvvisori", "Codice", 2, "Progressivo", 1, "Tipo", "P", "Cognome", "VERDI", "StampatoPrivacy", False)
             Antiriciclaggio.frmNominativi.Close()
 
             Antiriciclaggio.frmNominativiR = New Antiriciclaggio.NominativiR
@@ -72,7 +31,7 @@ Public Class NominativiTests
             f.TSBSeleziona.PerformClick()
             f.TSBDefinitivo.PerformClick()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal("ROSSI", r.Valore("SELECT Cognome FROM Nominativi WHERE Codice = 1 AND Progressivo = 1 AND Attivo AND StatoRegistrazione = '0'"))
             Assert.Equal(1, CInt(r.Valore("SELECT COUNT(*) FROM NominativiValutazioneRischio WHERE Codice = 1 AND Progressivo = 1")))
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM NominativiProvvisori WHERE Codice = 1")))
@@ -87,9 +46,9 @@ Public Class NominativiTests
 
     <Fact> Public Sub Elimina_cancella_il_provvisorio_ma_non_quello_usato_in_una_prestazione()
         Using r As Registro = New Registro().Aperto()
-            Registra("ROSSI")
-            Registra("VERDI")
-            Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 1, "Progressivo", 1, "ProgressivoRegistrazione", 1, "Cliente", 2)
+            r.Nominativo("ROSSI").TSBRegistra.PerformClick()
+            r.Nominativo("VERDI").TSBRegistra.PerformClick()
+            r.Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 1, "Progressivo", 1, "ProgressivoRegistrazione", 1, "Cliente", 2)
             Dim lista As Antiriciclaggio.Nominativi = Antiriciclaggio.frmNominativi
             Try
                 Assert.Equal(1, CInt(lista.UltraGrid1.Rows(0).Cells("Codice").Value))
@@ -105,7 +64,7 @@ Public Class NominativiTests
                 lista.TSBElimina.PerformClick()
                 Assert.Equal(2, r.Messaggi)
                 Assert.Equal(1, CInt(r.Valore("SELECT COUNT(*) FROM NominativiProvvisori WHERE Codice = 2")))
-                Assert.Equal("", Errori)
+                Assert.Equal("", r.Errori)
             Finally
                 lista.Close()
             End Try
@@ -118,7 +77,7 @@ Public Class NominativiTests
     ''' </summary>
     <Fact> Public Sub Il_pulsante_del_codice_fiscale_lo_calcola()
         Using r As Registro = New Registro().Aperto()
-            Dim f As Antiriciclaggio.Nominativo = Nuovo()
+            Dim f As Antiriciclaggio.Nominativo = r.NuovoNominativo()
             Try
                 f.Cognome.Text = "BIANCHI"
                 f.Nome.Text = "LUCIA"
@@ -138,7 +97,7 @@ Public Class NominativiTests
                 f.SessoDocumentoM.Checked = True
                 Pulsante.PerformClick()
                 Assert.Equal("BNCGFR85C15D969S", f.CodiceFiscale.Text)
-                Assert.Equal("", Errori)
+                Assert.Equal("", r.Errori)
             Finally
                 f.Close()
                 Antiriciclaggio.frmNominativi.Close()

@@ -10,19 +10,13 @@ Imports Xunit
 Public Class PrestazioniTests
     Implements IDisposable
 
-    ' An exception opens the program's Errore dialog, which would wait for ever: it is closed here
-    ' and its exception kept. The split-payment window, when it shows, gets its rows from Frazioni;
-    ' if it is still open after them it is noted and closed, so that a test never waits for it.
-    Private Errori As String = ""
+    ' The split-payment window, when it shows, gets its rows from Frazioni; if it is still open
+    ' after them it is noted and closed, so that a test never waits for it.
     Private Frazioni As Action(Of Antiriciclaggio.Frazionamenti)
     Private RimastaAperta As Boolean
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
 
     Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
-        For Each f As Antiriciclaggio.Errore In Application.OpenForms.OfType(Of Antiriciclaggio.Errore)().ToArray()
-            Errori &= f.ex.ToString() & vbLf
-            f.Close()
-        Next
         Dim w As Antiriciclaggio.Frazionamenti = Application.OpenForms.OfType(Of Antiriciclaggio.Frazionamenti)().FirstOrDefault(Function(x) x.Visible)
         If w IsNot Nothing AndAlso Frazioni IsNot Nothing Then
             Dim a As Action(Of Antiriciclaggio.Frazionamenti) = Frazioni
@@ -31,28 +25,6 @@ Public Class PrestazioniTests
             RimastaAperta = w.Visible
             If w.Visible Then w.Close()
         End If
-    End Sub
-
-    ''' <summary>A customer with every yellow field, saved through Nominativi's Nuovo and Nominativo's Registra.</summary>
-    Private Shared Sub NuovoCliente()
-        Antiriciclaggio.frmNominativi = New Antiriciclaggio.Nominativi
-        Antiriciclaggio.frmNominativi.Show()
-        Antiriciclaggio.frmNominativi.TSBInserimento.PerformClick()
-        Dim f As Antiriciclaggio.Nominativo = Antiriciclaggio.frmNominativo
-        f.Cognome.Text = "ROSSI"
-        f.Nome.Text = "MARIO"
-        f.CodiceFiscale.Text = "RSSMRA80A01L219X"
-        f.Natoil.Value = #1/1/1980#
-        f.Provincia2.Value = 1
-        f.ComuneNascita.Value = 1272
-        f.TipologiaOperatore1.Value = 34
-        f.Indirizzo.Text = "VIA ROMA 1"
-        f.CAP.Text = "10100"
-        f.Provincia.Value = 1
-        f.Comune.Value = 1272
-        f.TipoIdentificazione.Value = "0"
-        f.TSBRegistra.PerformClick()
-        Antiriciclaggio.frmNominativi.Close()
     End Sub
 
     ''' <summary>A new service as Prestazioni's Nuovo opens it, with the fields PrestazioniR requires.</summary>
@@ -69,16 +41,6 @@ Public Class PrestazioniTests
         Return f
     End Function
 
-    Private Shared Sub Aggiungi(ByVal NomeTabella As String, ByVal ParamArray Coppie() As Object)
-        Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable(NomeTabella, "")
-        t.AddNew()
-        For i As Integer = 0 To Coppie.Length - 1 Step 2
-            t(CStr(Coppie(i))) = Coppie(i + 1)
-        Next
-        t.Update()
-        t.Close()
-    End Sub
-
     ''' <summary>Main's Prestazioni › Inserisci nel registro, every row ticked, Rendi definitivo.</summary>
     Private Shared Sub RendiDefinitive()
         Antiriciclaggio.frmPrestazioniR = New Antiriciclaggio.PrestazioniR
@@ -90,11 +52,13 @@ Public Class PrestazioniTests
 
     <Fact> Public Sub Rende_definitiva_la_prestazione_provvisoria_col_suo_cliente()
         Using r As Registro = New Registro().Aperto()
-            NuovoCliente()
+            ' A customer with every yellow field, saved through Nominativi's Nuovo and Nominativo's Registra.
+            r.Nominativo("ROSSI").TSBRegistra.PerformClick()
+            Antiriciclaggio.frmNominativi.Close()
             Nuova(1).TSBRegistra.PerformClick()
             RendiDefinitive()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, r.Messaggi)
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorie")))
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorieValutazioneRischio")))
@@ -112,11 +76,11 @@ Public Class PrestazioniTests
             Dim f As Antiriciclaggio.Prestazione = Nuova(0)
             f.ValoreImmobile.Value = 0D
             f.TSBRegistra.PerformClick()
-            Aggiungi("NominativiProvvisori", "Codice", 8, "Progressivo", 1, "Tipo", "P", "Cognome", "VERDI", "Nome", "LUCA")
+            r.Aggiungi("NominativiProvvisori", "Codice", 8, "Progressivo", 1, "Tipo", "P", "Cognome", "VERDI", "Nome", "LUCA")
             Nuova(8).TSBRegistra.PerformClick()
             RendiDefinitive()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM Prestazioni")))
             Assert.Equal(2, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorie")))
         End Using
@@ -125,7 +89,7 @@ Public Class PrestazioniTests
     <Fact> Public Sub Elimina_la_provvisoria_ma_non_quella_in_una_segnalazione()
         Using r As Registro = New Registro().Aperto()
             Nuova(0).TSBRegistra.PerformClick()
-            Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 2, "Progressivo", 1, "ProgressivoRegistrazione", 1,
+            r.Aggiungi("PrestazioniProvvisorie", "NumRegistrazione", 2, "Progressivo", 1, "ProgressivoRegistrazione", 1,
                      "DataRegistrazione", #5/3/2024#, "IDSegnalazione", 4)
 
             ' Main's Prestazioni › Gestione; a row is chosen and Elimina pressed.
@@ -143,7 +107,7 @@ Public Class PrestazioniTests
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorie WHERE NumRegistrazione = 1")))
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorieValutazioneRischio")))
             Assert.Equal(1, lista.UltraGrid1.Rows.Count)
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             lista.Close()
         End Using
     End Sub
@@ -164,7 +128,7 @@ Public Class PrestazioniTests
             Assert.Equal(10000D, CDec(f.ImportoVersato.Value))
             f.TSBRegistra.PerformClick()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, r.Messaggi)
             Assert.Equal(#4/20/2024#, CDate(r.Valore("SELECT DataRegistrazione FROM PrestazioniProvvisorie WHERE NumRegistrazione = 1")))
             Assert.Equal(2, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorieFrazionate WHERE NumRegistrazione = 1 AND Progressivo = 1")))
@@ -192,7 +156,7 @@ Public Class PrestazioniTests
                        End Sub
             f.TSBFrazionamenti.PerformClick()
 
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(New Boolean() {True, True, False}, Aperta.ToArray())
             Assert.Equal(2, r.Messaggi)
             f.Close()

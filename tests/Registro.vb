@@ -7,7 +7,8 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' A register for the tests: a copy of the Master archive that the build writes beside Antiriciclaggio.exe,
 ''' in a temporary archive folder. Aperto opens it as the program's DBMain, as Login does after OK.
-''' While it lives, a timer answers every message box Yes and counts them in Messaggi.
+''' While it lives, a timer answers every message box Yes and counts them in Messaggi, and closes the
+''' program's Errore dialog (an exception, which would wait for ever), keeping its exception in Errori.
 ''' </summary>
 Friend Class Registro
     Implements IDisposable
@@ -15,6 +16,7 @@ Friend Class Registro
     Public ReadOnly Archivi As String = Path.Combine(Path.GetTempPath(), "Archivi" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Master As String = Path.Combine(Archivi, "Master")
     Public Messaggi As Integer
+    Public Errori As String = ""
     Private WithEvents Risponditore As New Timer With {.Interval = 200}
 
     Public Sub New()
@@ -26,6 +28,7 @@ Friend Class Registro
     Private Sub Risponditore_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Risponditore.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If f.GetType().Name = "MessageBoxForm" Then Messaggi += 1 : f.DialogResult = DialogResult.Yes
+            If TypeOf f Is Antiriciclaggio.Errore Then Errori &= DirectCast(f, Antiriciclaggio.Errore).ex.ToString() & vbLf : f.Close()
         Next
     End Sub
 
@@ -45,6 +48,45 @@ Friend Class Registro
         Dim rs As CometaClass.Recordset = Antiriciclaggio.DBMain.OpenRecordset(sql, "")
         Valore = If(rs.Eof, Nothing, rs.Campi(0))
         rs.Close()
+    End Function
+
+    ''' <summary>A row added through the program's Tabella: field names and values in pairs.</summary>
+    Public Sub Aggiungi(ByVal NomeTabella As String, ByVal ParamArray Coppie() As Object)
+        Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable(NomeTabella, "")
+        t.AddNew()
+        For i As Integer = 0 To Coppie.Length - 1 Step 2
+            t(CStr(Coppie(i))) = Coppie(i + 1)
+        Next
+        t.Update()
+        t.Close()
+    End Sub
+
+    ''' <summary>Nominativi's TSBInserimento, with the list open as Main opens it (the open list kept).</summary>
+    Public Function NuovoNominativo() As Antiriciclaggio.Nominativo
+        If Antiriciclaggio.frmNominativi Is Nothing OrElse Antiriciclaggio.frmNominativi.Chiusa Then
+            Antiriciclaggio.frmNominativi = New Antiriciclaggio.Nominativi
+            Antiriciclaggio.frmNominativi.Show()
+        End If
+        Antiriciclaggio.frmNominativi.TSBInserimento.PerformClick()
+        Return Antiriciclaggio.frmNominativo
+    End Function
+
+    ''' <summary>A new customer with the yellow fields of a person born and living in Torino, identified without a document.</summary>
+    Public Function Nominativo(ByVal Cognome As String) As Antiriciclaggio.Nominativo
+        Dim f As Antiriciclaggio.Nominativo = NuovoNominativo()
+        f.Cognome.Text = Cognome
+        f.Nome.Text = "MARIO"
+        f.CodiceFiscale.Text = "RSSMRA80A01L219X"
+        f.Natoil.Value = #1/1/1980#
+        f.Provincia2.Value = 1
+        f.ComuneNascita.Value = 1272
+        f.TipologiaOperatore1.Value = 34
+        f.Indirizzo.Text = "VIA ROMA 1"
+        f.CAP.Text = "10100"
+        f.Provincia.Value = 1
+        f.Comune.Value = 1272
+        f.TipoIdentificazione.Value = "0"
+        Return f
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -7,22 +7,12 @@ Imports Xunit
 ''' </summary>
 Public Class SegnalazioneRegistraTests
 
-    Private Shared Sub Aggiungi(ByVal NomeTabella As String, ByVal ParamArray Coppie() As Object)
-        Dim t As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable(NomeTabella, "")
-        t.AddNew()
-        For i As Integer = 0 To Coppie.Length - 1 Step 2
-            t(CStr(Coppie(i))) = Coppie(i + 1)
-        Next
-        t.Update()
-        t.Close()
-    End Sub
-
     <Fact> Public Sub Registra_scrive_la_segnalazione_aperta_con_Variazione()
         Using r As New Registro
             r.Aperto()
-            Aggiungi("NominativiProvvisori", "Codice", 7, "Progressivo", 1, "Tipo", "P", "Cognome", "Verdi")
-            Aggiungi("Segnalazioni_QuadroABC", "IDSegnalazione", 1, "ProgRettifica", 1, "Attivo", True, "QB-COGNOME", "Rossi", "QB-TELEFONO", "06123456")
-            Aggiungi("Segnalazioni_QuadroD", "IDSegnalazione", 1, "ProgRettifica", 1, "IDNominativo", 7)
+            r.Aggiungi("NominativiProvvisori", "Codice", 7, "Progressivo", 1, "Tipo", "P", "Cognome", "Verdi")
+            r.Aggiungi("Segnalazioni_QuadroABC", "IDSegnalazione", 1, "ProgRettifica", 1, "Attivo", True, "QB-COGNOME", "Rossi", "QB-TELEFONO", "06123456")
+            r.Aggiungi("Segnalazioni_QuadroD", "IDSegnalazione", 1, "ProgRettifica", 1, "IDNominativo", 7)
 
             Dim f As New Antiriciclaggio.Segnalazione
             f.EditMode = Antiriciclaggio.Segnalazione.DataEditMode.Edit
@@ -44,8 +34,8 @@ Public Class SegnalazioneRegistraTests
     <Fact> Public Sub Crea_Rettifica_copia_la_segnalazione_e_la_apre()
         Using r As New Registro
             r.Aperto()
-            Aggiungi("Segnalazioni_QuadroABC", "IDSegnalazione", 2, "ProgRettifica", 1, "Attivo", True, "QB-COGNOME", "Neri")
-            Aggiungi("Segnalazioni_QuadroF", "IDSegnalazione", 2, "ProgRettifica", 1, "IDNominativo", 7, "QF-TIPOLEGAME", "08")
+            r.Aggiungi("Segnalazioni_QuadroABC", "IDSegnalazione", 2, "ProgRettifica", 1, "Attivo", True, "QB-COGNOME", "Neri")
+            r.Aggiungi("Segnalazioni_QuadroF", "IDSegnalazione", 2, "ProgRettifica", 1, "IDNominativo", 7, "QF-TIPOLEGAME", "08")
 
             Dim lista As New Antiriciclaggio.Segnalazioni
             lista.Show()

@@ -5,17 +5,15 @@ Imports Xunit
 
 ''' <summary>
 ''' A print through the program's own preview, on the machine's default printer: the service list of
-''' Prestazioni (Stampa › Lista) draws its page. A timer notes the preview and any error dialog, and
-''' closes them.
+''' Prestazioni (Stampa › Lista) draws its page. A timer notes the preview and closes it.
 ''' </summary>
 Public Class StampaTests
-    Private Anteprime, Errori, Pagine As Integer
+    Private Anteprime, Pagine As Integer
     Private WithEvents Guardiano As New Timer With {.Interval = 500}
 
     Private Sub Guardiano_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Guardiano.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If TypeOf f Is Infragistics.Win.Printing.UltraPrintPreviewDialog Then Anteprime += 1 : f.Close()
-            If TypeOf f Is Antiriciclaggio.Errore Then Errori += 1 : f.Close()
         Next
     End Sub
 
@@ -38,7 +36,7 @@ Public Class StampaTests
             lista.Close()
             Assert.Equal(1, Anteprime)
             Assert.Equal(1, Pagine)
-            Assert.Equal(0, Errori)
+            Assert.Equal("", r.Errori)
         End Using
     End Sub
 End Class

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
@@ -8,19 +7,6 @@ Imports Xunit
 ''' Login's own reading of Utenti.Password gives it back.
 ''' </summary>
 Public Class UtentiTests
-    Implements IDisposable
-
-    ' An exception opens the program's Errore dialog, which would wait for ever: it is closed here
-    ' and its exception kept.
-    Private Errori As String = ""
-    Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
-
-    Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
-        For Each f As Antiriciclaggio.Errore In Application.OpenForms.OfType(Of Antiriciclaggio.Errore)().ToArray()
-            Errori &= f.ex.ToString() & vbLf
-            f.Close()
-        Next
-    End Sub
 
     ''' <summary>The password Login's BTNOK_Click reads from the user's Utenti.Password.</summary>
     Private Shared Function PasswordPerLogin(ByVal r As Registro, ByVal ID As Integer) As String
@@ -77,7 +63,7 @@ Public Class UtentiTests
             Assert.Equal(1, CInt(r.Valore("SELECT COUNT(*) FROM Collaboratori")))
             Assert.Equal("3470000000", r.Valore("SELECT Cellulare FROM Collaboratori WHERE Codice = 1"))
             Assert.Equal("3470000000", lista.UltraGrid1.Rows(0).Cells("Cellulare").Value)
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, r.Messaggi)
             lista.Close()
         End Using
@@ -86,8 +72,7 @@ Public Class UtentiTests
     <Fact> Public Sub Registra_un_utente_nuovo_e_poi_variato_con_la_password_che_Login_legge()
         Using r As Registro = New Registro().Aperto()
             ' Collaborator 1 (Codice is the table's counter).
-            Dim c As CometaClass.Tabella = Antiriciclaggio.DBMain.OpenTable("Collaboratori", "")
-            c.AddNew() : c("Cognome") = "VERDI" : c("Nome") = "ANNA" : c.Update() : c.Close()
+            r.Aggiungi("Collaboratori", "Cognome", "VERDI", "Nome", "ANNA")
 
             ' Tabelle › Utenti as Main's OpenUtenti opens it, then Nuovo.
             Antiriciclaggio.frmUtenti = New Antiriciclaggio.Utenti
@@ -122,7 +107,7 @@ Public Class UtentiTests
             Assert.Equal(2, CInt(r.Valore("SELECT COUNT(*) FROM Utenti")))
             Assert.Equal("Socio", r.Valore("SELECT Annotazioni FROM Utenti WHERE ID = 2"))
             Assert.Equal("sole2024x", PasswordPerLogin(r, 2))
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, r.Messaggi)
             lista.Close()
         End Using
@@ -147,7 +132,7 @@ Public Class UtentiTests
             Assert.False(f.Chiusa)
             Assert.Equal(1, CInt(r.Valore("SELECT COUNT(*) FROM Utenti")))
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM Password_lista WHERE Id_Person = 2")))
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             f.Close()
             Antiriciclaggio.frmUtenti.Close()
         End Using
@@ -160,7 +145,7 @@ Public Class UtentiTests
             ' With no history kept, the list holds the new password alone, in Privacy's encoding.
             Assert.Equal(1, CInt(r.Valore("SELECT COUNT(*) FROM Password_lista WHERE Id_Person = 1")))
             Assert.Equal(New Antiriciclaggio.Crypt().Encrypt("Luna2024x", "CriteriPrivacy"), r.Valore("SELECT Password FROM Password_lista WHERE Id_Person = 1 AND Progressivo = 1"))
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
             Assert.Equal(0, r.Messaggi)
         End Using
     End Sub
@@ -172,7 +157,7 @@ Public Class UtentiTests
             Assert.False(CambiaPassword("admin", "Luna2024x", "Luna2024y"))
             Assert.Equal(3, r.Messaggi)
             Assert.Equal("admin", PasswordPerLogin(r, 1))
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
         End Using
     End Sub
 
@@ -185,7 +170,7 @@ Public Class UtentiTests
             Assert.Equal(4, r.Messaggi)
             Assert.Equal("admin", PasswordPerLogin(r, 1))
             Assert.Equal(New Antiriciclaggio.Crypt().Encrypt("admin", "CriteriPrivacy"), r.Valore("SELECT Password FROM Password_lista WHERE Id_Person = 1 AND Progressivo = 1"))
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
         End Using
     End Sub
 
@@ -205,12 +190,8 @@ Public Class UtentiTests
             Assert.False(CambiaPassword("Sole2024x", "Luna2024x", "Luna2024x"))
             Assert.Equal(1, r.Messaggi)
             Assert.Equal("sole2024x", PasswordPerLogin(r, 1))
-            Assert.Equal("", Errori)
+            Assert.Equal("", r.Errori)
         End Using
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Sorveglia.Dispose()
     End Sub
 
 End Class
