@@ -15,10 +15,13 @@ Public Class ArchiviTests
     ' A file dialog of the attachments is answered with the file in Scelto.
     Private Scelto As String
     Private Dialogo As OpenFileDialog
+    Private Ripristini As Integer
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
 
     Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            ' The restore dialog is left with Chiudi.
+            If TypeOf f Is Antiriciclaggio.RipristinoEsegui AndAlso f.Visible Then Ripristini += 1 : DirectCast(f, Antiriciclaggio.RipristinoEsegui).TSBChiudi.PerformClick()
             ' Mono's file dialog: the name typed in its box, then Apri.
             If f.GetType().Name = "DialogForm" AndAlso Dialogo IsNot Nothing Then
                 Dim privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
@@ -96,6 +99,31 @@ Public Class ArchiviTests
                 Assert.Equal(0, r.Messaggi)
             Finally
                 f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact> Public Sub Chiudere_il_ripristino_ridà_Main_e_il_registro()
+        Using r As Registro = New Registro().Aperto()
+            Registro01(r)
+            Salvataggio(r, 1, "Registro01-01.05.2024 10.00.00.zip", True)
+            Dim percorso As String = Antiriciclaggio.DBMain.Percorso
+            Dim m As New Antiriciclaggio.Main
+            m.Show()
+            Antiriciclaggio.frmMain = m
+            Try
+                ' Salvataggi › Ripristino, then Ripristina on the backup: the restore dialog opens over Main.
+                GetType(Antiriciclaggio.Main).GetMethod("OpenRipristino", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m, Nothing)
+                Antiriciclaggio.frmRipristino.UltraGrid1.Rows(0).Activate()
+                Antiriciclaggio.frmRipristino.TSBRipristina.PerformClick()
+                Assert.True(Ripristini > 0)
+                Assert.Equal("", r.Errori)
+                Assert.True(m.Enabled)
+                Assert.Equal(percorso, Antiriciclaggio.DBMain.Percorso)
+            Finally
+                ' Main's Dispose ends the process unless the user is logging out.
+                GetType(Antiriciclaggio.Main).GetField("Logout", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(m, True)
+                m.Close()
             End Try
         End Using
     End Sub

@@ -480,6 +480,7 @@ Public Class Main
             Dim f As New Antiriciclaggio.RipristinoEsegui
             f.lblFileZip.Text = FileRipristino
             f.ShowDialog()
+            f.Dispose()
         Catch exc As Exception
             Dim ff As New Antiriciclaggio.Errore
             ff.ex = exc

@@ -30,7 +30,7 @@ Partial Public Class RipristinoEsegui
 
     Private Sub TSBChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBChiudi.Click
         Try
-            Me.Dispose()
+            Me.Close()
         Catch ex As Exception
             Dim edlg As New Errore
             edlg.ex = ex
