@@ -135,33 +135,10 @@ Partial Public Class Prestazioni
 
             ' The keys below identify the record and are read by the handlers; they stay in the
             ' row but are never shown.
-            'Colonna NumRegistrazione
-            Colonna = Grid.DisplayLayout.Bands(0).Columns.Add
-            Colonna.Header.Caption = ""
-            Colonna.Key = "NumRegistrazione"
-            Colonna.Width = 0
-            Colonna.Hidden = True
-
-            'Colonna Progressivo
-            Colonna = Grid.DisplayLayout.Bands(0).Columns.Add
-            Colonna.Header.Caption = ""
-            Colonna.Key = "Progressivo"
-            Colonna.Width = 0
-            Colonna.Hidden = True
-
-            'Colonna StatoDellaPrestazione
-            Colonna = Grid.DisplayLayout.Bands(0).Columns.Add
-            Colonna.Header.Caption = ""
-            Colonna.Key = "StatoDellaPrestazione"
-            Colonna.Width = 0
-            Colonna.Hidden = True
-
-            'Colonna DataRegistrazioneFiltro
-            Colonna = Grid.DisplayLayout.Bands(0).Columns.Add
-            Colonna.Header.Caption = ""
-            Colonna.Key = "DataRegistrazioneFiltro"
-            Colonna.Width = 0
-            Colonna.Hidden = True
+            ColonnaNascosta(Grid, "NumRegistrazione")
+            ColonnaNascosta(Grid, "Progressivo")
+            ColonnaNascosta(Grid, "StatoDellaPrestazione")
+            ColonnaNascosta(Grid, "DataRegistrazioneFiltro")
 
         Catch ex As Exception
             Dim e As New Errore
@@ -281,26 +258,9 @@ Partial Public Class Prestazioni
 
             ' NumRegistrazione, Progressivo and the state code open the history row in the
             ' service form; they stay in the band but hidden.
-            'Colonna NumRegistrazione
-            Colonne("NumRegistrazione").Group = Banda.Groups("Dettaglio")
-            Colonne("NumRegistrazione").Header.Caption = ""
-            Colonne("NumRegistrazione").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("NumRegistrazione").Width = 0
-            Colonne("NumRegistrazione").Hidden = True
-
-            'Colonna Progressivo
-            Colonne("Progressivo").Group = Banda.Groups("Dettaglio")
-            Colonne("Progressivo").Header.Caption = ""
-            Colonne("Progressivo").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("Progressivo").Width = 0
-            Colonne("Progressivo").Hidden = True
-
-            'Colonna StatoDellaPrestazione
-            Colonne("StatoDellaPrestazione").Group = Banda.Groups("Dettaglio")
-            Colonne("StatoDellaPrestazione").Header.Caption = ""
-            Colonne("StatoDellaPrestazione").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("StatoDellaPrestazione").Width = 0
-            Colonne("StatoDellaPrestazione").Hidden = True
+            ColonnaChiave(Banda, "NumRegistrazione")
+            ColonnaChiave(Banda, "Progressivo")
+            ColonnaChiave(Banda, "StatoDellaPrestazione")
 
         Catch ex As Exception
             Dim e As New Errore
@@ -385,39 +345,35 @@ Partial Public Class Prestazioni
             Colonne("Privacy").GroupByEvaluator = New CometaGroupByEvaluatorBitmap()
 
             ' The keys of the person and of its service stay in the band but hidden.
-            'Colonna Codice
-            Colonne("Codice").Group = Banda.Groups("Dettaglio")
-            Colonne("Codice").Header.Caption = ""
-            Colonne("Codice").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("Codice").Width = 0
-            Colonne("Codice").Hidden = True
-
-            'Colonna Progressivo
-            Colonne("Progressivo").Group = Banda.Groups("Dettaglio")
-            Colonne("Progressivo").Header.Caption = ""
-            Colonne("Progressivo").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("Progressivo").Width = 0
-            Colonne("Progressivo").Hidden = True
-
-            'Colonna StatoDelNominativo
-            Colonne("StatoDelNominativo").Group = Banda.Groups("Dettaglio")
-            Colonne("StatoDelNominativo").Header.Caption = ""
-            Colonne("StatoDelNominativo").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("StatoDelNominativo").Width = 0
-            Colonne("StatoDelNominativo").Hidden = True
-
-            'Colonna NumRegistrazione
-            Colonne("NumRegistrazione").Group = Banda.Groups("Dettaglio")
-            Colonne("NumRegistrazione").Header.Caption = ""
-            Colonne("NumRegistrazione").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("NumRegistrazione").Width = 0
-            Colonne("NumRegistrazione").Hidden = True
+            ColonnaChiave(Banda, "Codice")
+            ColonnaChiave(Banda, "Progressivo")
+            ColonnaChiave(Banda, "StatoDelNominativo")
+            ColonnaChiave(Banda, "NumRegistrazione")
 
         Catch ex As Exception
             Dim e As New Errore
             e.ex = ex
             e.ShowDialog()
         End Try
+    End Sub
+
+    ''' <summary>A key column added to band 0: kept in the row for the handlers, never shown.</summary>
+    Private Shared Sub ColonnaNascosta(ByVal Grid As UltraGrid, ByVal Key As String)
+        Dim Colonna As UltraGridColumn = Grid.DisplayLayout.Bands(0).Columns.Add
+        Colonna.Header.Caption = ""
+        Colonna.Key = Key
+        Colonna.Width = 0
+        Colonna.Hidden = True
+    End Sub
+
+    ''' <summary>A key column of the band, in its Dettaglio group: kept for the double-click handler, never shown.</summary>
+    Private Shared Sub ColonnaChiave(ByVal Banda As UltraGridBand, ByVal Key As String)
+        Dim Colonna As UltraGridColumn = Banda.Columns(Key)
+        Colonna.Group = Banda.Groups("Dettaglio")
+        Colonna.Header.Caption = ""
+        Colonna.AllowRowFiltering = DefaultableBoolean.True
+        Colonna.Width = 0
+        Colonna.Hidden = True
     End Sub
 
 #End Region
