@@ -274,6 +274,16 @@ Module Module1
     End Function
 
     ''' <summary>
+    ''' Opzioni are pairs of option button and code: the code of the checked one, or Null.
+    ''' </summary>
+    Public Function Scelta(ByVal ParamArray Opzioni() As Object) As Object
+        For i As Integer = 0 To Opzioni.Length - 1 Step 2
+            If Opzioni(i).Checked Then Return Opzioni(i + 1)
+        Next
+        Return DBNull.Value
+    End Function
+
+    ''' <summary>
     ''' Doubles every single quote so the text can sit inside an SQL string literal. Example:
     ''' "l'anno" becomes "l''anno". Text without quotes is returned as it is.
     ''' </summary>

@@ -269,16 +269,6 @@ Partial Public Class Nominativo
     End Function
 
     ''' <summary>
-    ''' Opzioni are pairs of option button and code: the code of the checked one, or Null.
-    ''' </summary>
-    Private Function Scelta(ByVal ParamArray Opzioni() As Object) As Object
-        For i As Integer = 0 To Opzioni.Length - 1 Step 2
-            If Opzioni(i).Checked Then Return Opzioni(i + 1)
-        Next
-        Return DBNull.Value
-    End Function
-
-    ''' <summary>
     ''' Deletes this customer's provisional rows (Codice, Progressivo 1) from a detail table. Each
     ''' Delete leaves the Tabella on the deleted row, so every row is sought afresh.
     ''' </summary>

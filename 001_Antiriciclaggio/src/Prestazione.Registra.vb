@@ -144,47 +144,17 @@ Partial Public Class Prestazione
                 Tab.AddNew()
                 Tab("NumRegistrazione") = NuovoNumero
                 Tab("Progressivo") = NuovoProgressivo
-                If rdbNormale.Checked Then
-                    Tab("Tipologia") = "NO"
-                ElseIf rdbFuoriNorma.Checked Then
-                    Tab("Tipologia") = "FN"
-                End If
+                Tab("Tipologia") = Scelta(rdbNormale, "NO", rdbFuoriNorma, "FN")
                 Tab("ValutazioneTipologia") = ValutazioneTipologia.Value
-                If rdbPrestPersFisiche.Checked Then
-                    Tab("Svolgimento") = "PP"
-                ElseIf rdbPrestSocieta.Checked Then
-                    Tab("Svolgimento") = "PS"
-                End If
+                Tab("Svolgimento") = Scelta(rdbPrestPersFisiche, "PP", rdbPrestSocieta, "PS")
                 Tab("ValutazioneSvolgimento") = ValutazioneSvolgimento.Value
-                If rdbBasso.Checked Then
-                    Tab("Ammontare") = "BA"
-                ElseIf rdbMedio.Checked Then
-                    Tab("Ammontare") = "ME"
-                ElseIf rdbAlto.Checked Then
-                    Tab("Ammontare") = "AL"
-                End If
+                Tab("Ammontare") = Scelta(rdbBasso, "BA", rdbMedio, "ME", rdbAlto, "AL")
                 Tab("ValutazioneAmmontare") = ValutazioneAmmontare.Value
-                If rdbOccasionale.Checked Then
-                    Tab("FrequenzaDurata") = "OC"
-                ElseIf rdbFrequente.Checked Then
-                    Tab("FrequenzaDurata") = "FR"
-                ElseIf rdbContinuativo.Checked Then
-                    Tab("FrequenzaDurata") = "CO"
-                End If
+                Tab("FrequenzaDurata") = Scelta(rdbOccasionale, "OC", rdbFrequente, "FR", rdbContinuativo, "CO")
                 Tab("ValutazioneFrequenzaDurata") = ValutazioneFreqDurata.Value
-                If rdbProfiloCliente.Checked Then
-                    Tab("Ragionevolezza") = "CC"
-                ElseIf rdbNonCoerente.Checked Then
-                    Tab("Ragionevolezza") = "NC"
-                End If
+                Tab("Ragionevolezza") = Scelta(rdbProfiloCliente, "CC", rdbNonCoerente, "NC")
                 Tab("ValutazioneRagionevolezza") = ValutazioneRagionevolezza.Value
-                If rdbUE.Checked Then
-                    Tab("AreaGeografica") = "UE"
-                ElseIf rdbExtraUE.Checked Then
-                    Tab("AreaGeografica") = "PE"
-                ElseIf rdbPaeseRischio.Checked Then
-                    Tab("AreaGeografica") = "PR"
-                End If
+                Tab("AreaGeografica") = Scelta(rdbUE, "UE", rdbExtraUE, "PE", rdbPaeseRischio, "PR")
                 Tab("ValutazioneAreaGeografica") = ValutazioneArea.Value
                 Tab.Update()
                 Tab.Close()

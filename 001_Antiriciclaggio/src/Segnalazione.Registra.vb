@@ -40,15 +40,7 @@ Partial Public Class Segnalazione
             rsS("QB-IDENTIFICATIVO") = SetNull(Me.QBIDENTIFICATIVO.Text)
             rsS("QB-NOME") = SetNull(Me.QBNOME.Text)
             rsS("QB-COGNOME") = SetNull(Me.QBCOGNOME.Text)
-            If Me.QBTIPOSO.Checked Then
-                rsS("QB-TIPO") = "SO"
-            ElseIf Me.QBTIPOPF.Checked Then
-                rsS("QB-TIPO") = "PF"
-            ElseIf Me.QBTIPODI.Checked Then
-                rsS("QB-TIPO") = "DI"
-            Else
-                rsS("QB-TIPO") = DBNull.Value
-            End If
+            rsS("QB-TIPO") = Scelta(Me.QBTIPOSO, "SO", Me.QBTIPOPF, "PF", Me.QBTIPODI, "DI")
             rsS("QB-DATANASCITA") = ValoreONull(Me.QBDATANASCITA.Value)
 
             rsS("QB-STATONASCITA") = ValoreONull(Me.QBSTATONASCITA.Value)
