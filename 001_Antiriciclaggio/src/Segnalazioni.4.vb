@@ -269,6 +269,17 @@ Partial Public Class Segnalazioni
       If UltraGrid1.ActiveRow.Index = -1 Then Exit Sub
       If UltraGrid1.ActiveRow.Band.Index > 0 Then Exit Sub
 
+      ApriInVariazione(CLng(UltraGrid1.ActiveRow.Cells("IDSegnalazione").Value), CLng(UltraGrid1.ActiveRow.Cells("ProgRettifica").Value))
+    Catch ex As Exception
+      Dim f As New Errore
+      f.ex = ex
+      f.ShowDialog()
+    End Try
+  End Sub
+
+  ''' <summary>Opens one version of a report for editing, in a new report form.</summary>
+  Private Sub ApriInVariazione(ByVal ID As Long, ByVal ProgRettifica As Long)
+    Try
       If frmSegnalazione Is Nothing Then
         frmSegnalazione = New Segnalazione
       Else
@@ -282,7 +293,7 @@ Partial Public Class Segnalazioni
 
       frmSegnalazione.MdiParent = Me.MdiParent
       frmSegnalazione.EditMode = Segnalazione.DataEditMode.Edit
-      If Not frmSegnalazione.Edit(CLng(UltraGrid1.ActiveRow.Cells("IDSegnalazione").Value), CLng(UltraGrid1.ActiveRow.Cells("ProgRettifica").Value)) Then
+      If Not frmSegnalazione.Edit(ID, ProgRettifica) Then
         MsgBox("La segnalazione non è stata trovato nell'archivio.", MsgBoxStyle.Critical, Me.Text)
         frmSegnalazione.Close()
         Exit Sub

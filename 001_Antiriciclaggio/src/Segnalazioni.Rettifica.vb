@@ -73,27 +73,7 @@ Partial Public Class Segnalazioni
 
       RiempiGrid()
 
-      If frmSegnalazione Is Nothing Then
-        frmSegnalazione = New Segnalazione
-      Else
-        If frmSegnalazione.Chiusa Then
-          frmSegnalazione = New Segnalazione
-        Else
-          frmSegnalazione.Close()
-          frmSegnalazione = New Segnalazione
-        End If
-      End If
-
-      frmSegnalazione.MdiParent = Me.MdiParent
-      frmSegnalazione.EditMode = Segnalazione.DataEditMode.Edit
-      If Not frmSegnalazione.Edit(ID, Nuovo) Then
-        MsgBox("La segnalazione non è stata trovata nell'archivio.", MsgBoxStyle.Critical, Me.Text)
-        frmSegnalazione.Close()
-        Exit Sub
-      End If
-
-      frmSegnalazione.Show()
-      frmSegnalazione.Focus()
+      ApriInVariazione(ID, Nuovo)
     Catch ex As Exception
       If Not DBMain.Trans Is Nothing Then DBMain.RollBackTrans()
       Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog()
