@@ -366,10 +366,10 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' <summary>Number of lines a row of the band takes; rows are always drawn on one line here.</summary>
         Public Property LevelCount As Integer = 1
 
-        ''' <summary>The band's own setting, or the layout's, for a DefaultableBoolean override.</summary>
-        Friend Function Resolve(getter As Func(Of UltraGridOverride, DefaultableBoolean)) As DefaultableBoolean
-            Dim v As DefaultableBoolean = getter(mOverride)
-            If v = DefaultableBoolean.Default Then v = getter(mLayout.Override)
+        ''' <summary>The band's own setting, or the layout's where the band's is Default (0 in every override enum).</summary>
+        Friend Function Resolve(Of T As Structure)(getter As Func(Of UltraGridOverride, T)) As T
+            Dim v As T = getter(mOverride)
+            If v.Equals(CType(Nothing, T)) Then v = getter(mLayout.Override)
             Return v
         End Function
 
@@ -381,25 +381,19 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Friend ReadOnly Property AllowAddNew As AllowAddNew
             Get
-                Dim v As AllowAddNew = mOverride.AllowAddNew
-                If v = AllowAddNew.Default Then v = mLayout.Override.AllowAddNew
-                Return v
+                Return Resolve(Function(o) o.AllowAddNew)
             End Get
         End Property
 
         Friend ReadOnly Property FilterUIType As FilterUIType
             Get
-                Dim v As FilterUIType = mOverride.FilterUIType
-                If v = FilterUIType.Default Then v = mLayout.Override.FilterUIType
-                Return v
+                Return Resolve(Function(o) o.FilterUIType)
             End Get
         End Property
 
         Friend ReadOnly Property HeaderClickAction As HeaderClickAction
             Get
-                Dim v As HeaderClickAction = mOverride.HeaderClickAction
-                If v = HeaderClickAction.Default Then v = mLayout.Override.HeaderClickAction
-                Return v
+                Return Resolve(Function(o) o.HeaderClickAction)
             End Get
         End Property
 
