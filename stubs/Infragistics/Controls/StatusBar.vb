@@ -96,12 +96,12 @@ Namespace Infragistics.Win.UltraWinStatusBar
     End Class
 
     Public Class UltraStatusPanelsCollection
-        Implements IEnumerable(Of UltraStatusPanel)
+        Inherits Infragistics.Shared.KeyedItems(Of UltraStatusPanel)
 
         Private ReadOnly mOwner As UltraStatusBar
-        Private ReadOnly mList As New List(Of UltraStatusPanel)
 
         Friend Sub New(owner As UltraStatusBar)
+            MyBase.New("Panel")
             mOwner = owner
         End Sub
 
@@ -110,33 +110,8 @@ Namespace Infragistics.Win.UltraWinStatusBar
             mOwner.Items.AddRange(panels)
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mList.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As UltraStatusPanel
-            Get
-                Return mList(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(key As String) As UltraStatusPanel
-            Get
-                For Each p As UltraStatusPanel In mList
-                    If String.Equals(p.Key, key, StringComparison.OrdinalIgnoreCase) Then Return p
-                Next
-                Throw New KeyNotFoundException("Panel not found: " & key)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator(Of UltraStatusPanel) Implements IEnumerable(Of UltraStatusPanel).GetEnumerator
-            Return mList.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator()
+        Protected Overrides Function KeyOf(panel As UltraStatusPanel) As String
+            Return panel.Key
         End Function
     End Class
 

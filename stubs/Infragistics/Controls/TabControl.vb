@@ -142,12 +142,12 @@ Namespace Infragistics.Win.UltraWinTabControl
     End Class
 
     Public Class UltraTabsCollection
-        Implements IEnumerable(Of UltraTab)
+        Inherits Infragistics.Shared.KeyedItems(Of UltraTab)
 
         Private ReadOnly mOwner As UltraTabControlBase
-        Private ReadOnly mList As New List(Of UltraTab)
 
         Friend Sub New(owner As UltraTabControlBase)
+            MyBase.New("Tab")
             mOwner = owner
         End Sub
 
@@ -159,37 +159,12 @@ Namespace Infragistics.Win.UltraWinTabControl
             mOwner.RebuildPages()
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mList.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As UltraTab
-            Get
-                Return mList(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(key As String) As UltraTab
-            Get
-                For Each t As UltraTab In mList
-                    If String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase) Then Return t
-                Next
-                Throw New KeyNotFoundException("Tab not found: " & key)
-            End Get
-        End Property
-
         Public Function IndexOf(tab As UltraTab) As Integer
             Return mList.IndexOf(tab)
         End Function
 
-        Public Function GetEnumerator() As IEnumerator(Of UltraTab) Implements IEnumerable(Of UltraTab).GetEnumerator
-            Return mList.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator()
+        Protected Overrides Function KeyOf(tab As UltraTab) As String
+            Return tab.Key
         End Function
     End Class
 

@@ -246,9 +246,12 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class ToolsCollection
-        Implements IEnumerable(Of ToolBase)
+        Inherits Infragistics.Shared.KeyedItems(Of ToolBase)
 
-        Private ReadOnly mList As New List(Of ToolBase)
+        Public Sub New()
+            MyBase.New("Tool")
+        End Sub
+
         Friend Event Changed As EventHandler
 
         Public Sub Add(tool As ToolBase)
@@ -261,39 +264,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mList.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As ToolBase
-            Get
-                Return mList(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(key As String) As ToolBase
-            Get
-                Dim t As ToolBase = Find(key)
-                If t Is Nothing Then Throw New KeyNotFoundException("Tool not found: " & key)
-                Return t
-            End Get
-        End Property
-
-        Friend Function Find(key As String) As ToolBase
-            For Each t As ToolBase In mList
-                If String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase) Then Return t
-            Next
-            Return Nothing
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator(Of ToolBase) Implements IEnumerable(Of ToolBase).GetEnumerator
-            Return mList.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator()
+        Protected Overrides Function KeyOf(tool As ToolBase) As String
+            Return tool.Key
         End Function
     End Class
 
@@ -325,9 +297,12 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class UltraToolbarsCollection
-        Implements IEnumerable(Of UltraToolbar)
+        Inherits Infragistics.Shared.KeyedItems(Of UltraToolbar)
 
-        Private ReadOnly mList As New List(Of UltraToolbar)
+        Public Sub New()
+            MyBase.New("Toolbar")
+        End Sub
+
         Friend Event Changed As EventHandler
 
         Public Sub AddRange(toolbars As UltraToolbar())
@@ -335,33 +310,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mList.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As UltraToolbar
-            Get
-                Return mList(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(key As String) As UltraToolbar
-            Get
-                For Each t As UltraToolbar In mList
-                    If String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase) Then Return t
-                Next
-                Throw New KeyNotFoundException("Toolbar not found: " & key)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator(Of UltraToolbar) Implements IEnumerable(Of UltraToolbar).GetEnumerator
-            Return mList.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator()
+        Protected Overrides Function KeyOf(toolbar As UltraToolbar) As String
+            Return toolbar.Key
         End Function
     End Class
 
