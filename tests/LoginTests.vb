@@ -13,12 +13,8 @@ Public Class LoginTests
     Private ReadOnly Registro As New Registro
     Private ReadOnly Archivi As String = Registro.Archivi
     Private ReadOnly VecchiaCartella As String = GetSetting("CometaAntiriciclaggio", "Settings", "Dirlav", "")
-    ' Login reads its own version from Application.StartupPath, the runner's folder here.
-    Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
-    Private ReadOnly EseguibileCopiato As Boolean = Not File.Exists(Eseguibile)
 
     Public Sub New()
-        If EseguibileCopiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", Archivi)
     End Sub
 
@@ -68,7 +64,6 @@ Public Class LoginTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
-        If EseguibileCopiato Then File.Delete(Eseguibile)
         Registro.Dispose()
     End Sub
 End Class

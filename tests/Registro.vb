@@ -9,6 +9,10 @@ Imports System.Windows.Forms
 ''' in a temporary archive folder. Aperto opens it as the program's DBMain, as Login does after OK.
 ''' While it lives, a timer answers every message box Yes and counts them in Messaggi, and closes the
 ''' program's Errore dialog (an exception, which would wait for ever), keeping its exception in Errori.
+''' The forms read the program's version from Application.StartupPath\Antiriciclaggio.exe, the runner's
+''' folder here: a copy of the exe stands there while the register lives.
+''' Each register starts with the arrow cursor: under Mono a WaitCursor that an earlier test's form left
+''' (after an error) stays, and the Allegati buttons ignore clicks while it does.
 ''' </summary>
 Friend Class Registro
     Implements IDisposable
@@ -18,10 +22,14 @@ Friend Class Registro
     Public Messaggi As Integer
     Public Errori As String = ""
     Private WithEvents Risponditore As New Timer With {.Interval = 200}
+    Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
+    Private ReadOnly EseguibileCopiato As Boolean = Not File.Exists(Eseguibile)
 
     Public Sub New()
         Dim test As String = Path.GetDirectoryName(New Uri(GetType(Registro).Assembly.CodeBase).LocalPath)
         FileIO.FileSystem.CopyDirectory(Path.Combine(test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48", "Archivi", "Master"), Master)
+        If EseguibileCopiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
+        Cursor.Current = Cursors.Default
         Risponditore.Start()
     End Sub
 
@@ -94,5 +102,6 @@ Friend Class Registro
         If Antiriciclaggio.DBMain IsNot Nothing Then Antiriciclaggio.DBMain.Close()
         Antiriciclaggio.DBMain = Nothing
         Directory.Delete(Archivi, True)
+        If EseguibileCopiato Then File.Delete(Eseguibile)
     End Sub
 End Class
