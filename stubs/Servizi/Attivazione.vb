@@ -1,11 +1,12 @@
 ' Stands in for the maker's activation web service (ServizioAttivazione.Attivazione). It is a licence
-' server, so it grants nothing: VerificaRinnovo and Rinnovo, the methods the program calls, always
-' answer a refusal (never "OK"), and no activation code or expiry date is ever sent.
+' server, so it grants nothing: VerificaRinnovo, Rinnovo and AttivaPgm, the methods the program calls,
+' always answer a refusal (never "OK"), and no activation code or expiry date is ever sent.
 Imports System.Xml.Linq
 
 Friend Module Attivazione
 
     Private Const Rifiuto As String = "Il servizio di attivazione non è disponibile: nessun rinnovo viene concesso."
+    Private Const RifiutoAttivazione As String = "Il servizio di attivazione non è disponibile: nessuna attivazione viene concessa."
 
     Function Rispondi(ByVal richiesta As XElement) As XElement
         Select Case richiesta.Name.LocalName
@@ -15,6 +16,9 @@ Friend Module Attivazione
             Case "Rinnovo"
                 ' A Risposta with only Messaggio: Attivazione stays Nothing and DataScadenza Date.MinValue.
                 Return Risposta(richiesta, New XElement(richiesta.Name.Namespace + "Messaggio", Rifiuto))
+            Case "AttivaPgm"
+                ' The same Risposta as Rinnovo's: Anadit's Registra shows Messaggio and rolls the identity back.
+                Return Risposta(richiesta, New XElement(richiesta.Name.Namespace + "Messaggio", RifiutoAttivazione))
         End Select
         Throw Sconosciuto(richiesta)
     End Function

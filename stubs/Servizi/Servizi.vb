@@ -28,29 +28,35 @@ Module Servizi
         Console.WriteLine("Servizi in ascolto su http://127.0.0.1:" & porta & "/ (Attivazione, BlackList, LiveUpdate)")
         Do
             Dim contesto As HttpListenerContext = ascolto.GetContext()
-            Dim corpo As XElement
             Try
-                Dim richiesta As XElement = XDocument.Load(contesto.Request.InputStream).Root.Element(Soap + "Body").Elements().First()
-                Console.WriteLine(contesto.Request.Url.AbsolutePath & " " & richiesta.Name.LocalName)
-                Dim servizio As Func(Of XElement, XElement) = Nothing
-                If Not servizi.TryGetValue(contesto.Request.Url.AbsolutePath.TrimEnd("/"c), servizio) Then
-                    Throw New InvalidOperationException("Servizio sconosciuto: " & contesto.Request.Url.AbsolutePath)
-                End If
-                corpo = servizio(richiesta)
-                contesto.Response.StatusCode = 200
+                Dim corpo As XElement
+                Try
+                    Dim richiesta As XElement = XDocument.Load(contesto.Request.InputStream).Root.Element(Soap + "Body").Elements().First()
+                    Console.WriteLine(contesto.Request.Url.AbsolutePath & " " & richiesta.Name.LocalName)
+                    Dim servizio As Func(Of XElement, XElement) = Nothing
+                    If Not servizi.TryGetValue(contesto.Request.Url.AbsolutePath.TrimEnd("/"c), servizio) Then
+                        Throw New InvalidOperationException("Servizio sconosciuto: " & contesto.Request.Url.AbsolutePath)
+                    End If
+                    corpo = servizio(richiesta)
+                    contesto.Response.StatusCode = 200
+                Catch ex As Exception
+                    Console.WriteLine("  errore: " & ex.Message)
+                    corpo = New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))
+                    contesto.Response.StatusCode = 500
+                End Try
+                Dim busta As New XDocument(New XElement(Soap + "Envelope",
+                    New XAttribute(XNamespace.Xmlns + "soap", Soap.NamespaceName),
+                    New XAttribute(XNamespace.Xmlns + "xsi", Xsi.NamespaceName),
+                    New XAttribute(XNamespace.Xmlns + "xsd", Xsd.NamespaceName),
+                    New XElement(Soap + "Body", corpo)))
+                contesto.Response.ContentType = "text/xml; charset=utf-8"
+                busta.Save(contesto.Response.OutputStream)
+                contesto.Response.Close()
             Catch ex As Exception
-                Console.WriteLine("  errore: " & ex.Message)
-                corpo = New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))
-                contesto.Response.StatusCode = 500
+                ' The client has gone (an unreadable request whose connection is closed): that request is dropped.
+                Console.WriteLine("  richiesta abbandonata: " & ex.Message)
+                contesto.Response.Abort()
             End Try
-            Dim busta As New XDocument(New XElement(Soap + "Envelope",
-                New XAttribute(XNamespace.Xmlns + "soap", Soap.NamespaceName),
-                New XAttribute(XNamespace.Xmlns + "xsi", Xsi.NamespaceName),
-                New XAttribute(XNamespace.Xmlns + "xsd", Xsd.NamespaceName),
-                New XElement(Soap + "Body", corpo)))
-            contesto.Response.ContentType = "text/xml; charset=utf-8"
-            busta.Save(contesto.Response.OutputStream)
-            contesto.Response.Close()
         Loop
     End Sub
 
