@@ -10,7 +10,8 @@ Module Esempio
             Exit Sub
         End If
         Dim u As New WebUpdate.Update
-        u.Dirlav = args(0)
+        ' A full path: the library joins its names to it with backslashes, which MONO_IOMAP maps only in a full path.
+        u.Dirlav = System.IO.Path.GetFullPath(args(0))
         Select Case args(1)
             Case "web"
                 Stampa("VerificaAggiornamentiWeb", u.VerificaAggiornamentiWeb())

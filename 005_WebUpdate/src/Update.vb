@@ -214,7 +214,7 @@ Public Class Update
 
                             End If
 
-                            infileorig = New System.IO.FileInfo(PathFile.Replace("\", "/"))
+                            infileorig = New System.IO.FileInfo(PathFile)
                             infileorig.LastWriteTime = filecart(l).LastWriteTime
                         Case Else
                             r.Stato = risp.Stato
@@ -383,7 +383,7 @@ Public Class Update
                 If File.Exists(PathFile) Then Kill(PathFile)
                 FileCopy(filesCDROM(l), PathFile)
 
-                Dim infil As New System.IO.FileInfo(PathFile.Replace("\", "/"))
+                Dim infil As New System.IO.FileInfo(PathFile)
                 infil.Attributes = IO.FileAttributes.Normal
 
             Next
@@ -797,7 +797,7 @@ Public Class Update
                     'COPIA DIRECTORY BACKUP
                     pathnamefileBAK = Dirlav & "\Backup." & NNNN_VERSION
 
-                    If Not Directory.Exists(pathnamefileBAK.Replace("\", "/")) Then Call MkDir(pathnamefileBAK)
+                    If Not Directory.Exists(pathnamefileBAK) Then Call MkDir(pathnamefileBAK)
 
                     file = Dir(Dirlav & "\LiveUpdate." & versmin & "\*.*", FileAttribute.Normal)
 
@@ -850,8 +850,8 @@ prx:
                             FileCopy(pathnamefileSHV, pathnamefile)
 
                             'imposta uguale la data di aggiornamento del modulo
-                            infiledest = New System.IO.FileInfo(pathnamefile.Replace("\", "/"))
-                            infileorig = New System.IO.FileInfo(pathnamefileSHV.Replace("\", "/"))
+                            infiledest = New System.IO.FileInfo(pathnamefile)
+                            infileorig = New System.IO.FileInfo(pathnamefileSHV)
                             infiledest.LastWriteTime = infileorig.LastWriteTime
 
 
@@ -926,7 +926,7 @@ prxx:
 
                                         'imposta uguale la data di aggiornamento del modulo
                                         infiledest = New System.IO.FileInfo(pathfiler_rtf)
-                                        infileorig = New System.IO.FileInfo(pathnamefileSHV.Replace("\", "/"))
+                                        infileorig = New System.IO.FileInfo(pathnamefileSHV)
                                         infiledest.LastWriteTime = infileorig.LastWriteTime
 
                                     End If
@@ -1088,8 +1088,8 @@ finearchivi:
                         FileCopy(pathnamefile, PathNameFileExeBackup)
 
                         'imposta uguale la data di aggiornamento del modulo
-                        infiledest = New System.IO.FileInfo(PathNameFileExeBackup.Replace("\", "/"))
-                        infileorig = New System.IO.FileInfo(pathnamefile.Replace("\", "/"))
+                        infiledest = New System.IO.FileInfo(PathNameFileExeBackup)
+                        infileorig = New System.IO.FileInfo(pathnamefile)
                         infiledest.LastWriteTime = infileorig.LastWriteTime
 
                     End If
@@ -1106,8 +1106,8 @@ finearchivi:
 
 
                         'imposta uguale la data di aggiornamento del modulo
-                        infiledest = New System.IO.FileInfo(PathNameFileExeBackup.Replace("\", "/"))
-                        infileorig = New System.IO.FileInfo(pathnamefile.Replace("\", "/"))
+                        infiledest = New System.IO.FileInfo(PathNameFileExeBackup)
+                        infileorig = New System.IO.FileInfo(pathnamefile)
                         infiledest.LastWriteTime = infileorig.LastWriteTime
                     End If
 
