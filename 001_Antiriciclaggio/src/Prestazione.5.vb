@@ -133,10 +133,10 @@ Partial Public Class Prestazione
         End With
 
         '34	Notaio						
-        '13	Mediazione/Intermediazione immobiliare						
+        '13	Mediazione creditizia
         '15	Studio Legale
         '14	Agenzie/Studio di affari in mediazione mobiliare	
-        '33	Trasferimento di valori a mezzo di agenti in affari in mediazione
+        '33	Agenti di affari in mediazione immobiliare
 
 
         If Me.TipoOperatore.Value = 33 Then

@@ -17,11 +17,11 @@
 --
 -- Seed rows: the database level the program requires (LivelloDBRichiesto); the firm row in the demo state
 --   (no serial number, no activation code, no expiry date); the user ADMIN with its password history row;
---   the password rules; the lookup codes the code names; the identity document types (codes chosen here).
+--   the password rules; the lookup codes the code names; the identity document types (codes chosen here);
+--   the causali of each operator type and a short anomaly catalogue (both worded and numbered here).
 -- The lookup lists are PARTIAL: all the provinces (ISTAT codes, 2016-2024 set), but only the towns that are
---   regional or autonomous-province capitals (ISTAT code, Cap, cadastral code); countries and currencies only
---   ITALIA (86) and EURO (242). Causali, FormaSocietaria and the anomaly indicators
---   (AnomalieCategorie/Descrizione/Dettaglio) start empty.
+--   regional or autonomous-province capitals (ISTAT code, Cap, cadastral code); a SHORT list of foreign
+--   countries and of currencies, with their UIC codes. FormaSocietaria starts empty.
 
 CREATE TABLE [Livello_db] (
   [Livello] LONG DEFAULT 0
@@ -664,10 +664,15 @@ CREATE TABLE [AnomalieDettaglio] (
 INSERT INTO [Livello_db] ([Livello]) VALUES (17);
 
 -- The firm in the demo state: Login recognises CognomeDitta 'VERSIONE DIMOSTRATIVA' with no CodiceAttivazione.
--- Country 86 is ITALIA; operator type 13 is the default for new services.
+-- Country 86 is ITALIA; operator type 13 is the default for new services. No town or province is set:
+-- 0 and an empty foreign town, as the firm's own save writes them (Anadit.Registra.vb, ScriviComune).
 INSERT INTO [Anadit] ([ID], [Tipo], [CognomeDitta], [Stato], [StatoSedeLegale], [StatoNascitaLegaleRappresentante],
-  [StatoResidenzaLegaleRappresentante], [StatoUnitàOperativa], [CodiceTipoOperatore], [AvvisiAvvioPgm], [FlagRete], [FlagBlackList])
-  VALUES (1, 'SO', 'VERSIONE DIMOSTRATIVA', 86, 86, 86, 86, 86, 13, 0, 0, 0);
+  [StatoResidenzaLegaleRappresentante], [StatoUnitàOperativa], [CodiceTipoOperatore], [AvvisiAvvioPgm], [FlagRete], [FlagBlackList],
+  [ProvinciaSedeLegale], [ComuneSedeLegale], [ComuneSedeLegaleEstero],
+  [ProvinciaNascitaLegaleRappresentante], [ComuneNascitaLegaleRappresentante], [ComuneNascitaLegaleRappresentanteEstero],
+  [ProvinciaResidenzaLegaleRappresentante], [ComuneResidenzaLegaleRappresentante], [ComuneResidenzaLegaleRappresentanteEstero],
+  [ProvinciaUnitàOperativa], [ComuneUnitàOperativa], [ComuneUnitàOperativaEstero])
+  VALUES (1, 'SO', 'VERSIONE DIMOSTRATIVA', 86, 86, 86, 86, 86, 13, 0, 0, 0, 0, 0, '', 0, 0, '', 0, 0, '', 0, 0, '');
 
 -- The user ADMIN; Password is Crypt.Encrypt("admin", key) with the key Login.vb passes, since Login
 -- compares Encrypt(stored, key) with the typed password.
@@ -684,16 +689,126 @@ INSERT INTO [Password_lista] ([Id_Person], [Progressivo], [Data_password], [Pass
 INSERT INTO [Password_parametri] ([ID], [Controllo_password], [Validità_password], [Avviso_scadenza], [Lunghezza_password], [Numero_password_diverse])
   VALUES (1, -1, 180, 15, 8, 0);
 
--- Countries and currencies: the codes the code names.
+-- Countries and currencies with their UIC codes: ITALIA (86) and EURO (242) are the ones the code names.
+-- A SHORT list: the countries and currencies of most use, only those whose UIC code is known here.
 INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (86, 'ITALIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (87, 'ALBANIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (6, 'ARGENTINA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (7, 'AUSTRALIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (8, 'AUSTRIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (9, 'BELGIO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (264, 'BIELORUSSIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (274, 'BOSNIA-ERZEGOVINA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (11, 'BRASILE');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (12, 'BULGARIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (13, 'CANADA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (15, 'CILE');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (101, 'CIPRO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (17, 'COLOMBIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (261, 'CROAZIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (21, 'DANIMARCA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (24, 'ECUADOR');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (23, 'EGITTO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (257, 'ESTONIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (262, 'FEDERAZIONE RUSSA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (27, 'FILIPPINE');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (28, 'FINLANDIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (29, 'FRANCIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (94, 'GERMANIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (88, 'GIAPPONE');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (32, 'GRECIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (114, 'INDIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (40, 'IRLANDA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (182, 'ISRAELE');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (258, 'LETTONIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (90, 'LIECHTENSTEIN');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (259, 'LITUANIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (92, 'LUSSEMBURGO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (105, 'MALTA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (107, 'MAROCCO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (46, 'MESSICO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (265, 'MOLDOVA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (91, 'MONACO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (48, 'NORVEGIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (50, 'PAESI BASSI');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (54, 'POLONIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (55, 'PORTOGALLO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (31, 'REGNO UNITO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (275, 'REPUBBLICA CECA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (61, 'ROMANIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (37, 'SAN MARINO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (276, 'SLOVACCHIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (260, 'SLOVENIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (67, 'SPAGNA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (69, 'STATI UNITI D''AMERICA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (78, 'SUD AFRICA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (68, 'SVEZIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (71, 'SVIZZERA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (75, 'TUNISIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (76, 'TURCHIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (263, 'UCRAINA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (77, 'UNGHERIA');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (93, 'VATICANO');
+INSERT INTO [PaesiEsteri] ([CodiceUIC], [Descrizione]) VALUES (81, 'VENEZUELA');
 INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (242, 'EURO');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (1, 'DOLLARO USA');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (2, 'STERLINA INGLESE');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (3, 'FRANCO SVIZZERO');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (7, 'CORONA DANESE');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (8, 'CORONA NORVEGESE');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (9, 'CORONA SVEDESE');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (12, 'DOLLARO CANADESE');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (71, 'YEN GIAPPONESE');
+INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (109, 'DOLLARO AUSTRALIANO');
 
--- Operator types, as listed in Prestazione.5.vb; 33 switches the service form to the contract layout.
+-- Operator types. The service form has two layouts (Prestazione.5.vb, Prestazione.6.vb): type 33 the
+-- estate agents' one (seller/landlord, buyer/tenant, the contract), every other type the credit
+-- brokers' one (the applicants, the credit institution, the financing).
 INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (34, 'Notaio');
-INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (13, 'Mediazione/Intermediazione immobiliare');
+INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (13, 'Mediazione creditizia');
 INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (15, 'Studio Legale');
 INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (14, 'Agenzie/Studio di affari in mediazione mobiliare');
-INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (33, 'Trasferimento di valori a mezzo di agenti in affari in mediazione');
+INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (33, 'Agenti di affari in mediazione immobiliare');
+
+-- The causali of a service, by operator type (CodiceOperatore); numbered and worded here.
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (13, 1, 'Mutuo ipotecario');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (13, 2, 'Prestito personale');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (13, 3, 'Cessione del quinto');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (13, 4, 'Leasing');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (33, 1, 'Compravendita di immobile');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (33, 2, 'Locazione di immobile');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (33, 3, 'Cessione o affitto di azienda');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (34, 1, 'Compravendita immobiliare');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (34, 2, 'Costituzione di società');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (34, 3, 'Donazione');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (15, 1, 'Assistenza in operazioni immobiliari');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (15, 2, 'Costituzione o gestione di società');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (15, 3, 'Gestione di denaro o beni del cliente');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (14, 1, 'Compravendita di beni mobili');
+INSERT INTO [Causali] ([CodiceOperatore], [Codice], [Descrizione]) VALUES (14, 2, 'Compravendita di beni mobili registrati');
+
+-- A SHORT anomaly catalogue, numbered and worded here: categories, their descriptions and their details.
+-- A description with no details is itself the item ticked in a service; detail codes start at 1.
+INSERT INTO [AnomalieCategorie] ([CodiceCategoria], [Descrizione]) VALUES (1, 'Indicatori connessi al cliente');
+INSERT INTO [AnomalieCategorie] ([CodiceCategoria], [Descrizione]) VALUES (2, 'Indicatori connessi alle modalità dell''operazione');
+INSERT INTO [AnomalieCategorie] ([CodiceCategoria], [Descrizione]) VALUES (3, 'Indicatori connessi ai mezzi di pagamento');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (1, 1, 'Il cliente è riluttante a dare i dati per la sua identificazione o ne dà di falsi o incompleti');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (1, 1, 1, 'Non esibisce un documento d''identità valido');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (1, 1, 2, 'Dà indirizzi o recapiti inesistenti o non verificabili');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (1, 2, 'Il cliente opera per conto di terzi o tramite prestanome senza un motivo plausibile');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (1, 2, 1, 'Il titolare effettivo non è chi si presenta');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (1, 2, 2, 'È accompagnato da terzi che sembrano dirigere l''operazione');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (1, 3, 'Il cliente ha sede o residenza in un paese a rischio senza legami con l''operazione');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (2, 1, 'L''operazione non è coerente con il profilo economico del cliente');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (2, 1, 1, 'Importo sproporzionato all''attività o al reddito dichiarati');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (2, 1, 2, 'Operazione senza una giustificazione economica');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (2, 2, 'Prezzo molto diverso dal valore di mercato del bene');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (2, 3, 'Operazione frazionata senza motivo o rivenduta a breve');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (3, 1, 'Uso di contante per importi rilevanti');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (3, 1, 1, 'Contante oltre la soglia di legge');
+INSERT INTO [AnomalieDettaglio] ([CodiceCategoria], [CodiceDescrizione], [CodiceDettaglio], [Descrizione]) VALUES (3, 1, 2, 'Banconote di grosso taglio');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (3, 2, 'Pagamenti da o verso conti esteri, specie di paesi a rischio');
+INSERT INTO [AnomalieDescrizione] ([CodiceCategoria], [CodiceDescrizione], [Descrizione]) VALUES (3, 3, 'Pagamento fatto da terzi estranei all''operazione');
 
 -- Identification types: 'A' (preselected) requires the document data, '0' requires no identification date.
 INSERT INTO [TipiIdentificazione] ([Codice], [Descrizione]) VALUES ('A', 'Identificazione diretta con documento');
