@@ -4,15 +4,18 @@ Imports Xunit
 
 ''' <summary>
 ''' The data a new register and the program ship with, through the forms that use them: the anomaly
-''' catalogue of a new service, the privacy letter's template, the quick guide beside the exe.
+''' catalogue of a new service, the privacy letter's template, the firm's unset towns in the identification
+''' card, the quick guide beside the exe.
 ''' </summary>
 Public Class DatiTests
     Private Anteprime As Integer
+    ' The preview is closed once its pages are laid out (Mono may crash when it closes during the layout).
+    Private Pronta As Boolean = True
     Private WithEvents Guardiano As New Timer With {.Interval = 300}
 
     Private Sub Guardiano_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Guardiano.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If TypeOf f Is Infragistics.Win.Printing.UltraPrintPreviewDialog Then Anteprime += 1 : f.Close()
+            If TypeOf f Is Infragistics.Win.Printing.UltraPrintPreviewDialog AndAlso Pronta Then Anteprime += 1 : f.Close()
         Next
     End Sub
 
@@ -64,6 +67,23 @@ Public Class DatiTests
             Assert.Contains("privacy@studio.example", Testo)
             Assert.Contains("Data: " & Format(Today, "dd/MM/yyyy"), Testo)
             Assert.DoesNotContain("%,%", Testo)
+        End Using
+    End Sub
+
+    <Fact> Public Sub La_scheda_di_identificazione_del_cliente_va_in_anteprima_sul_nuovo_registro()
+        Using r As Registro = New Registro().Aperto()
+            r.Nominativo("ROSSI").TSBRegistra.PerformClick()
+            Dim lista As Antiriciclaggio.Nominativi = Antiriciclaggio.frmNominativi
+            lista.UltraGrid1.Rows(0).Activate()
+            ' The standard card seeks the firm's town and province, which a new register leaves unset.
+            Pronta = False
+            AddHandler lista.PrintDocument2.EndPrint, Sub(s, e) Pronta = True
+            Guardiano.Start()
+            lista.SMIdentificazioneClienteStandard.PerformClick()
+            Guardiano.Stop()
+            lista.Close()
+            Assert.Equal("", r.Errori)
+            Assert.Equal(1, Anteprime)
         End Using
     End Sub
 
