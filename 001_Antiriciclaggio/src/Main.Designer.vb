@@ -9,7 +9,7 @@ Partial Class Main
             components.Dispose()
         End If
         MyBase.Dispose(disposing)
-        If Not Logout Then End
+        If Not Logout Then Application.Exit()
     End Sub
 
     'Richiesto da Progettazione Windows Form

@@ -1,7 +1,7 @@
 Public Class Main
     Public FileRipristino As String
     ''' <summary>
-    ''' When False, Dispose ends the whole process with End. CambiaUtente sets it to True first, so
+    ''' When False, Dispose ends the whole program with Application.Exit. CambiaUtente sets it to True first, so
     ''' the login form can be shown again after this form closes.
     ''' </summary>
     Private Logout As Boolean = False
@@ -259,7 +259,7 @@ Public Class Main
 
     Private Sub CambiaUtente()
         Try
-            ' This must be set before Close. Otherwise Dispose would call End and the login form
+            ' This must be set before Close. Otherwise Dispose would end the program and the login form
             ' below would never appear.
             Logout = True
             Me.Close()
