@@ -335,12 +335,13 @@ Public Class Frazionamenti
 
             'Ripulisco risorse
             DT = Nothing
-            ' Only the fields are cleared. The grid keeps its bound view and the form is hidden,
-            ' not closed, so the caller can still read the rows through the public UltraGrid1.
+            ' Only the fields are cleared. The grid keeps its bound view and the dialog ends with a
+            ' result, which hides the form without disposing it, so the caller can still read the
+            ' rows through the public UltraGrid1.
             DV = Nothing
 
             'Nascondo il form
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
 
         Catch ex As Exception
             Errore = New Errore
