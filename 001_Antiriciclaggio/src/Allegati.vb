@@ -310,8 +310,6 @@ Public Class Allegati
         Try
             If Cursor.Current Is Cursors.WaitCursor Then Exit Sub
             Dim Cu As System.Windows.Forms.Cursor
-            Cu = System.Windows.Forms.Cursor.Current
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             If txtDescriFoto.Text = "" Then
                 MsgBox("Campo descrizione obbligatorio.", MsgBoxStyle.Critical, TestataMessaggio)
                 txtDescriFoto.Focus()
@@ -334,6 +332,8 @@ Public Class Allegati
                 txtDescriFoto.Focus()
                 Exit Sub
             End If
+            Cu = System.Windows.Forms.Cursor.Current
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             Dim Trovato As Boolean = False
             Dim Ric As DataRow
             ' A row with the same Nome is replaced, so saving an opened attachment again updates
