@@ -389,7 +389,7 @@ Partial Public Class Anadit
             objCF.VisualizzaCF()
             ' Me is needed because CodiceFiscale also names the class used above. The computed
             ' code replaces whatever was typed in the field.
-            Me.CodiceFiscale.Text = objCF.RiportaCF
+            If objCF.RiportaCF IsNot Nothing Then Me.CodiceFiscale.Text = objCF.RiportaCF
         Catch ex As Exception
             Dim frmErrore As New Errore
             frmErrore.ex = ex
@@ -412,7 +412,7 @@ Partial Public Class Anadit
             objTab = Nothing
             objCF = New CodiceFiscale(CognomeLegaleRappresentante.Text, NomeLegaleRappresentante.Text, DataNascitaLegaleRappresentante.Value, CodCatastale, ComuneNascitaLegaleRappresentante.Text, IIf(SessoFLegaleRapp.Checked = True, "F", "M"))
             objCF.VisualizzaCF()
-            CodiceFiscaleLegaleRappresentante.Text = objCF.RiportaCF
+            If objCF.RiportaCF IsNot Nothing Then CodiceFiscaleLegaleRappresentante.Text = objCF.RiportaCF
         Catch ex As Exception
             Dim frmErrore As New Errore
             frmErrore.ex = ex

@@ -25,11 +25,13 @@ Public Class CodiceFiscale
 
     ''' <summary>
     ''' Computes the code at once. An empty cadastral code (municipality not found) is left out of
-    ''' the code, as the callers expect; a missing date of birth is refused.
+    ''' the code, as the callers expect; a missing date of birth is told to the user and nothing is
+    ''' computed (RiportaCF is Nothing).
     ''' </summary>
     Public Sub New(ByVal Cognome As String, ByVal Nome As String, ByVal DataNascita As Object, ByVal CodCatastale As String, ByVal ComuneNascita As String, ByVal Sesso As String)
         If DataNascita Is Nothing OrElse IsDBNull(DataNascita) OrElse Trim(CStr(DataNascita)) = "" Then
-            Throw New ArgumentException("Inserire la data di nascita per calcolare il codice fiscale.")
+            MsgBox("Inserire la data di nascita per calcolare il codice fiscale.", MsgBoxStyle.Critical)
+            Exit Sub
         End If
         _Cognome = Trim(Cognome)
         _Nome = Trim(Nome)
@@ -49,6 +51,7 @@ Public Class CodiceFiscale
     ''' box.
     ''' </summary>
     Public Sub VisualizzaCF()
+        If _CF Is Nothing Then Exit Sub
         Dim frm As New VisualizzaCF
         frm.LblCF.Text = _CF
         frm.LblCognome.Text = _Cognome
@@ -61,8 +64,8 @@ Public Class CodiceFiscale
     End Sub
 
     ''' <summary>
-    ''' The computed code. The callers put it straight into their field whether or not Riporta was
-    ''' pressed, so it is always the code (the field holds nothing else to fall back on).
+    ''' The computed code, or Nothing when nothing was computed. The callers put a code straight
+    ''' into their field whether or not Riporta was pressed.
     ''' </summary>
     Public ReadOnly Property RiportaCF() As String
         Get

@@ -452,7 +452,7 @@ Partial Public Class Nominativo
             ' Sex comes only from the F radio button: anything not marked F is treated as M.
             Dim frm As New CodiceFiscale(Cognome.Text, Nome.Text, Natoil.Value, codCatastale, ComuneNascita.Text, If(SessoDocumentoF.Checked, "F", "M"))
             frm.VisualizzaCF()
-            CodiceFiscale.Text = frm.RiportaCF
+            If frm.RiportaCF IsNot Nothing Then CodiceFiscale.Text = frm.RiportaCF
         Catch ex As Exception
             Dim frm As New Errore()
             frm.ex = ex

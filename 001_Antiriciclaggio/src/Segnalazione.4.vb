@@ -146,7 +146,7 @@ Partial Public Class Segnalazione
             ' "M".
             Dim CF As CodiceFiscale = New CodiceFiscale(QBCOGNOME.Text, QBNOME.Text, QBDATANASCITA.Value, CodCat, QBCOMUNENASCITA.Text, IIf(QBSESSOF.Checked, "F", "M"))
             CF.VisualizzaCF()
-            Me.QBCODICEFISCALE.Text = CF.RiportaCF
+            If CF.RiportaCF IsNot Nothing Then Me.QBCODICEFISCALE.Text = CF.RiportaCF
 
         Catch ex As System.Exception
             Dim frm As New Errore()
@@ -173,7 +173,7 @@ Partial Public Class Segnalazione
             ' Same rule as for the person: "M" unless the female button is checked.
             Dim CF As CodiceFiscale = New CodiceFiscale(QBCOGNOMELEGALERAPPR.Text, QBNOMELEGALERAPPR.Text, QBDATANASCITALEGALERAPPR.Value, CodCat, QBCOMUNENASCITALEGALERAPPR.Text, IIf(QBSESSOLEGALERAPPRF.Checked, "F", "M"))
             CF.VisualizzaCF()
-            Me.QBCODICEFISCALELEGALERAPPR.Text = CF.RiportaCF
+            If CF.RiportaCF IsNot Nothing Then Me.QBCODICEFISCALELEGALERAPPR.Text = CF.RiportaCF
         Catch ex As System.Exception
             Dim frm As New Errore()
             frm.ex = ex
