@@ -7,6 +7,9 @@ Public Class AttivazioneTelefonica
 	Private Sub AttivazioneTelefonica_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' Shows only the top section until the phone button opens the input fields.
     Me.Height = 175
+    ' The serial and the fingerprint that the user reads to the vendor.
+    Nserie.Text = _numserie
+    CodiceAttivazione.Text = _impronta
 	End Sub
 
   Private Sub UlbAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UlbAnnulla.Click
