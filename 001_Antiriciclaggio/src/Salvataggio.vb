@@ -393,10 +393,10 @@ GestioneErrori:
             DataLimite = DateSerial(Year(CDate(DataEliminazioneSalvataggi.Value)), Month(CDate(DataEliminazioneSalvataggi.Value)), DateAndTime.Day(CDate(DataEliminazioneSalvataggi.Value)) + 1)
 
             ' Eliminio backup
-            Sql = "Select ID, NomeFile from Salvataggi Where [Data] < #" & Format(DataLimite, "MM/dd/yyyy") & " 00:00:00 PM#"
-            ' DataLimite is the day after the chosen date. DateSerial rolls Day + 1 over, so the
-            ' last day of a month becomes the first of the next, and backups made on the chosen
-            ' day are included.
+            Sql = "Select ID, NomeFile from Salvataggi Where [Data] < #" & Format(DataLimite, "MM/dd/yyyy") & " 00:00:00#"
+            ' DataLimite is midnight at the start of the day after the chosen date. DateSerial rolls
+            ' Day + 1 over, so the last day of a month becomes the first of the next, and backups
+            ' made on the chosen day are included, those of the next day not.
             Rec = DBMain.OpenRecordset(Sql, "")
             Do Until Rec.Eof
                 ' CANCELLAZIONE SALVATAGGIO
