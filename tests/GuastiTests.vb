@@ -112,6 +112,8 @@ Public Class GuastiTests
     ''' <summary>An attachment saved without a description is refused; with one, Salva adds it.</summary>
     <Fact> Public Sub Un_allegato_dopo_uno_rifiutato()
         Using r As Registro = New Registro().Aperto()
+            ' The cursor as the program starts, whatever an earlier test left.
+            Cursor.Current = Cursors.Default
             Dim f As Antiriciclaggio.Nominativo = r.Nominativo("ROSSI")
             Try
                 Scelto = Path.Combine(r.Archivi, "documento.pdf")

@@ -22,8 +22,8 @@ Public Class PrestazioniTests
             Dim a As Action(Of Antiriciclaggio.Frazionamenti) = Frazioni
             Frazioni = Nothing
             a(w)
-            RimastaAperta = w.Visible
-            If w.Visible Then w.Close()
+            RimastaAperta = w.DialogResult = DialogResult.None
+            If RimastaAperta Then w.Close()
         End If
     End Sub
 
@@ -145,14 +145,14 @@ Public Class PrestazioniTests
                            Dim t As DataTable = CType(w.UltraGrid1.DataSource, DataView).Table
                            t.Rows.Add(DBNull.Value, 4000.0, 0.0, 0.0, "")
                            w.TSBPrecedente.PerformClick()
-                           Aperta.Add(w.Visible)
+                           Aperta.Add(w.DialogResult = DialogResult.None)
                            t.Rows(0)("DataRegistrazione") = #3/10/2024#
                            t.Rows(0)("ImportoVersato") = 0.0
                            w.TSBPrecedente.PerformClick()
-                           Aperta.Add(w.Visible)
+                           Aperta.Add(w.DialogResult = DialogResult.None)
                            t.Rows(0)("ImportoVersato") = 4000.0
                            w.TSBPrecedente.PerformClick()
-                           Aperta.Add(w.Visible)
+                           Aperta.Add(w.DialogResult = DialogResult.None)
                        End Sub
             f.TSBFrazionamenti.PerformClick()
 
