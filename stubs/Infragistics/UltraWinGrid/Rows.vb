@@ -127,6 +127,8 @@ Namespace Infragistics.Win.UltraWinGrid
                     UltraWinGrid.Resources.GetString("DeleteSingleRowMessageTitle"), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If answer <> DialogResult.Yes Then Return False
             End If
+            ' Editing ends first, or the grid would keep showing the rows until it does.
+            If Grid.IsCurrentCellInEditMode AndAlso Not Grid.EndEdit() Then Grid.CancelEdit()
             ListObject.Delete()
             Grid.DataChanged()
             Return True

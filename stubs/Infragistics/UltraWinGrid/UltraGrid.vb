@@ -45,6 +45,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private mDisplayDirty As Boolean = True
         Private mPosted As Boolean
         Private mBusy As Integer
+        Private mEditClick As Date
+        Private mEditor As Control
 
         Public Event InitializeLayout As InitializeLayoutEventHandler
         Public Event DoubleClickRow As DoubleClickRowEventHandler
@@ -556,6 +558,12 @@ Namespace Infragistics.Win.UltraWinGrid
                 dc.Kind = KindOf(dc, shown)
             Next
 
+            ' Other columns start from the left: Mono's grid keeps its first shown column across Columns.Clear and
+            ' fails to paint when it lies past the new ones; a scroll to 0 (as OnResize passes it on) resets it.
+            If HorizontalScrollBar.Value > 0 AndAlso Not display.Select(Function(d) d.Key).SequenceEqual(mDisplayColumns.Select(Function(d) d.Key)) Then
+                HorizontalScrollBar.Value = 0
+                OnResize(EventArgs.Empty)
+            End If
             MyBase.Rows.Clear()
             Columns.Clear()
             mDisplayColumns = display
@@ -873,8 +881,14 @@ Namespace Infragistics.Win.UltraWinGrid
                 If r Is Nothing OrElse r.IsGroupByRow Then
                     e.Cancel = True
                 Else
+                    ' The rows stay as they are while the handler reads ActiveCell (a rebuild now would take the cell away).
                     Dim ce As New CancelEventArgs
-                    RaiseEvent BeforeEnterEditMode(Me, ce)
+                    mBusy += 1
+                    Try
+                        RaiseEvent BeforeEnterEditMode(Me, ce)
+                    Finally
+                        mBusy -= 1
+                    End Try
                     If ce.Cancel Then e.Cancel = True
                 End If
             End If
@@ -888,8 +902,28 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim col As UltraGridColumn = ColumnFor(RowAt(e.RowIndex), e.ColumnIndex)
             If Not cell.ReadOnly AndAlso TypeOf cell Is DataGridViewTextBoxCell AndAlso col IsNot Nothing AndAlso
                (col.EffectiveCellClickAction = CellClickAction.Edit OrElse col.EffectiveCellClickAction = CellClickAction.EditAndSelectText) Then
-                BeginEdit(col.EffectiveCellClickAction = CellClickAction.EditAndSelectText)
+                If BeginEdit(col.EffectiveCellClickAction = CellClickAction.EditAndSelectText) Then mEditClick = Date.Now
             End If
+        End Sub
+
+        Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
+            MyBase.OnEditingControlShowing(e)
+            If e.Control Is mEditor Then Return
+            If mEditor IsNot Nothing Then RemoveHandler mEditor.MouseDown, AddressOf Editor_MouseDown
+            mEditor = e.Control
+            AddHandler mEditor.MouseDown, AddressOf Editor_MouseDown
+        End Sub
+
+        ''' <summary>The second click of a double-click lands on the editor that the first click opened: it is still a double-click on the row.</summary>
+        Private Sub Editor_MouseDown(sender As Object, e As MouseEventArgs)
+            If e.Button <> MouseButtons.Left OrElse CurrentCell Is Nothing Then Return
+            If e.Clicks < 2 AndAlso (Date.Now - mEditClick).TotalMilliseconds > SystemInformation.DoubleClickTime Then Return
+            mEditClick = Date.MinValue
+            Dim r As UltraGridRow = RowAt(CurrentCell.RowIndex)
+            BeginInvoke(New MethodInvoker(Sub()
+                                              EndEdit()
+                                              DoubleClickOn(r)
+                                          End Sub))
         End Sub
 
         Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
@@ -920,6 +954,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
             If e.RowIndex >= 0 AndAlso e.RowIndex < MyBase.Rows.Count Then MyBase.Rows(e.RowIndex).ErrorText = ""
             MyBase.OnCellEndEdit(e)
+            If mDisplayDirty Then PostRebuild()
         End Sub
 
         ''' <summary>A changed cell goes back to the row's data (or the filter, or a new row from the template).</summary>
@@ -972,6 +1007,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
             MyBase.OnCellContentClick(e)
             If mBusy > 0 OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            ' A tick goes to the row at once (Mono's check box cell keeps it in editing until the cell is left).
+            If TypeOf CurrentCell Is DataGridViewCheckBoxCell AndAlso IsCurrentCellInEditMode Then EndEdit()
             If TypeOf MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewButtonCell Then
                 Dim r As UltraGridRow = RowAt(e.RowIndex)
                 Dim col As UltraGridColumn = ColumnFor(r, e.ColumnIndex)
@@ -981,8 +1018,10 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnCellDoubleClick(e As DataGridViewCellEventArgs)
             MyBase.OnCellDoubleClick(e)
-            If mBusy > 0 Then Return
-            Dim r As UltraGridRow = RowAt(e.RowIndex)
+            If mBusy = 0 Then DoubleClickOn(RowAt(e.RowIndex))
+        End Sub
+
+        Private Sub DoubleClickOn(r As UltraGridRow)
             If r Is Nothing Then Return
             If r.IsGroupByRow Then r.Expanded = Not r.Expanded
             RaiseEvent DoubleClickRow(Me, New DoubleClickRowEventArgs(r))

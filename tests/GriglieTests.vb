@@ -1,0 +1,141 @@
+Imports System.Data
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The grids as a user drives them with the mouse, on a fresh copy of the Master register: a double-click
+''' on a row, the switch between the service list's views, the tick of the services to register and the
+''' removal of a party. A click is the message pair the system sends to the control under the pointer, as
+''' Mono's X11 driver does: the second click of a double-click is a double-click only on the same control.
+''' </summary>
+Public Class GriglieTests
+
+    Private Const WM_LBUTTONDOWN As Integer = &H201, WM_LBUTTONUP As Integer = &H202, WM_LBUTTONDBLCLK As Integer = &H203
+
+    Private Shared Sub Manda(ByVal c As Control, ByVal Messaggio As Integer, ByVal p As Point)
+        Dim m As Message = Message.Create(c.Handle, Messaggio, New IntPtr(If(Messaggio = WM_LBUTTONUP, 0, 1)), New IntPtr((p.Y << 16) Or p.X))
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {m})
+    End Sub
+
+    ''' <summary>A left click at a point of a control, on the innermost visible control there; True if that is the control itself.</summary>
+    Private Shared Function Clic(ByVal c As Control, ByVal p As Point, Optional ByVal Secondo As Boolean = False) As Boolean
+        Dim t As Control = c
+        Dim f As Control = t.GetChildAtPoint(p)
+        While f IsNot Nothing AndAlso f.Visible
+            p = f.PointToClient(t.PointToScreen(p))
+            t = f
+            f = t.GetChildAtPoint(p)
+        End While
+        Manda(t, If(Secondo AndAlso t Is c, WM_LBUTTONDBLCLK, WM_LBUTTONDOWN), p)
+        Manda(t, WM_LBUTTONUP, p)
+        Application.DoEvents()
+        Return t Is c
+    End Function
+
+    Private Shared Sub DoppioClic(ByVal c As Control, ByVal p As Point)
+        Clic(c, p)
+        Clic(c, p, True)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The middle of a cell of the grid's shown rows.</summary>
+    Private Shared Function Cella(ByVal g As DataGridView, ByVal Colonna As String, ByVal Riga As Integer) As Point
+        Dim r As Rectangle = g.GetCellDisplayRectangle(g.Columns(Colonna).Index, Riga, False)
+        Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+    End Function
+
+    <Fact> Public Sub Il_doppio_clic_su_un_collaboratore_lo_mostra()
+        Using r As Registro = New Registro().Aperto()
+            r.Aggiungi("Collaboratori", "Cognome", "VERDI", "Nome", "ANNA", "AbilitatoIdentificazione", False)
+            ' Tabelle › Collaboratori as Main's OpenCollaboratori opens it.
+            Antiriciclaggio.frmCollaboratori = New Antiriciclaggio.Collaboratori
+            Antiriciclaggio.frmCollaboratore = Nothing
+            Dim lista As Antiriciclaggio.Collaboratori = Antiriciclaggio.frmCollaboratori
+            lista.Show()
+            Application.DoEvents()
+            DoppioClic(lista.UltraGrid1, Cella(lista.UltraGrid1, "Cognome", 0))
+
+            Assert.NotNull(Antiriciclaggio.frmCollaboratore)
+            Assert.True(Antiriciclaggio.frmCollaboratore.Visible)
+            Assert.Equal("VERDI", Antiriciclaggio.frmCollaboratore.Cognome.Text)
+            Assert.Equal("", r.Errori)
+            Antiriciclaggio.frmCollaboratore.Close()
+            lista.Close()
+        End Using
+    End Sub
+
+    <Fact> Public Sub Prestazioni_torna_alla_vista_normale_dopo_i_nominativi_scorsi_a_destra()
+        Using r As Registro = New Registro().Aperto()
+            ' Main's Prestazioni › Gestione, Visualizzazione › Nominativi, the scroll bar's track clicked on its right.
+            Dim lista As New Antiriciclaggio.Prestazioni
+            lista.Show()
+            lista.TSBNominativi.PerformClick()
+            Application.DoEvents()
+            Dim g As DataGridView = lista.UltraGrid1
+            For i As Integer = 1 To 5
+                Clic(g, New Point(g.ClientSize.Width - 30, g.ClientSize.Height - 5))
+            Next
+            lista.TSBNormale.PerformClick()
+            Application.DoEvents()
+
+            Using b As New Bitmap(g.Width, g.Height)
+                g.DrawToBitmap(b, New Rectangle(Point.Empty, g.Size))
+            End Using
+            Assert.Equal("", r.Errori)
+            lista.Close()
+        End Using
+    End Sub
+
+    <Fact> Public Sub La_spunta_cliccata_rende_definitiva_la_prestazione()
+        Using r As Registro = New Registro().Aperto()
+            r.Nominativo("ROSSI").TSBRegistra.PerformClick()
+            Antiriciclaggio.frmNominativi.Close()
+            Dim f As New Antiriciclaggio.Prestazione
+            f.EditMode = Antiriciclaggio.Prestazione.DataEditMode.AddNew
+            f.UltraTabControl1.Tabs(4).Visible = True
+            f.Show()
+            f.DataRegistrazione.Value = #5/2/2024#
+            f.DataFinanziamento.Value = #5/1/2024#
+            f.ValoreImmobile.Value = 150000D
+            f.ImportoVersato.Value = 10000D
+            CType(f.UltraGrid1.DataSource, DataView).Table.Rows.Add("ROSSI", "MARIO", "", "", "", "", "", 1)
+            f.TSBRegistra.PerformClick()
+
+            ' Main's Prestazioni › Inserisci nel registro: a click on another cell, then on the tick, then Rendi definitiva.
+            Dim lista As New Antiriciclaggio.PrestazioniR
+            lista.Show()
+            Application.DoEvents()
+            Clic(lista.UltraGrid1, Cella(lista.UltraGrid1, "DataRegistrazione", 0))
+            Clic(lista.UltraGrid1, Cella(lista.UltraGrid1, "Definitivo", 0))
+            lista.TSBDefinitivo.PerformClick()
+
+            Assert.Equal("", r.Errori)
+            Assert.Equal(1, CInt(r.Valore("SELECT COUNT(*) FROM Prestazioni")))
+            Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorie")))
+            lista.Close()
+        End Using
+    End Sub
+
+    <Fact> Public Sub Rimuovi_toglie_il_cliente_dalla_griglia()
+        Using r As Registro = New Registro().Aperto()
+            ' A new service (Prestazioni's Nuovo), tab Clienti with one party; its row clicked, then Rimuovi.
+            Dim f As New Antiriciclaggio.Prestazione
+            f.EditMode = Antiriciclaggio.Prestazione.DataEditMode.AddNew
+            f.Show()
+            f.UltraTabControl1.Tabs(1).Selected = True
+            CType(f.UltraGrid1.DataSource, DataView).Table.Rows.Add("ROSSI", "MARIO", "", "", "", "", "", 1)
+            Application.DoEvents()
+            Dim g As DataGridView = f.UltraGrid1
+            Clic(g, Cella(g, g.Columns(0).Name, 0))
+            f.BTNRimuovi.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal(0, CType(f.UltraGrid1.DataSource, DataView).Count)
+            Assert.Equal(0, g.Rows.Count)
+            Assert.Equal("", r.Errori)
+            f.Close()
+        End Using
+    End Sub
+
+End Class
