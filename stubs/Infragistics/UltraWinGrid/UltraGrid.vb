@@ -917,7 +917,7 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' <summary>The second click of a double-click lands on the editor that the first click opened: it is still a double-click on the row.</summary>
         Private Sub Editor_MouseDown(sender As Object, e As MouseEventArgs)
             If e.Button <> MouseButtons.Left OrElse CurrentCell Is Nothing Then Return
-            If e.Clicks < 2 AndAlso (Date.Now - mEditClick).TotalMilliseconds > SystemInformation.DoubleClickTime Then Return
+            If (Date.Now - mEditClick).TotalMilliseconds > SystemInformation.DoubleClickTime Then Return
             mEditClick = Date.MinValue
             Dim r As UltraGridRow = RowAt(CurrentCell.RowIndex)
             BeginInvoke(New MethodInvoker(Sub()
