@@ -470,6 +470,8 @@ Namespace Infragistics.Win.UltraWinEditors
         Private mSetting As Boolean
         Private mReadOnly As Boolean
         Private mLocked As Date
+        ' The digits typed so far into the mask.
+        Private mTyped As String = ""
 
         Public Sub New()
             mLook = New AppearanceHolder(Me)
@@ -584,13 +586,18 @@ Namespace Infragistics.Win.UltraWinEditors
 
         ''' <summary>An empty editor shows a blank; otherwise the mask's format, or the short date.</summary>
         Private Sub ShowState()
+            mTyped = ""
             Format = DateTimePickerFormat.Custom
             If mEmpty Then
                 CustomFormat = " "
             Else
-                CustomFormat = If(MaskToFormat(mMaskInput), Culture.DateTimeFormat.ShortDatePattern)
+                CustomFormat = DatePattern()
             End If
         End Sub
+
+        Private Function DatePattern() As String
+            Return If(MaskToFormat(mMaskInput), Culture.DateTimeFormat.ShortDatePattern)
+        End Function
 
         Private Shared Function MaskToFormat(mask As String) As String
             If String.IsNullOrEmpty(mask) OrElse mask.StartsWith("{") Then Return Nothing
@@ -636,6 +643,53 @@ Namespace Infragistics.Win.UltraWinEditors
                 Return
             End If
             MyBase.OnKeyDown(e)
+        End Sub
+
+''' <summary>
+        ''' Digits fill the mask in order, as the editor's masked input takes them (01021990 gives 01/02/1990),
+        ''' shown as they come; the last one sets the date, and one that makes no date gives the old one back.
+        ''' </summary>
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            If mReadOnly OrElse Not Char.IsDigit(e.KeyChar) Then
+                MyBase.OnKeyPress(e)
+                Return
+            End If
+            e.Handled = True
+            Dim pattern As String = DatePattern()
+            Dim letters As String = New String(pattern.Where(AddressOf Char.IsLetter).ToArray())
+            Dim typed As String = mTyped & e.KeyChar
+            If typed.Length < letters.Length Then
+                Dim shown As String = ""
+                For Each c As Char In pattern
+                    If Not Char.IsLetter(c) Then
+                        shown &= c
+                    Else
+                        shown &= If(typed.Length > 0, typed(0), "_"c)
+                        If typed.Length > 0 Then typed = typed.Substring(1)
+                    End If
+                Next
+                CustomFormat = "'" & shown & "'"
+                Invalidate()
+                mTyped &= e.KeyChar
+                Return
+            End If
+            Dim d As Date
+            If Date.TryParseExact(typed, letters, Culture, DateTimeStyles.None, d) Then SetState(False, d) Else ShowState()
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            If mTyped.Length > 0 Then ShowState()
+            MyBase.OnLeave(e)
+        End Sub
+
+        ''' <summary>An empty editor's calendar opens on today.</summary>
+        Protected Overrides Sub OnDropDown(e As EventArgs)
+            If mEmpty Then
+                mSetting = True
+                MyBase.Value = Date.Today
+                mSetting = False
+            End If
+            MyBase.OnDropDown(e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
