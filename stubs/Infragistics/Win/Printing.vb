@@ -1,5 +1,5 @@
 ' Stands in for Infragistics.Win.Printing (the Infragistics UltraWinPrintPreviewDialog and Win
-' assemblies): a print preview dialog over a PrintDocument, with a Printing event before it
+' assemblies): a print preview dialog that draws a PrintDocument's pages, with a Printing event before it
 ' prints; the Resources.Customizer that holds its translated texts; UltraPrintDocument.
 
 Imports System.Drawing.Printing
@@ -22,21 +22,22 @@ Namespace Infragistics.Win.Printing
 
     ''' <summary>
     ''' A window that shows the pages of Document, with page, zoom, print and close commands.
-    ''' Print raises Printing first; when a handler cancels it nothing is printed and the
-    ''' preview stays open.
+    ''' The pages are drawn once, as the window opens, on page images of the paper each page asks
+    ''' for in QueryPageSettings (turned for landscape). Print raises Printing first; when a
+    ''' handler cancels it nothing is printed and the preview stays open; otherwise the document
+    ''' goes to its printer in the orientation of its first page.
     ''' </summary>
     Public Class UltraPrintPreviewDialog
         Inherits Form
 
-        Private ReadOnly mPreview As New PrintPreviewControl
+        Private ReadOnly mView As New PageView
         Private ReadOnly mTools As New ToolStrip
         Private ReadOnly mStatus As New StatusStrip
         Private ReadOnly mPageLabel As New ToolStripStatusLabel
         Private ReadOnly mPrint As New ToolStripButton
         Private ReadOnly mZoom As New ToolStripComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
         Private ReadOnly mZoomValues As Double() = {0, 0.5, 0.75, 1, 1.5, 2}
-        Private mDocument As PrintDocument
-        Private mPageCount, mCounted As Integer
+        Private ReadOnly mPages As New PageImages
 
         Public Event Printing As PrintingEventHandler
 
@@ -48,10 +49,7 @@ Namespace Infragistics.Win.Printing
             MinimizeBox = False
             KeyPreview = True
 
-            mPreview.Dock = DockStyle.Fill
-            mPreview.UseAntiAlias = True
-            mPreview.AutoZoom = True
-            AddHandler mPreview.StartPageChanged, Sub(s, e) ShowPageNumber()
+            mView.Dock = DockStyle.Fill
             mStatus.Items.Add(mPageLabel)
 
             mPrint.Text = T("PrintPreview_Tool_Print", "&Print")
@@ -59,25 +57,20 @@ Namespace Infragistics.Win.Printing
             Dim first As New ToolStripButton(T("PrintPreview_Tool_First_Page", "First Page"))
             AddHandler first.Click, Sub(s, e) GoToPage(0)
             Dim previous As New ToolStripButton(T("PrintPreview_Tool_Previous_Page", "Previous Page"))
-            AddHandler previous.Click, Sub(s, e) GoToPage(mPreview.StartPage - 1)
+            AddHandler previous.Click, Sub(s, e) GoToPage(mView.Page - 1)
             Dim [next] As New ToolStripButton(T("PrintPreview_Tool_Next_Page", "Next Page"))
-            AddHandler [next].Click, Sub(s, e) GoToPage(mPreview.StartPage + 1)
+            AddHandler [next].Click, Sub(s, e) GoToPage(mView.Page + 1)
             Dim last As New ToolStripButton(T("PrintPreview_Tool_Last_Page", "Last Page"))
-            AddHandler last.Click, Sub(s, e) GoToPage(mPageCount - 1)
+            AddHandler last.Click, Sub(s, e) GoToPage(mPages.Pages.Count - 1)
             mZoom.Items.AddRange(New Object() {T("PrintPreview_ZoomListItem_WholePage", "Whole Page"), "50%", "75%", "100%", "150%", "200%"})
             mZoom.SelectedIndex = 0
-            AddHandler mZoom.SelectedIndexChanged,
-                Sub(s, e)
-                    Dim z As Double = mZoomValues(mZoom.SelectedIndex)
-                    mPreview.AutoZoom = z = 0
-                    If z > 0 Then mPreview.Zoom = z
-                End Sub
+            AddHandler mZoom.SelectedIndexChanged, Sub(s, e) mView.Zoom = mZoomValues(mZoom.SelectedIndex)
             Dim close As New ToolStripButton(T("PrintPreview_Tool_ClosePreview", "&Close"))
             AddHandler close.Click, Sub(s, e) Me.Close()
             mTools.Items.AddRange(New ToolStripItem() {mPrint, New ToolStripSeparator, first, previous, [next], last,
                                                        New ToolStripSeparator, New ToolStripLabel(T("PrintPreview_Tool_Zoom", "Zoom:")), mZoom,
                                                        New ToolStripSeparator, close})
-            Controls.Add(mPreview)
+            Controls.Add(mView)
             Controls.Add(mTools)
             Controls.Add(mStatus)
         End Sub
@@ -91,83 +84,193 @@ Namespace Infragistics.Win.Printing
             Return Resources.Customizer.GetString(name, builtIn)
         End Function
 
-        ''' <summary>The document to preview; its pages are counted as the preview lays them out.</summary>
+        ''' <summary>The document to preview.</summary>
         Public Property Document As PrintDocument
-            Get
-                Return mDocument
-            End Get
-            Set(value As PrintDocument)
-                If mDocument IsNot Nothing Then
-                    RemoveHandler mDocument.BeginPrint, AddressOf Document_BeginPrint
-                    RemoveHandler mDocument.PrintPage, AddressOf Document_PrintPage
-                    RemoveHandler mDocument.EndPrint, AddressOf Document_EndPrint
-                End If
-                mDocument = value
-                If mDocument IsNot Nothing Then
-                    AddHandler mDocument.BeginPrint, AddressOf Document_BeginPrint
-                    AddHandler mDocument.PrintPage, AddressOf Document_PrintPage
-                    AddHandler mDocument.EndPrint, AddressOf Document_EndPrint
-                End If
-                mPageCount = 0
-                If value Is Nothing Then mPreview.Document = Nothing
-            End Set
-        End Property
 
-        Private Sub Document_BeginPrint(sender As Object, e As PrintEventArgs)
-            mCounted = 0
-        End Sub
-
-        Private Sub Document_PrintPage(sender As Object, e As PrintPageEventArgs)
-            mCounted += 1
-        End Sub
-
-        Private Sub Document_EndPrint(sender As Object, e As PrintEventArgs)
-            mPageCount = mCounted
+        Private Sub GoToPage(page As Integer)
+            mView.Page = Math.Max(0, Math.Min(page, mPages.Pages.Count - 1))
             ShowPageNumber()
         End Sub
 
-        Private Sub GoToPage(page As Integer)
-            mPreview.StartPage = Math.Max(0, Math.Min(page, mPageCount - 1))
-        End Sub
-
         Private Sub ShowPageNumber()
-            Dim shown As Integer = Math.Min(mPreview.StartPage + 1, Math.Max(mPageCount, 1))
-            mPageLabel.Text = String.Format(T("StatusBar_Page_X_OF_X", "Page {0} of {1}"), shown, mPageCount)
-        End Sub
-
-        ''' <summary>Raises Printing and, unless a handler cancels, prints the document.</summary>
-        Private Sub PrintDocument()
-            If mDocument Is Nothing Then Return
-            Dim args As New PrintingEventArgs
-            RaiseEvent Printing(Me, args)
-            If args.Cancel Then Return
-            mDocument.Print()
+            mPageLabel.Text = String.Format(T("StatusBar_Page_X_OF_X", "Page {0} of {1}"), Math.Min(mView.Page + 1, mPages.Pages.Count), mPages.Pages.Count)
         End Sub
 
         ''' <summary>
-        ''' Lays out the pages anew. Pages are laid out for the document's printer; with no
-        ''' printer installed there is nothing to lay them out for, and the status bar says so.
+        ''' Raises Printing and, unless a handler cancels, prints the document through its own
+        ''' print controller, on paper turned as its first previewed page was.
+        ''' </summary>
+        Private Sub PrintDocument()
+            If Document Is Nothing Then Return
+            Dim args As New PrintingEventArgs
+            RaiseEvent Printing(Me, args)
+            If args.Cancel Then Return
+            Dim landscape As Boolean = Document.DefaultPageSettings.Landscape
+            Document.DefaultPageSettings.Landscape = mPages.Landscape
+            Try
+                Document.Print()
+            Finally
+                Document.DefaultPageSettings.Landscape = landscape
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' Draws the pages. Pages are laid out for the document's printer; with no printer
+        ''' installed there is nothing to lay them out for, and the status bar says so.
         ''' </summary>
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
-            Dim usable As Boolean = mDocument IsNot Nothing AndAlso mDocument.PrinterSettings.IsValid
+            Dim usable As Boolean = Document IsNot Nothing AndAlso Document.PrinterSettings.IsValid
             mPrint.Enabled = usable
-            mPreview.Document = If(usable, mDocument, Nothing)
-            mPreview.StartPage = 0
+            mPages.Clear()
             If usable Then
-                mPreview.InvalidatePreview()
+                Dim controller As PrintController = Document.PrintController
+                Document.PrintController = mPages
+                Try
+                    Document.Print()
+                Finally
+                    Document.PrintController = controller
+                End Try
                 ShowPageNumber()
-            ElseIf mDocument IsNot Nothing Then
-                mPageLabel.Text = New InvalidPrinterException(mDocument.PrinterSettings).Message
+            ElseIf Document IsNot Nothing Then
+                mPageLabel.Text = New InvalidPrinterException(Document.PrinterSettings).Message
             End If
+            mView.Pages = mPages.Pages
+            GoToPage(0)
+        End Sub
+
+        Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
+            MyBase.OnFormClosed(e)
+            mView.Pages = Nothing
+            mPages.Clear()
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             MyBase.OnKeyDown(e)
             If e.KeyCode = Keys.Escape Then Close()
-            If e.KeyCode = Keys.PageDown Then GoToPage(mPreview.StartPage + 1)
-            If e.KeyCode = Keys.PageUp Then GoToPage(mPreview.StartPage - 1)
+            If e.KeyCode = Keys.PageDown Then GoToPage(mView.Page + 1)
+            If e.KeyCode = Keys.PageUp Then GoToPage(mView.Page - 1)
         End Sub
+
+        ''' <summary>
+        ''' A print controller that draws each page on a white image of its paper at 100 dots an
+        ''' inch (one dot a printer unit), turned when the page asks for landscape.
+        ''' </summary>
+        Private Class PageImages
+            Inherits PrintController
+
+            Public ReadOnly Pages As New List(Of Image)
+            ''' <summary>Whether the first page asked for landscape.</summary>
+            Public Landscape As Boolean
+            Private mGraphics As Graphics
+
+            Public Overrides ReadOnly Property IsPreview As Boolean
+                Get
+                    Return True
+                End Get
+            End Property
+
+            Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
+                Dim paper As PaperSize = e.PageSettings.PaperSize
+                If Pages.Count = 0 Then Landscape = e.PageSettings.Landscape
+                Dim page As New Bitmap(If(e.PageSettings.Landscape, paper.Height, paper.Width), If(e.PageSettings.Landscape, paper.Width, paper.Height))
+                page.SetResolution(100, 100)
+                Pages.Add(page)
+                mGraphics = Graphics.FromImage(page)
+                mGraphics.Clear(Color.White)
+                Return mGraphics
+            End Function
+
+            Public Overrides Sub OnEndPage(document As PrintDocument, e As PrintPageEventArgs)
+                mGraphics.Dispose()
+            End Sub
+
+            Public Sub Clear()
+                For Each page As Image In Pages
+                    page.Dispose()
+                Next
+                Pages.Clear()
+            End Sub
+        End Class
+
+        ''' <summary>
+        ''' Shows one page image: fitted to the window at Zoom 0, otherwise at Zoom times its size,
+        ''' with scroll bars when it is larger than the window.
+        ''' </summary>
+        Private Class PageView
+            Inherits ScrollableControl
+
+            Private mPages As List(Of Image)
+            Private mPage As Integer
+            Private mZoom As Double
+
+            Public Sub New()
+                DoubleBuffered = True
+                ResizeRedraw = True
+                AutoScroll = True
+                BackColor = SystemColors.AppWorkspace
+            End Sub
+
+            Public Property Pages As List(Of Image)
+                Get
+                    Return mPages
+                End Get
+                Set(value As List(Of Image))
+                    mPages = value
+                    Arrange()
+                End Set
+            End Property
+
+            Public Property Page As Integer
+                Get
+                    Return mPage
+                End Get
+                Set(value As Integer)
+                    mPage = value
+                    Arrange()
+                End Set
+            End Property
+
+            Public Property Zoom As Double
+                Get
+                    Return mZoom
+                End Get
+                Set(value As Double)
+                    mZoom = value
+                    Arrange()
+                End Set
+            End Property
+
+            Private ReadOnly Property Shown As Image
+                Get
+                    If mPages Is Nothing OrElse mPage < 0 OrElse mPage >= mPages.Count Then Return Nothing
+                    Return mPages(mPage)
+                End Get
+            End Property
+
+            ''' <summary>Where the page goes at the current zoom, 10 points from the edges.</summary>
+            Private Function PageRectangle() As Rectangle
+                Dim scale As Double = mZoom
+                If scale = 0 Then scale = Math.Max(0.01, Math.Min((ClientSize.Width - 20) / Shown.Width, (ClientSize.Height - 20) / Shown.Height))
+                Dim size As New Size(CInt(Shown.Width * scale), CInt(Shown.Height * scale))
+                Return New Rectangle(Math.Max(10, (ClientSize.Width - size.Width) \ 2), 10, size.Width, size.Height)
+            End Function
+
+            Private Sub Arrange()
+                AutoScrollMinSize = If(Shown Is Nothing OrElse mZoom = 0, Size.Empty, PageRectangle().Size + New Size(20, 20))
+                Invalidate()
+            End Sub
+
+            Protected Overrides Sub OnPaint(e As PaintEventArgs)
+                MyBase.OnPaint(e)
+                If Shown Is Nothing Then Return
+                Dim r As Rectangle = PageRectangle()
+                r.Offset(AutoScrollPosition)
+                e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                e.Graphics.DrawImage(Shown, r)
+                e.Graphics.DrawRectangle(Pens.Black, r)
+            End Sub
+        End Class
     End Class
 
     Public Class PagePrintingEventArgs
