@@ -99,7 +99,6 @@ Partial Public Class Errore
         GraphicContext.DrawImage(bmpScreenshot, 0, 0)
         ' The bitmap is disposed after printing, so every print must call GrabScreen first.
         bmpScreenshot.Dispose()
-        GraphicContext.Dispose()
         e.HasMorePages = False
     End Sub
 

@@ -85,7 +85,7 @@ Partial Public Class Nominativo
             d("TipoSocietà") = ValoreSe(Not Persona, TipoSocietà.Value)
             d("ABINumeroIscrizione") = ValoreSe(Not Persona, ABINumeroIscrizione.Text)
             d("CAB") = ValoreSe(Not Persona, CAB.Text)
-            d("TitolariEffettivi") = ValoreSe(Not Persona, Scelta(rbTitolareEffettivoSI, "S", rbTitolareEffettivoNO, "N"))
+            d("TitolariEffettivi") = Convertnulls(ValoreSe(Not Persona, Scelta(rbTitolareEffettivoSI, "S", rbTitolareEffettivoNO, "N")), "")
             d("TipologiaOperatore1") = ValoreSe(True, TipologiaOperatore1.Value)
             d("TipologiaOperatore2") = ValoreSe(True, TipologiaOperatore2.Value)
             d("Indirizzo") = Indirizzo.Text

@@ -38,8 +38,8 @@ Partial Public Class Segnalazioni
 
             'QUADRO A
             Testo.AppendLine("QUADRO A - Informazioni generali sulla segnalazione")
-            AggiungiRiga(Testo, "N° Segnalazione", ID)
-            If ProgRettifica > 0 Then AggiungiRiga(Testo, "Rettifica n°", ProgRettifica)
+            AggiungiRiga(Testo, "N° Segnalazione", CStr(ID))
+            If ProgRettifica > 0 Then AggiungiRiga(Testo, "Rettifica n°", CStr(ProgRettifica))
             AggiungiRiga(Testo, "Data della segnalazione", FormattaData(tbS.Campi("QA-DATASEGNALAZIONE")))
             AggiungiRiga(Testo, "Data di invio della segnalazione", FormattaData(tbS.Campi("QA-DATAINVIO")))
             Testo.AppendLine()

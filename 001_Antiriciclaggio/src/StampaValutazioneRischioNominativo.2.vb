@@ -9,7 +9,7 @@ Partial Module StampaValutazioneRischioNominativo
     ''' </summary>
     Function Testata_Scheda_Nominativo(ByVal FlagProvvisorio As Boolean, ByVal Codice As Long, ByVal Progressivo As Long, ByRef totale As Integer, ByRef salvay As Long, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByRef Nome As String, ByRef Cognome As String, ByRef TipoNominativo As String)
 
-        Dim appstampa As Stampa
+        Dim appstampa As Stampa = Stampa
         Dim j As Short
         Dim i As Integer
         Dim campo As campo_stampa

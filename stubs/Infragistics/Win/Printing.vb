@@ -37,7 +37,7 @@ Namespace Infragistics.Win.Printing
         Private ReadOnly mPrint As New ToolStripButton
         Private ReadOnly mZoom As New ToolStripComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
         Private ReadOnly mZoomValues As Double() = {0, 0.5, 0.75, 1, 1.5, 2}
-        Private ReadOnly mPages As New PageImages
+        Private ReadOnly mPages As New PageImages(100)
 
         Public Event Printing As PrintingEventHandler
 
@@ -98,7 +98,7 @@ Namespace Infragistics.Win.Printing
 
         ''' <summary>
         ''' Raises Printing and, unless a handler cancels, prints the document through its own
-        ''' print controller, on paper turned as its first previewed page was.
+        ''' print controller, page by page as images, on paper turned as its first previewed page was.
         ''' </summary>
         Private Sub PrintDocument()
             If Document Is Nothing Then Return
@@ -106,11 +106,14 @@ Namespace Infragistics.Win.Printing
             RaiseEvent Printing(Me, args)
             If args.Cancel Then Return
             Dim landscape As Boolean = Document.DefaultPageSettings.Landscape
+            Dim controller As PrintController = Document.PrintController
             Document.DefaultPageSettings.Landscape = mPages.Landscape
+            Document.PrintController = New PageImages(200, controller)
             Try
                 Document.Print()
             Finally
                 Document.DefaultPageSettings.Landscape = landscape
+                Document.PrintController = controller
             End Try
         End Sub
 
@@ -153,8 +156,10 @@ Namespace Infragistics.Win.Printing
         End Sub
 
         ''' <summary>
-        ''' A print controller that draws each page on a white image of its paper at 100 dots an
-        ''' inch (one dot a printer unit), turned when the page asks for landscape.
+        ''' A print controller that has each page drawn on a white image of its paper, turned when
+        ''' the page asks for landscape, at Dpi dots an inch and in hundredths of an inch as on a
+        ''' printer (an image of 100 dots an inch, enlarged Dpi / 100 times). With no Printer the images are kept for the preview; with one, each image is
+        ''' drawn on the printer's page, since text drawn straight on it lands out of place here.
         ''' </summary>
         Private Class PageImages
             Inherits PrintController
@@ -162,27 +167,51 @@ Namespace Infragistics.Win.Printing
             Public ReadOnly Pages As New List(Of Image)
             ''' <summary>Whether the first page asked for landscape.</summary>
             Public Landscape As Boolean
-            Private mGraphics As Graphics
+            Private ReadOnly mDpi As Integer
+            Private ReadOnly mPrinter As PrintController
+            Private mGraphics, mPrinterGraphics As Graphics
+
+            Public Sub New(dpi As Integer, Optional printer As PrintController = Nothing)
+                mDpi = dpi
+                mPrinter = printer
+            End Sub
 
             Public Overrides ReadOnly Property IsPreview As Boolean
                 Get
-                    Return True
+                    Return mPrinter Is Nothing
                 End Get
             End Property
 
+            Public Overrides Sub OnStartPrint(document As PrintDocument, e As PrintEventArgs)
+                If mPrinter IsNot Nothing Then mPrinter.OnStartPrint(document, e)
+            End Sub
+
+            Public Overrides Sub OnEndPrint(document As PrintDocument, e As PrintEventArgs)
+                If mPrinter IsNot Nothing Then mPrinter.OnEndPrint(document, e)
+            End Sub
+
             Public Overrides Function OnStartPage(document As PrintDocument, e As PrintPageEventArgs) As Graphics
+                If mPrinter IsNot Nothing Then mPrinterGraphics = mPrinter.OnStartPage(document, e)
                 Dim paper As PaperSize = e.PageSettings.PaperSize
                 If Pages.Count = 0 Then Landscape = e.PageSettings.Landscape
-                Dim page As New Bitmap(If(e.PageSettings.Landscape, paper.Height, paper.Width), If(e.PageSettings.Landscape, paper.Width, paper.Height))
+                Dim width As Integer = If(e.PageSettings.Landscape, paper.Height, paper.Width)
+                Dim height As Integer = If(e.PageSettings.Landscape, paper.Width, paper.Height)
+                Dim page As New Bitmap(width * mDpi \ 100, height * mDpi \ 100, Imaging.PixelFormat.Format24bppRgb)
                 page.SetResolution(100, 100)
                 Pages.Add(page)
                 mGraphics = Graphics.FromImage(page)
                 mGraphics.Clear(Color.White)
+                mGraphics.ScaleTransform(mDpi / 100.0!, mDpi / 100.0!)
                 Return mGraphics
             End Function
 
             Public Overrides Sub OnEndPage(document As PrintDocument, e As PrintPageEventArgs)
                 mGraphics.Dispose()
+                If mPrinter Is Nothing Then Return
+                Dim page As Image = Pages(Pages.Count - 1)
+                mPrinterGraphics.DrawImage(page, 0, 0, page.Width * 100 \ mDpi, page.Height * 100 \ mDpi)
+                Clear()
+                mPrinter.OnEndPage(document, e)
             End Sub
 
             Public Sub Clear()
