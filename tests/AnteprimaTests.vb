@@ -106,14 +106,50 @@ Public Class AnteprimaTests
             Dim lista As Antiriciclaggio.Prestazioni = ListaPrestazioni(r)
             Try
                 lista.TSMScheda.PerformClick()
-                lista.TSMScheda.PerformClick()
+                lista.SchedaCompletaconStampaNominativiToolStripMenuItem.PerformClick()
                 Dim Prima As String() = Pdf()
                 Stampa = True
                 lista.TSMLista.PerformClick()
-                Assert.Equal({"1 verticale scritta", "1 verticale scritta", "1 orizzontale scritta"}, Viste)
+                Assert.Equal({"1 verticale scritta", "3 verticale scritta", "1 orizzontale scritta"}, Viste)
                 ' A4 landscape, in points.
                 Assert.Contains("841 x 595", Stampato(Prima))
                 Assert.Equal("", r.Errori)
+            Finally
+                lista.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact> Public Sub Scheda_valutazione_del_rischio_e_liste_dei_nominativi_in_anteprima()
+        Using r As Registro = New Registro().Aperto()
+            r.Nominativo("ROSSI").TSBRegistra.PerformClick()
+            Dim lista As Antiriciclaggio.Nominativi = Antiriciclaggio.frmNominativi
+            Try
+                lista.UltraGrid1.Rows(0).Activate()
+                lista.TSMScheda.PerformClick()
+                lista.ModelloValutazioneRischioToolStripMenuItem.PerformClick()
+                lista.ListaNominativiattiviToolStripMenuItem.PerformClick()
+                Assert.Equal("", r.Errori)
+                Assert.Equal({"1 verticale scritta", "2 verticale scritta", "1 orizzontale scritta"}, Viste)
+            Finally
+                lista.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>The report's text is made for the rich-text print, whose pages need Windows: the test stops the job at its start.</summary>
+    <Fact> Public Sub La_stampa_della_segnalazione_ne_scrive_i_dati()
+        Using r As Registro = New Registro().Aperto()
+            r.Aggiungi("Segnalazioni_QuadroABC", "IDSegnalazione", 3, "ProgRettifica", 1, "Attivo", True, "QB-COGNOME", "Neri")
+            Dim lista As New Antiriciclaggio.Segnalazioni
+            lista.Show()
+            Try
+                AddHandler lista.PrintDocument.BeginPrint, Sub(s, e) e.Cancel = True
+                lista.UltraGrid1.Rows(0).Activate()
+                lista.TSBStampa.PerformClick()
+                Assert.Equal("", r.Errori)
+                Assert.Contains("N° Segnalazione: 3", lista.RichTextBox1.Text)
+                Assert.Contains("Cognome: Neri", lista.RichTextBox1.Text)
             Finally
                 lista.Close()
             End Try

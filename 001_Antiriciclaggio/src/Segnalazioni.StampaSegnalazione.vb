@@ -49,7 +49,7 @@ Partial Public Class Segnalazioni
             Dim TipoOperatore As Long = CLng(Convertnulls(tbS.Campi("QB-TIPOOPERATORE"), 0))
             Dim rsTipi As Recordset = DBMain.OpenRecordset("SELECT Codice, Descrizione FROM TipiOperatori", "")
             Riga = rsTipi.FindRow("Codice = " & TipoOperatore)
-            AggiungiRiga(Testo, "Tipo", IIf(Riga Is Nothing, "", Convertnulls(Riga("Descrizione"), "")))
+            AggiungiRiga(Testo, "Tipo", If(Riga Is Nothing, "", Convertnulls(Riga("Descrizione"), "")))
             rsTipi.Close()
             rsTipi = Nothing
             AggiungiRiga(Testo, "Codice Identificativo", tbS.Campi("QB-IDENTIFICATIVO"))
@@ -97,13 +97,13 @@ Partial Public Class Segnalazioni
             ' Reasons are unique only within an operator type, so both codes find the description.
             Dim rsCausali As Recordset = DBMain.OpenRecordset("SELECT Codice, CodiceOperatore, Descrizione FROM Causali", "")
             Riga = rsCausali.FindRow("Codice = " & CLng(Convertnulls(tbS.Campi("QC-CAUSALE"), 0)) & " AND CodiceOperatore = " & TipoOperatore)
-            AggiungiRiga(Testo, "Causale", IIf(Riga Is Nothing, "", Convertnulls(Riga("Descrizione"), "")))
+            AggiungiRiga(Testo, "Causale", If(Riga Is Nothing, "", Convertnulls(Riga("Descrizione"), "")))
             rsCausali.Close()
             rsCausali = Nothing
             Dim rsValute As Recordset = DBMain.OpenRecordset("SELECT CodiceUIC, Descrizione FROM Valute", "")
             Riga = rsValute.FindRow("CodiceUIC = " & CLng(Convertnulls(tbS.Campi("QC-DIVISA"), 0)))
             AggiungiRiga(Testo, "Importo operazione", Format(Convertnulls(tbS.Campi("QC-IMPORTO"), 0), "#,##0.00"))
-            AggiungiRiga(Testo, "Divisa", IIf(Riga Is Nothing, "", Convertnulls(Riga("Descrizione"), "")))
+            AggiungiRiga(Testo, "Divisa", If(Riga Is Nothing, "", Convertnulls(Riga("Descrizione"), "")))
             rsValute.Close()
             rsValute = Nothing
             Testo.AppendLine("Descrizione dell'operazione:")
