@@ -170,8 +170,8 @@ Namespace Infragistics.Win.UltraWinTabControl
 
     ''' <summary>
     ''' A TabControl whose pages are those of its visible UltraTabs, in the order of Tabs.
-    ''' SelectedTabChanged is raised when the user or the code selects another tab, not while
-    ''' the control is being initialized.
+    ''' SelectedTabChanged is raised when the user or the code selects another tab, and at the end
+    ''' of the initialization for the tab then selected, not while the control is being initialized.
     ''' </summary>
     Public MustInherit Class UltraTabControlBase
         Inherits System.Windows.Forms.TabControl
@@ -232,7 +232,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             mInitializing = False
             RebuildPages()
-            mLastSelected = SelectedTab
+            CheckSelection()
         End Sub
 
         ''' <summary>Puts on the tab row the pages of the visible tabs, keeping the selection.</summary>
@@ -277,6 +277,20 @@ Namespace Infragistics.Win.UltraWinTabControl
             Next
         End Sub
 
+        ''' <summary>
+        ''' A scaled tab control resizes its pages before they scale their controls: their layout waits
+        ''' till then, so that the controls keep the place the designer gave them, scaled.
+        ''' </summary>
+        Protected Overrides Sub ScaleCore(dx As Single, dy As Single)
+            For Each page As Control In TabPages
+                page.SuspendLayout()
+            Next
+            MyBase.ScaleCore(dx, dy)
+            For Each page As Control In TabPages
+                page.ResumeLayout()
+            Next
+        End Sub
+
         Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
             MyBase.OnSelecting(e)
             If mRebuilding OrElse e.TabPage Is Nothing Then Return
@@ -291,12 +305,12 @@ Namespace Infragistics.Win.UltraWinTabControl
         End Sub
 
         Private Sub CheckSelection()
-            If mRebuilding Then Return
+            If mRebuilding OrElse mInitializing Then Return
             Dim current As UltraTab = SelectedTab
             If current Is mLastSelected Then Return
             Dim previous As UltraTab = mLastSelected
             mLastSelected = current
-            If Not mInitializing Then OnSelectedTabChanged(New SelectedTabChangedEventArgs(current, previous))
+            OnSelectedTabChanged(New SelectedTabChangedEventArgs(current, previous))
         End Sub
 
         Protected Overridable Sub OnSelectedTabChanged(e As SelectedTabChangedEventArgs)
