@@ -315,14 +315,15 @@ Namespace Infragistics.Win.UltraWinEditors
                 Return mValue
             End Get
             Set(value As Object)
-                SetValue(value)
-                ShowValue()
+                SetValue(value, True)
             End Set
         End Property
 
-        Private Sub SetValue(value As Object)
+        ''' <summary>ValueChanged comes after the entry of the value is shown (show), so that its handlers read the new Text.</summary>
+        Private Sub SetValue(value As Object, Optional show As Boolean = False)
             Dim changed As Boolean = Not ValueList.SameValue(mValue, value) OrElse (mValue Is Nothing) <> (value Is Nothing)
             mValue = value
+            If show Then ShowValue()
             If changed Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Sub
 
