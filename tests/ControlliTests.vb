@@ -30,6 +30,20 @@ Public Class ControlliTests
         End Try
     End Sub
 
+    ''' <summary>Anadit's four serial boxes show at their designed width of 30, ready to be typed into.</summary>
+    <Fact> Public Sub Le_caselle_del_numero_di_serie_si_vedono()
+        Registro.Aperto()
+        Dim f As New Antiriciclaggio.Anadit
+        f.Show()
+        Try
+            For Each casella As ToolStripTextBox In {f.TLTKey1, f.TLTKey2, f.TLTKey3, f.TLTKey4}
+                Assert.Equal(30, casella.Bounds.Width)
+            Next
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>The customer list that Prestazione's and Segnalazione's Aggiungi open lists the customers at once.</summary>
     <Fact> Public Sub La_lista_dei_nominativi_si_apre_piena()
         Registro.Aperto()

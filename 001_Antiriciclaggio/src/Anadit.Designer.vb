@@ -1628,6 +1628,7 @@ Partial Class Anadit
         Me.TLTKey1.MaxLength = 3
         Me.TLTKey1.Name = "TLTKey1"
         Me.TLTKey1.Size = New System.Drawing.Size(30, 29)
+        Me.TLTKey1.TextBox.MinimumSize = New System.Drawing.Size(30, 0)
         '
         'ToolStripLabel1
         '
@@ -1642,6 +1643,7 @@ Partial Class Anadit
         Me.TLTKey2.MaxLength = 3
         Me.TLTKey2.Name = "TLTKey2"
         Me.TLTKey2.Size = New System.Drawing.Size(30, 29)
+        Me.TLTKey2.TextBox.MinimumSize = New System.Drawing.Size(30, 0)
         '
         'ToolStripLabel2
         '
@@ -1656,6 +1658,7 @@ Partial Class Anadit
         Me.TLTKey3.MaxLength = 3
         Me.TLTKey3.Name = "TLTKey3"
         Me.TLTKey3.Size = New System.Drawing.Size(30, 29)
+        Me.TLTKey3.TextBox.MinimumSize = New System.Drawing.Size(30, 0)
         '
         'ToolStripLabel4
         '
@@ -1670,6 +1673,7 @@ Partial Class Anadit
         Me.TLTKey4.MaxLength = 3
         Me.TLTKey4.Name = "TLTKey4"
         Me.TLTKey4.Size = New System.Drawing.Size(30, 29)
+        Me.TLTKey4.TextBox.MinimumSize = New System.Drawing.Size(30, 0)
         '
         'ToolStripLabel5
         '

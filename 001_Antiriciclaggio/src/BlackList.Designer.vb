@@ -156,6 +156,7 @@ Partial Class BlackList
         Me.TSTNominativo.MaxLength = 255
         Me.TSTNominativo.Name = "TSTNominativo"
         Me.TSTNominativo.Size = New System.Drawing.Size(270, 27)
+        Me.TSTNominativo.TextBox.MinimumSize = New System.Drawing.Size(270, 0)
         '
         'ToolStripSeparator2
         '
@@ -176,6 +177,7 @@ Partial Class BlackList
         Me.TSTNDoc.MaxLength = 255
         Me.TSTNDoc.Name = "TSTNDoc"
         Me.TSTNDoc.Size = New System.Drawing.Size(150, 27)
+        Me.TSTNDoc.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'ToolStripSeparator4
         '
