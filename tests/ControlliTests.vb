@@ -11,6 +11,9 @@ Public Class ControlliTests
     Implements IDisposable
 
     Private ReadOnly Registro As New Registro
+    Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
+    Private VecchiaCartella As String, Copiato As Boolean
+    Private Login As Antiriciclaggio.Login
 
     ''' <summary>Anadit scales itself from 800x600 in its Load; every page keeps its group boxes inside.</summary>
     <Fact> Public Sub Le_pagine_tengono_i_controlli_al_loro_posto()
@@ -58,41 +61,83 @@ Public Class ControlliTests
         End Try
     End Sub
 
+    ''' <summary>Login at the start of the program, on the test's archive folder, after Crea nuovo Registro.</summary>
+    Private Function NuovoRegistro() As Antiriciclaggio.Login
+        VecchiaCartella = GetSetting("CometaAntiriciclaggio", "Settings", "Dirlav", "")
+        SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", Registro.Archivi)
+        ' Login reads its own version from Application.StartupPath, the runner's folder here.
+        Copiato = Not File.Exists(Eseguibile)
+        If Copiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
+        Login = New Antiriciclaggio.Login
+        Login.Show()
+        Login.BTNNuovaSocietà.PerformClick()
+        Return Login
+    End Function
+
+    Private Sub Entra()
+        Login.Nome.Text = "ADMIN"
+        Login.Password.Text = "admin"
+        Login.BTNOK.PerformClick()
+    End Sub
+
+    Private Sub CambiaUtente()
+        Antiriciclaggio.frmMain.GetType().GetMethod("CambiaUtente", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Antiriciclaggio.frmMain, Nothing)
+    End Sub
+
     ''' <summary>
     ''' With a register there, Crea nuovo Registro chooses the new one by its value; OK then enters it,
     ''' and so it does again after File › Cambia utente, which chooses it again the same way.
     ''' </summary>
     <Fact> Public Sub Il_registro_scelto_dal_programma_fa_entrare()
-        Dim VecchiaCartella As String = GetSetting("CometaAntiriciclaggio", "Settings", "Dirlav", "")
-        ' Login reads its own version from Application.StartupPath, the runner's folder here.
-        Dim Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
-        Dim Copiato As Boolean = Not File.Exists(Eseguibile)
-        If Copiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
-        SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", Registro.Archivi)
-        Dim login As New Antiriciclaggio.Login
+        NuovoRegistro().BTNNuovaSocietà.PerformClick()
+        Assert.Equal("02 - VERSIONE DIMOSTRATIVA", Login.Società.Text)
+        For Each volta As Integer In {1, 2}
+            Dim Messaggi As Integer = Registro.Messaggi
+            Entra()
+            Assert.Equal(Messaggi, Registro.Messaggi)
+            Assert.True(Antiriciclaggio.frmMain.Visible)
+            CambiaUtente()
+            Assert.Equal("02 - VERSIONE DIMOSTRATIVA", Login.Società.Text)
+        Next
+    End Sub
+
+    ''' <summary>When the update service offers a new version, the mouse on Main's LiveUpdate panel shows its tip.</summary>
+    <Fact> Public Sub Il_pannello_LiveUpdate_mostra_il_suggerimento()
+        NuovoRegistro()
+        Entra()
+        Dim main As Antiriciclaggio.Main = Antiriciclaggio.frmMain
         Try
-            login.Show()
-            login.BTNNuovaSocietà.PerformClick()
-            login.BTNNuovaSocietà.PerformClick()
-            Assert.Equal("02 - VERSIONE DIMOSTRATIVA", login.Società.Text)
-            For Each volta As Integer In {1, 2}
-                login.Nome.Text = "ADMIN"
-                login.Password.Text = "admin"
-                Dim Messaggi As Integer = Registro.Messaggi
-                login.BTNOK.PerformClick()
-                Assert.Equal(Messaggi, Registro.Messaggi)
-                Assert.True(Antiriciclaggio.frmMain.Visible)
-                Antiriciclaggio.frmMain.GetType().GetMethod("CambiaUtente", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Antiriciclaggio.frmMain, Nothing)
-                Assert.Equal("02 - VERSIONE DIMOSTRATIVA", login.Società.Text)
-            Next
+            ' What the update thread hands to the form when the service offers a newer version.
+            main.VersioneLiveUpdateOnLine.Text = "9.0.0.0"
+            Dim barra As ToolStrip = main.UltraStatusBar1
+            Dim pannello As ToolStripItem = main.UltraStatusBar1.Panels("LiveUpdate")
+            ' The user brings the panel into view (Main may be larger than the screen) and points at it.
+            Dim Centro As New Point(pannello.Bounds.Left + pannello.Width \ 2, pannello.Bounds.Top + pannello.Height \ 2)
+            Dim Punto As Point = barra.PointToScreen(Centro)
+            main.Location = New Point(main.Left - Punto.X + Screen.PrimaryScreen.Bounds.Width \ 2, main.Top - Punto.Y + Screen.PrimaryScreen.Bounds.Height \ 2)
+            Application.DoEvents()
+            Cursor.Position = barra.PointToScreen(Centro)
+            Dim Fine As Date = Now.AddSeconds(3)
+            Dim Mostrato As Object = Nothing
+            Do While Mostrato Is Nothing AndAlso Now < Fine
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+                ' The item whose tip the tool strip shows (Mono's ToolStrip keeps it in this field).
+                Mostrato = GetType(ToolStrip).GetField("tooltip_currently_showing", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(barra)
+            Loop
+            Assert.Same(pannello, Mostrato)
+            Assert.StartsWith("LiveUpdate ha rilevato un nuovo aggiornamento", pannello.ToolTipText)
         Finally
-            login.Close()
-            SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
-            If Copiato Then File.Delete(Eseguibile)
+            CambiaUtente()
         End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If Login IsNot Nothing Then
+            Login.Close()
+            SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
+            If Copiato Then File.Delete(Eseguibile)
+        End If
         Registro.Dispose()
     End Sub
 End Class

@@ -115,7 +115,7 @@ Namespace Infragistics.Win.UltraWinStatusBar
         End Function
     End Class
 
-    ''' <summary>A StatusStrip of keyed panels; a clock keeps the Date and Time panels current.</summary>
+    ''' <summary>A StatusStrip of keyed panels that show their tool tips; a clock keeps the Date and Time panels current.</summary>
     Public Class UltraStatusBar
         Inherits StatusStrip
 
@@ -125,6 +125,7 @@ Namespace Infragistics.Win.UltraWinStatusBar
         Public Sub New()
             mPanels = New UltraStatusPanelsCollection(Me)
             SizingGrip = False
+            ShowItemToolTips = True
         End Sub
 
         Public ReadOnly Property Panels As UltraStatusPanelsCollection
