@@ -12,9 +12,6 @@ Imports Xunit
 Public Class ArchiviTests
     Implements IDisposable
 
-    ' A file dialog of the attachments is answered with the file in Scelto.
-    Private Scelto As String
-    Private Dialogo As OpenFileDialog
     Private Ripristini As Integer
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
 
@@ -22,12 +19,6 @@ Public Class ArchiviTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             ' The restore dialog is left with Chiudi.
             If TypeOf f Is Antiriciclaggio.RipristinoEsegui AndAlso f.Visible Then Ripristini += 1 : DirectCast(f, Antiriciclaggio.RipristinoEsegui).TSBChiudi.PerformClick()
-            ' Mono's file dialog: the name typed in its box, then Apri.
-            If f.GetType().Name = "DialogForm" AndAlso Dialogo IsNot Nothing Then
-                Dim privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-                CType(GetType(FileDialog).GetField("fileNameComboBox", privato).GetValue(Dialogo), ComboBox).Text = Scelto
-                CType(GetType(FileDialog).GetField("openSaveButton", privato).GetValue(Dialogo), Button).PerformClick()
-            End If
         Next
     End Sub
 
@@ -157,15 +148,15 @@ Public Class ArchiviTests
     ''' </summary>
     Private Function NuovoConAllegato(ByVal r As Registro) As Antiriciclaggio.Nominativo
         Dim f As Antiriciclaggio.Nominativo = r.Nominativo("ROSSI")
-        Scelto = Path.Combine(r.Archivi, "documento.pdf")
-        File.WriteAllText(Scelto, "%PDF-1.4 documento")
+        r.Scelto = Path.Combine(r.Archivi, "documento.pdf")
+        File.WriteAllText(r.Scelto, "%PDF-1.4 documento")
         f.tabModelloValutazioneRischio.SelectedTab = f.tabModelloValutazioneRischio.Tabs(2)
         Dim a As Antiriciclaggio.Allegati = f.Allegati1
         a.pckTipoFoto.Value = "PDF"
         a.txtDescriFoto.Text = "CARTA D'IDENTITA"
-        Dialogo = a.OpenFileDialog1
+        r.Dialogo = a.OpenFileDialog1
         a.BtnAcrobat.PerformClick()
-        Dialogo = Nothing
+        r.Dialogo = Nothing
         a.btnSalvaImg.PerformClick()
         Return f
     End Function

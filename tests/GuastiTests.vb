@@ -13,9 +13,6 @@ Public Class GuastiTests
     Implements IDisposable
 
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
-    ' The file the attachments' file dialog is answered with.
-    Private Scelto As String
-    Private Dialogo As OpenFileDialog
     ' What the telephone activation showed before it was cancelled.
     Private Telefonata As String
     Private ReadOnly Aperte As New List(Of Antiriciclaggio.Anadit)
@@ -32,12 +29,6 @@ Public Class GuastiTests
                 Dim t As Antiriciclaggio.AttivazioneTelefonica = DirectCast(f, Antiriciclaggio.AttivazioneTelefonica)
                 Telefonata = t.Nserie.Text & " " & t.CodiceAttivazione.Text
                 t.UlbAnnulla.PerformClick()
-            End If
-            ' Mono's file dialog: the name typed in its box, then Apri.
-            If f.GetType().Name = "DialogForm" AndAlso Dialogo IsNot Nothing Then
-                Dim privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-                CType(GetType(FileDialog).GetField("fileNameComboBox", privato).GetValue(Dialogo), ComboBox).Text = Scelto
-                CType(GetType(FileDialog).GetField("openSaveButton", privato).GetValue(Dialogo), Button).PerformClick()
             End If
         Next
     End Sub
@@ -112,16 +103,14 @@ Public Class GuastiTests
     ''' <summary>An attachment saved without a description is refused; with one, Salva adds it.</summary>
     <Fact> Public Sub Un_allegato_dopo_uno_rifiutato()
         Using r As Registro = New Registro().Aperto()
-            ' The cursor as the program starts, whatever an earlier test left.
-            Cursor.Current = Cursors.Default
             Dim f As Antiriciclaggio.Nominativo = r.Nominativo("ROSSI")
             Try
-                Scelto = Path.Combine(r.Archivi, "documento.pdf")
-                File.WriteAllText(Scelto, "%PDF-1.4 documento")
+                r.Scelto = Path.Combine(r.Archivi, "documento.pdf")
+                File.WriteAllText(r.Scelto, "%PDF-1.4 documento")
                 f.tabModelloValutazioneRischio.SelectedTab = f.tabModelloValutazioneRischio.Tabs(2)
                 Dim a As Antiriciclaggio.Allegati = f.Allegati1
                 a.pckTipoFoto.Value = "PDF"
-                Dialogo = a.OpenFileDialog1
+                r.Dialogo = a.OpenFileDialog1
                 a.BtnAcrobat.PerformClick()
                 a.btnSalvaImg.PerformClick()
                 Assert.Equal(1, r.Messaggi)

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
 
 ' The tests share the program's globals (DBMain, the open forms), so they run one at a time.
@@ -21,6 +22,9 @@ Friend Class Registro
     Public ReadOnly Master As String = Path.Combine(Archivi, "Master")
     Public Messaggi As Integer
     Public Errori As String = ""
+    ' A file dialog set in Dialogo is answered with the file in Scelto.
+    Public Dialogo As OpenFileDialog
+    Public Scelto As String
     Private WithEvents Risponditore As New Timer With {.Interval = 200}
     Private ReadOnly Eseguibile As String = Path.Combine(Application.StartupPath, "Antiriciclaggio.exe")
     Private ReadOnly EseguibileCopiato As Boolean = Not File.Exists(Eseguibile)
@@ -37,6 +41,12 @@ Friend Class Registro
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If f.GetType().Name = "MessageBoxForm" Then Messaggi += 1 : f.DialogResult = DialogResult.Yes
             If TypeOf f Is Antiriciclaggio.Errore Then Errori &= DirectCast(f, Antiriciclaggio.Errore).ex.ToString() & vbLf : f.Close()
+            ' Mono's file dialog: the name typed in its box, then Apri.
+            If f.GetType().Name = "DialogForm" AndAlso Dialogo IsNot Nothing Then
+                Dim privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                CType(GetType(FileDialog).GetField("fileNameComboBox", privato).GetValue(Dialogo), ComboBox).Text = Scelto
+                CType(GetType(FileDialog).GetField("openSaveButton", privato).GetValue(Dialogo), Button).PerformClick()
+            End If
         Next
     End Sub
 
