@@ -523,6 +523,7 @@ Public Class ListaNominativi
             ' loading rows. Every later tab change reloads the grid through RiempiGrid.
             If Not b Then
                 b = True
+                Cursor.Current = MyCursor
                 Return
             End If
 

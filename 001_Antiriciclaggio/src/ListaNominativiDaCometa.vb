@@ -187,6 +187,7 @@ Public Class ListaNominativiDaCometa
             Cursor.Current = Cursors.WaitCursor
             If PrimaVolta = False Then
                 PrimaVolta = True
+                Cursor.Current = Cursore
                 Exit Sub
             End If
             RiempiGrid()

@@ -322,6 +322,7 @@ Public Class ListaRappresentanti
             ' only that first event is skipped. Later tab changes, and TSBAggiorna, always reload.
             If Prima = False Then
                 Prima = True
+                System.Windows.Forms.Cursor.Current = Cur
                 Exit Sub
             End If
 

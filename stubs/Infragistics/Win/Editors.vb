@@ -683,14 +683,10 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.OnLeave(e)
         End Sub
 
-        ''' <summary>An empty editor's calendar opens on today.</summary>
-        Protected Overrides Sub OnDropDown(e As EventArgs)
-            If mEmpty Then
-                mSetting = True
-                MyBase.Value = Date.Today
-                mSetting = False
-            End If
-            MyBase.OnDropDown(e)
+        ''' <summary>An empty editor's calendar opens on today, which it takes (Mono drops the calendar down from its mouse handler, calling neither OnDropDown nor OnCloseUp).</summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If mEmpty AndAlso Not mReadOnly AndAlso e.X >= ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 2 Then SetState(False, Date.Today)
+            MyBase.OnMouseDown(e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
