@@ -61,6 +61,23 @@ Public Class ControlliTests
         End Try
     End Sub
 
+    ''' <summary>A new customer's Tipologia 1 is filled as it opens (BeforeDropDown): the first click opens it with the types.</summary>
+    <Fact> Public Sub La_tendina_si_apre_al_primo_clic()
+        Registro.Aperto()
+        Dim f As Antiriciclaggio.Nominativo = Registro.NuovoNominativo()
+        Dim Tendina As Infragistics.Win.UltraWinEditors.UltraComboEditor = f.TipologiaOperatore1
+        Try
+            Application.DoEvents()
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Tendina, {New MouseEventArgs(MouseButtons.Left, 1, Tendina.Width - 5, 5, 0)})
+            Assert.True(Tendina.DroppedDown)
+            Assert.True(Tendina.Items.Count > 1)
+        Finally
+            Tendina.DroppedDown = False
+            f.Close()
+            Antiriciclaggio.frmNominativi.Close()
+        End Try
+    End Sub
+
     ''' <summary>Login at the start of the program, on the test's archive folder, after Crea nuovo Registro.</summary>
     Private Function NuovoRegistro() As Antiriciclaggio.Login
         VecchiaCartella = GetSetting("CometaAntiriciclaggio", "Settings", "Dirlav", "")

@@ -213,6 +213,7 @@ Namespace Infragistics.Win.UltraWinEditors
         Private mSyncing As Boolean
         Private mReadOnly As Boolean
         Private mBorderOuter, mBorderInner As UIElementBorderStyle
+        Private mBefore As CancelEventArgs
 
         Public Event ValueChanged As EventHandler
         Public Event BeforeDropDown As CancelEventHandler
@@ -412,9 +413,27 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.OnTextChanged(e)
         End Sub
 
+        ''' <summary>Mono sizes the list (and opens none while it is empty) before it raises DropDown, so
+        ''' BeforeDropDown, whose handlers may fill the list, comes before the click or key that opens it.</summary>
+        Private Sub BeforeOpening()
+            If DroppedDown Then Return
+            mBefore = New CancelEventArgs
+            RaiseEvent BeforeDropDown(Me, mBefore)
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If e.Button = MouseButtons.Left Then BeforeOpening()
+            MyBase.OnMouseDown(e)
+            mBefore = Nothing
+        End Sub
+
         Protected Overrides Sub OnDropDown(e As EventArgs)
-            Dim cancel As New CancelEventArgs
-            RaiseEvent BeforeDropDown(Me, cancel)
+            Dim cancel As CancelEventArgs = mBefore
+            mBefore = Nothing
+            If cancel Is Nothing Then
+                cancel = New CancelEventArgs
+                RaiseEvent BeforeDropDown(Me, cancel)
+            End If
             If cancel.Cancel OrElse mReadOnly Then
                 BeginInvoke(New MethodInvoker(Sub() DroppedDown = False))
                 Return
@@ -429,7 +448,9 @@ Namespace Infragistics.Win.UltraWinEditors
                 e.SuppressKeyPress = True
                 Return
             End If
+            If (e.KeyCode = Keys.F4 AndAlso Not e.Alt) OrElse (e.Alt AndAlso (e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up)) Then BeforeOpening()
             MyBase.OnKeyDown(e)
+            mBefore = Nothing
         End Sub
 
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
