@@ -117,6 +117,31 @@ Public Class GriglieTests
         End Using
     End Sub
 
+    ''' <summary>Segnalazione opened with Variazione, Quadro F: a click on the Tipo Legame cell shows its list at the stored entry; the one chosen is registered.</summary>
+    <Fact> Public Sub Il_tipo_legame_del_quadro_F_si_sceglie()
+        Using r As Registro = New Registro().Aperto()
+            r.Aggiungi("Segnalazioni_QuadroABC", "IDSegnalazione", 1, "ProgRettifica", 1, "Attivo", True, "QB-COGNOME", "Rossi")
+            r.Aggiungi("NominativiProvvisori", "Codice", 7, "Progressivo", 1, "Tipo", "P", "Cognome", "VERDI")
+            r.Aggiungi("Segnalazioni_QuadroF", "IDSegnalazione", 1, "ProgRettifica", 1, "IDNominativo", 7, "QF-TIPOLEGAME", "09")
+            Dim f As New Antiriciclaggio.Segnalazione
+            f.EditMode = Antiriciclaggio.Segnalazione.DataEditMode.Edit
+            f.Edit(1, 1)
+            f.Show()
+            f.UltraTabControl1.Tabs(5).Selected = True
+            Application.DoEvents()
+            Dim g As DataGridView = f.UltraGrid3
+            Clic(g, Cella(g, "TipoLegame", 0))
+            Dim Tendina As ComboBox = TryCast(g.EditingControl, ComboBox)
+            Assert.NotNull(Tendina)
+            Assert.Equal("Per altro", Tendina.Text)
+            Tendina.SelectedIndex = 1
+            f.TSBRegistra.PerformClick()
+
+            Assert.Equal("08", r.Valore("SELECT [QF-TIPOLEGAME] FROM Segnalazioni_QuadroF WHERE IDSegnalazione = 1 AND ProgRettifica = 1"))
+            Assert.Equal("", r.Errori)
+        End Using
+    End Sub
+
     <Fact> Public Sub Rimuovi_toglie_il_cliente_dalla_griglia()
         Using r As Registro = New Registro().Aperto()
             ' A new service (Prestazioni's Nuovo), tab Clienti with one party; its row clicked, then Rimuovi.

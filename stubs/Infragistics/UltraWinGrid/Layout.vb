@@ -333,6 +333,9 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Friend Property Relation As DataRelation
 
+        ''' <summary>The table whose fields the band shows, once bound.</summary>
+        Friend Property Table As DataTable
+
         Friend ReadOnly Property Layout As UltraGridLayout
             Get
                 Return mLayout
@@ -437,7 +440,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Default Public ReadOnly Property Item(index As Integer) As UltraGridColumn
             Get
-                Return mList(index)
+                Return Indexed()(index)
             End Get
         End Property
 
@@ -452,7 +455,15 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
 
         Friend Function IndexOf(col As UltraGridColumn) As Integer
-            Return mList.IndexOf(col)
+            Return Indexed().IndexOf(col)
+        End Function
+
+        ''' <summary>The order of Index: a bound band's fields in the order of its table, then the unbound columns.</summary>
+        Private Function Indexed() As List(Of UltraGridColumn)
+            Dim table As DataTable = mBand.Table
+            If table Is Nothing Then Return mList
+            Dim bound As Func(Of UltraGridColumn, Boolean) = Function(c) c.Key IsNot Nothing AndAlso table.Columns.Contains(c.Key)
+            Return mList.Where(bound).OrderBy(Function(c) table.Columns(c.Key).Ordinal).Concat(mList.Where(Function(c) Not bound(c))).ToList()
         End Function
 
         Friend Function Find(key As String) As UltraGridColumn

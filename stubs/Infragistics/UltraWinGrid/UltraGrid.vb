@@ -220,6 +220,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Sub SyncBands()
             Dim bands As BandsCollection = mLayout.BandList
             If mView Is Nothing OrElse mView.Table Is Nothing Then
+                bands(0).Table = Nothing
                 bands.SetChild(Nothing)
                 Return
             End If
@@ -234,6 +235,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Private Shared Sub SyncColumns(band As UltraGridBand, table As DataTable)
+            band.Table = table
             For Each dc As DataColumn In table.Columns
                 If Not band.Columns.Exists(dc.ColumnName) Then band.Columns.Add(dc.ColumnName)
             Next
@@ -665,10 +667,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 Case CellKind.Button
                     gc = New DataGridViewButtonColumn
                 Case CellKind.Combo
+                    ' The cells hold the entries' texts: Mono's combo cell neither shows a value member's text nor edits it.
                     Dim cc As New DataGridViewComboBoxColumn
-                    cc.DataSource = New List(Of ValueListItem)(col.ValueList.ValueListItems)
-                    cc.ValueMember = "DataValue"
-                    cc.DisplayMember = "DisplayText"
+                    cc.Items.AddRange(col.ValueList.ValueListItems.Select(Function(v) CObj(v.DisplayText)).ToArray())
                     cc.DisplayStyle = DataGridViewComboBoxDisplayStyle.DropDownButton
                     gc = cc
                 Case Else
@@ -744,7 +745,7 @@ Namespace Infragistics.Win.UltraWinGrid
                         cell.Value = NoImage
                     Case CellKind.Combo
                         Dim item As ValueListItem = If(col.ValueList Is Nothing, Nothing, col.ValueList.FindByDataValue(raw))
-                        If item IsNot Nothing Then cell.Value = item.DataValue
+                        If item IsNot Nothing Then cell.Value = item.DisplayText
                     Case CellKind.Button
                         cell.Value = FormatValue(col, raw)
                     Case Else
@@ -900,7 +901,7 @@ Namespace Infragistics.Win.UltraWinGrid
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse mBusy > 0 Then Return
             Dim cell As DataGridViewCell = MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex)
             Dim col As UltraGridColumn = ColumnFor(RowAt(e.RowIndex), e.ColumnIndex)
-            If Not cell.ReadOnly AndAlso TypeOf cell Is DataGridViewTextBoxCell AndAlso col IsNot Nothing AndAlso
+            If Not cell.ReadOnly AndAlso (TypeOf cell Is DataGridViewTextBoxCell OrElse TypeOf cell Is DataGridViewComboBoxCell) AndAlso col IsNot Nothing AndAlso
                (col.EffectiveCellClickAction = CellClickAction.Edit OrElse col.EffectiveCellClickAction = CellClickAction.EditAndSelectText) Then
                 If BeginEdit(col.EffectiveCellClickAction = CellClickAction.EditAndSelectText) Then mEditClick = Date.Now
             End If
@@ -910,8 +911,15 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnEditingControlShowing(e)
             If e.Control Is mEditor Then Return
             If mEditor IsNot Nothing Then RemoveHandler mEditor.MouseDown, AddressOf Editor_MouseDown
+            If TypeOf mEditor Is ComboBox Then RemoveHandler DirectCast(mEditor, ComboBox).SelectedIndexChanged, AddressOf Editor_Changed
             mEditor = e.Control
             AddHandler mEditor.MouseDown, AddressOf Editor_MouseDown
+            If TypeOf mEditor Is ComboBox Then AddHandler DirectCast(mEditor, ComboBox).SelectedIndexChanged, AddressOf Editor_Changed
+        End Sub
+
+        ''' <summary>An entry chosen in a value list's cell is the cell's new value (Mono's combo editor does not tell the grid).</summary>
+        Private Sub Editor_Changed(sender As Object, e As EventArgs)
+            If IsCurrentCellInEditMode AndAlso sender Is EditingControl Then NotifyCurrentCellDirty(True)
         End Sub
 
         ''' <summary>The second click of a double-click lands on the editor that the first click opened: it is still a double-click on the row.</summary>
@@ -965,6 +973,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim col As UltraGridColumn = ColumnFor(r, e.ColumnIndex)
             If r Is Nothing OrElse col Is Nothing OrElse r.IsGroupByRow Then Return
             Dim value As Object = MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+            Dim item As ValueListItem = If(col.ValueList Is Nothing, Nothing, col.ValueList.FindByDisplayText(Convert.ToString(value)))
+            If item IsNot Nothing Then value = item.DataValue
             mBusy += 1
             Try
                 r.SetValue(col, value)
