@@ -33,6 +33,22 @@ Public Class ControlliTests
         End Try
     End Sub
 
+    ''' <summary>Anadit › Altri dati, scaled: the e-mail box lies below the branches' grid and a new branch's address below its province, as designed.</summary>
+    <Fact> Public Sub I_riquadri_tengono_i_controlli_al_loro_posto()
+        Registro.Aperto()
+        Dim f As New Antiriciclaggio.Anadit
+        f.Show()
+        Try
+            f.UltraTabControl1.SelectedTab = f.UltraTabControl1.Tabs(1)
+            Application.DoEvents()
+            Assert.True(f.EmailPrivacy.Top >= f.UltraGrid1.Bottom, f.EmailPrivacy.Bounds.ToString() & " " & f.UltraGrid1.Bounds.ToString())
+            Dim Indirizzo As Integer = f.GroupBox11.Top + f.IndirizzoUnitàOperativaDipendenze.Top
+            Assert.True(Indirizzo >= f.ProvinciaUnitàOperativaDipendenze.Bottom, Indirizzo & " " & f.ProvinciaUnitàOperativaDipendenze.Bounds.ToString())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>Anadit's four serial boxes show at their designed width of 30, ready to be typed into.</summary>
     <Fact> Public Sub Le_caselle_del_numero_di_serie_si_vedono()
         Registro.Aperto()

@@ -39,6 +39,40 @@ Namespace Infragistics.Win.UltraWinTabControl
     ''' <summary>The page of a tab: the controls it shows when its tab is selected.</summary>
     Public Class UltraTabPageControl
         Inherits TabPage
+
+        ' Mono's layout keeps these distances of a child from its container's right and bottom edges.
+        Private Shared ReadOnly DistRight As Reflection.FieldInfo = GetType(Control).GetField("dist_right", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Private Shared ReadOnly DistBottom As Reflection.FieldInfo = GetType(Control).GetField("dist_bottom", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+        Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            KeepPlaces(e.Control)
+        End Sub
+
+        ''' <summary>
+        ''' Mono centres a child anchored to no side within the display rectangle's size but measures
+        ''' its distances from the rectangle's edges: in a group box, whose display rectangle starts below
+        ''' the caption, every layout after the designer or a scale set its bounds moves it up by half
+        ''' that offset. The group boxes and panels of a page keep such children where they were put.
+        ''' </summary>
+        Private Shared Sub KeepPlaces(c As Control)
+            If Not (TypeOf c Is GroupBox OrElse TypeOf c Is Panel) OrElse DistRight Is Nothing OrElse DistBottom Is Nothing Then Return
+            AddHandler c.Layout, AddressOf Container_Layout
+            AddHandler c.ControlAdded, Sub(sender As Object, e As ControlEventArgs) KeepPlaces(e.Control)
+            For Each child As Control In c.Controls
+                KeepPlaces(child)
+            Next
+        End Sub
+
+        Private Shared Sub Container_Layout(sender As Object, e As LayoutEventArgs)
+            Dim c As Control = DirectCast(sender, Control)
+            Dim r As Rectangle = c.DisplayRectangle
+            For Each child As Control In c.Controls
+                If child.Anchor <> AnchorStyles.None OrElse child.Dock <> DockStyle.None Then Continue For
+                DistRight.SetValue(child, r.Width - child.Right)
+                DistBottom.SetValue(child, r.Height - child.Bottom)
+            Next
+        End Sub
     End Class
 
     ''' <summary>The page of the controls common to every tab; it is kept off the tab row.</summary>
