@@ -33,6 +33,22 @@ Public Class ControlliTests
         End Try
     End Sub
 
+    ''' <summary>Anadit › Altri dati, scaled: the e-mail box lies below the branches' grid and a new branch's address below its province, as designed.</summary>
+    <Fact> Public Sub I_riquadri_tengono_i_controlli_al_loro_posto()
+        Registro.Aperto()
+        Dim f As New Antiriciclaggio.Anadit
+        f.Show()
+        Try
+            f.UltraTabControl1.SelectedTab = f.UltraTabControl1.Tabs(1)
+            Application.DoEvents()
+            Assert.True(f.EmailPrivacy.Top >= f.UltraGrid1.Bottom, f.EmailPrivacy.Bounds.ToString() & " " & f.UltraGrid1.Bounds.ToString())
+            Dim Indirizzo As Integer = f.GroupBox11.Top + f.IndirizzoUnitàOperativaDipendenze.Top
+            Assert.True(Indirizzo >= f.ProvinciaUnitàOperativaDipendenze.Bottom, Indirizzo & " " & f.ProvinciaUnitàOperativaDipendenze.Bounds.ToString())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>Anadit's four serial boxes show at their designed width of 30, ready to be typed into.</summary>
     <Fact> Public Sub Le_caselle_del_numero_di_serie_si_vedono()
         Registro.Aperto()
@@ -58,6 +74,23 @@ Public Class ControlliTests
             Assert.Equal("ROSSI", f.UltraGrid1.Rows(0).Cells("CognomeRagioneSociale1").Value)
         Finally
             f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>A new customer's Tipologia 1 is filled as it opens (BeforeDropDown): the first click opens it with the types.</summary>
+    <Fact> Public Sub La_tendina_si_apre_al_primo_clic()
+        Registro.Aperto()
+        Dim f As Antiriciclaggio.Nominativo = Registro.NuovoNominativo()
+        Dim Tendina As Infragistics.Win.UltraWinEditors.UltraComboEditor = f.TipologiaOperatore1
+        Try
+            Application.DoEvents()
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Tendina, {New MouseEventArgs(MouseButtons.Left, 1, Tendina.Width - 5, 5, 0)})
+            Assert.True(Tendina.DroppedDown)
+            Assert.True(Tendina.Items.Count > 1)
+        Finally
+            Tendina.DroppedDown = False
+            f.Close()
+            Antiriciclaggio.frmNominativi.Close()
         End Try
     End Sub
 
