@@ -91,16 +91,7 @@ Public Class GriglieTests
         Using r As Registro = New Registro().Aperto()
             r.Nominativo("ROSSI").TSBRegistra.PerformClick()
             Antiriciclaggio.frmNominativi.Close()
-            Dim f As New Antiriciclaggio.Prestazione
-            f.EditMode = Antiriciclaggio.Prestazione.DataEditMode.AddNew
-            f.UltraTabControl1.Tabs(4).Visible = True
-            f.Show()
-            f.DataRegistrazione.Value = #5/2/2024#
-            f.DataFinanziamento.Value = #5/1/2024#
-            f.ValoreImmobile.Value = 150000D
-            f.ImportoVersato.Value = 10000D
-            CType(f.UltraGrid1.DataSource, DataView).Table.Rows.Add("ROSSI", "MARIO", "", "", "", "", "", 1)
-            f.TSBRegistra.PerformClick()
+            PrestazioniTests.Nuova(1).TSBRegistra.PerformClick()
 
             ' Main's Prestazioni › Inserisci nel registro: a click on another cell, then on the tick, then Rendi definitiva.
             Dim lista As New Antiriciclaggio.PrestazioniR

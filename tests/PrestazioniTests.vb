@@ -28,7 +28,7 @@ Public Class PrestazioniTests
     End Sub
 
     ''' <summary>A new service as Prestazioni's Nuovo opens it, with the fields PrestazioniR requires.</summary>
-    Private Shared Function Nuova(ByVal Cliente As Long) As Antiriciclaggio.Prestazione
+    Friend Shared Function Nuova(ByVal Cliente As Long) As Antiriciclaggio.Prestazione
         Dim f As New Antiriciclaggio.Prestazione
         f.EditMode = Antiriciclaggio.Prestazione.DataEditMode.AddNew
         f.UltraTabControl1.Tabs(4).Visible = True
