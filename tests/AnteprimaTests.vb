@@ -156,6 +156,19 @@ Public Class AnteprimaTests
         End Using
     End Sub
 
+    <Fact> Public Sub La_stampa_errore_manda_la_pagina_alla_stampante()
+        Dim f As New Antiriciclaggio.Errore
+        f.ex = New InvalidOperationException("Prova di stampa")
+        f.Show()
+        Try
+            Dim Prima As String() = Pdf()
+            f.btnStampa.PerformClick()
+            Assert.Contains("Page size:", Stampato(Prima))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Guardiano.Dispose()
     End Sub

@@ -91,6 +91,7 @@ Partial Public Class Errore
         BitBlt(hdcBitmap, 0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height, hdcScreen, 0, 0, SRCCOPY)
         graphicsScreenshot.ReleaseHdc(hdcScreen)
         graphicsBitmap.ReleaseHdc(hdcBitmap)
+        graphicsBitmap.Dispose()
     End Sub
 
     Private Sub MyPrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles MyPrintDocument.PrintPage
