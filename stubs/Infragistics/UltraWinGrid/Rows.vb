@@ -172,6 +172,10 @@ Namespace Infragistics.Win.UltraWinGrid
                 If Not TypeOf value Is DBNull AndAlso Not dc.DataType.IsInstanceOfType(value) AndAlso dc.DataType IsNot GetType(Object) Then
                     If TypeOf value Is String AndAlso CStr(value).Length = 0 Then
                         value = DBNull.Value
+                    ElseIf dc.DataType Is GetType(Date) AndAlso TypeOf value Is String AndAlso CStr(value).All(AddressOf Char.IsDigit) Then
+                        ' Digits typed in a date cell fill the short date's mask in order, as the date editor takes them (10122026 is 10/12/2026).
+                        Dim letters As New String(Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern.Where(AddressOf Char.IsLetter).ToArray())
+                        value = Date.ParseExact(CStr(value), letters, Globalization.CultureInfo.CurrentCulture)
                     Else
                         value = Convert.ChangeType(value, dc.DataType)
                     End If
