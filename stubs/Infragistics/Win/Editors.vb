@@ -667,7 +667,7 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.OnKeyDown(e)
         End Sub
 
-''' <summary>
+        ''' <summary>
         ''' Digits fill the mask in order, as the editor's masked input takes them (01021990 gives 01/02/1990),
         ''' shown as they come; the last one sets the date, and one that makes no date gives the old one back.
         ''' </summary>
@@ -682,17 +682,18 @@ Namespace Infragistics.Win.UltraWinEditors
             Dim typed As String = mTyped & e.KeyChar
             If typed.Length < letters.Length Then
                 Dim shown As String = ""
+                Dim i As Integer = 0
                 For Each c As Char In pattern
-                    If Not Char.IsLetter(c) Then
-                        shown &= c
+                    If Char.IsLetter(c) Then
+                        shown &= If(i < typed.Length, typed(i), "_"c)
+                        i += 1
                     Else
-                        shown &= If(typed.Length > 0, typed(0), "_"c)
-                        If typed.Length > 0 Then typed = typed.Substring(1)
+                        shown &= c
                     End If
                 Next
+                mTyped = typed
                 CustomFormat = "'" & shown & "'"
                 Invalidate()
-                mTyped &= e.KeyChar
                 Return
             End If
             Dim d As Date
