@@ -154,4 +154,47 @@ Public Class GriglieTests
         End Using
     End Sub
 
+    ''' <summary>Nominativi › Visualizzazione › Storico rettifiche, with a customer edited once (the older version inactive).</summary>
+    Private Shared Function Storico(ByVal r As Registro) As Antiriciclaggio.Nominativi
+        r.Aggiungi("Nominativi", "Codice", 1, "Progressivo", 2, "Attivo", True, "Tipo", "P", "StatoRegistrazione", "0", "Cognome", "ROSSI", "Nome", "MARIO", "StampatoPrivacy", False)
+        r.Aggiungi("Nominativi", "Codice", 1, "Progressivo", 1, "Attivo", False, "Tipo", "P", "StatoRegistrazione", "0", "Cognome", "ROSSA", "Nome", "MARIO", "StampatoPrivacy", False, "DataRettifica", #12/1/2026#)
+        Dim lista As New Antiriciclaggio.Nominativi
+        lista.Show()
+        lista.TSBStorico.PerformClick()
+        Application.DoEvents()
+        Return lista
+    End Function
+
+    <Fact> Public Sub Il_clic_sul_piu_apre_lo_storico_e_sul_meno_lo_chiude()
+        Using r As Registro = New Registro().Aperto()
+            Dim lista As Antiriciclaggio.Nominativi = Storico(r)
+            Dim g As DataGridView = lista.UltraGrid1
+            Dim Segno As Rectangle = g.GetCellDisplayRectangle(-1, 0, False)
+            Clic(g, New Point(Segno.X + Segno.Width \ 2, Segno.Y + Segno.Height \ 2))
+            Assert.True(g.Rows.Count > 1)
+            Clic(g, New Point(Segno.X + Segno.Width \ 2, Segno.Y + Segno.Height \ 2))
+            Assert.Equal(1, g.Rows.Count)
+            Assert.Equal("", r.Errori)
+            lista.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The older version opened with the keypad's +: its surname in the first columns, under the child band's caption.</summary>
+    <Fact> Public Sub Lo_storico_si_legge_da_sinistra_sotto_le_sue_intestazioni()
+        Using r As Registro = New Registro().Aperto()
+            Dim lista As Antiriciclaggio.Nominativi = Storico(r)
+            Dim g As DataGridView = lista.UltraGrid1
+            g.CurrentCell = g.Rows(0).Cells(1)
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, New Object() {Message.Create(g.Handle, &H100, New IntPtr(Keys.Add), IntPtr.Zero)})
+            Application.DoEvents()
+
+            Dim Testi As List(Of String) = g.Rows.Cast(Of DataGridViewRow)().Select(Function(riga) String.Join("|", riga.Cells.Cast(Of DataGridViewCell)().Take(3).Select(Function(c) Convert.ToString(c.FormattedValue)))).ToList()
+            Assert.Equal(3, Testi.Count)
+            Assert.Contains("Cognome \ Ragione Sociale 1", Testi(1))
+            Assert.Contains("ROSSA", Testi(2))
+            Assert.Equal("", r.Errori)
+            lista.Close()
+        End Using
+    End Sub
+
 End Class

@@ -533,19 +533,16 @@ Namespace Infragistics.Win.UltraWinGrid
             mPendingActivate = Nothing
             Dim firstShown As Integer = If(MyBase.Rows.Count > 0, FirstDisplayedScrollingRowIndex, -1)
 
-            ' Columns: band 0's shown columns, then band 1's whose key band 0 does not show.
+            ' Columns: band 0's shown columns; band 1's from the left in the same columns, under their own captions in a row above the child rows.
             Dim display As New List(Of DisplayColumn)
             For Each c As UltraGridColumn In VisibleColumns(band0)
                 display.Add(New DisplayColumn With {.Key = c.Key, .Col0 = c})
             Next
             If band1 IsNot Nothing Then
-                For Each c As UltraGridColumn In VisibleColumns(band1)
-                    Dim dc As DisplayColumn = display.Find(Function(d) String.Equals(d.Key, c.Key, StringComparison.OrdinalIgnoreCase))
-                    If dc Is Nothing Then
-                        dc = New DisplayColumn With {.Key = c.Key}
-                        display.Add(dc)
-                    End If
-                    dc.Col1 = c
+                Dim cols1 As List(Of UltraGridColumn) = VisibleColumns(band1)
+                For j As Integer = 0 To cols1.Count - 1
+                    If j = display.Count Then display.Add(New DisplayColumn With {.Key = cols1(j).Key})
+                    display(j).Col1 = cols1(j)
                 Next
             End If
 
@@ -586,14 +583,18 @@ Namespace Infragistics.Win.UltraWinGrid
 
             If display.Count > 0 Then
                 Dim gridRows As New List(Of DataGridViewRow)(shown.Count)
-                For Each r As UltraGridRow In shown
-                    gridRows.Add(MakeRow(r))
+                For i As Integer = 0 To shown.Count - 1
+                    If shown(i).Band.Index > 0 AndAlso (i = 0 OrElse shown(i - 1).Band.Index = 0) Then gridRows.Add(CaptionRow())
+                    gridRows.Add(MakeRow(shown(i)))
                 Next
                 MyBase.Rows.AddRange(gridRows.ToArray())
             End If
 
             ' Back to where the user was, or no active row.
-            Dim index As Integer = If(activeRow Is Nothing, -1, shown.IndexOf(activeRow))
+            Dim index As Integer = -1
+            For i As Integer = 0 To MyBase.Rows.Count - 1
+                If activeRow IsNot Nothing AndAlso MyBase.Rows(i).Tag Is activeRow Then index = i
+            Next
             If index >= 0 Then
                 Dim col As Integer = display.FindIndex(Function(d) String.Equals(d.Key, activeKey, StringComparison.OrdinalIgnoreCase))
                 If col < 0 Then col = 0
@@ -636,7 +637,7 @@ Namespace Infragistics.Win.UltraWinGrid
             For Each r As UltraGridRow In shown
                 If Not r.IsDataRow Then Continue For
                 Dim c As UltraGridColumn = If(r.Band.Index = 0, dc.Col0, dc.Col1)
-                If c IsNot Nothing AndAlso TypeOf r.GetValue(c) Is Image Then Return CellKind.Image
+                If c Is col AndAlso TypeOf r.GetValue(c) Is Image Then Return CellKind.Image
             Next
             If col.Style = ColumnStyle.CheckBox OrElse DataTypeOf(col) Is GetType(Boolean) Then Return CellKind.Check
             Return CellKind.Text
@@ -683,7 +684,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Select
             gc.Name = dc.Key
             gc.HeaderText = col.CaptionText
-            gc.Width = Math.Max(col.Width, 5)
+            gc.Width = Math.Max(Math.Max(col.Width, If(dc.Col1 Is Nothing, 0, dc.Col1.Width)), 5)
             gc.SortMode = DataGridViewColumnSortMode.Programmatic
             If col.SortDirection <> 0 AndAlso col.Band.Index = 0 Then
                 gc.HeaderCell.SortGlyphDirection = If(col.SortDirection > 0, SortOrder.Ascending, SortOrder.Descending)
@@ -713,6 +714,18 @@ Namespace Infragistics.Win.UltraWinGrid
             Return gr
         End Function
 
+        ''' <summary>Band 1's captions, above a parent's child rows.</summary>
+        Private Function CaptionRow() As DataGridViewRow
+            Dim gr As New DataGridViewRow
+            For Each dc As DisplayColumn In mDisplayColumns
+                gr.Cells.Add(New DataGridViewTextBoxCell With {.Value = If(dc.Col1 Is Nothing, "", dc.Col1.CaptionText), .ValueType = GetType(String), .ReadOnly = True})
+            Next
+            gr.DefaultCellStyle.BackColor = ColumnHeadersDefaultCellStyle.BackColor
+            gr.DefaultCellStyle.ForeColor = ColumnHeadersDefaultCellStyle.ForeColor
+            gr.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            Return gr
+        End Function
+
         ''' <summary>The cell of a row in a column: the column's kind of cell, a picture cell for a picture, a plain one where the row has no such column.</summary>
         Private Function MakeCell(r As UltraGridRow, i As Integer) As DataGridViewCell
             Dim col As UltraGridColumn = ColumnFor(r, i)
@@ -734,8 +747,12 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return cell
             End If
             Dim raw As Object = r.GetValue(col)
+            Dim parentCol As UltraGridColumn = mDisplayColumns(i).Col0
             If TypeOf raw Is Image Then
                 cell = New DataGridViewImageCell With {.Value = raw}
+            ElseIf r.Band.Index > 0 AndAlso parentCol IsNot Nothing AndAlso Not String.Equals(parentCol.Key, col.Key, StringComparison.OrdinalIgnoreCase) Then
+                ' A child's field in a column of another of its parent's fields: its own text.
+                cell = New DataGridViewTextBoxCell With {.Value = FormatValue(col, raw), .ValueType = GetType(String)}
             Else
                 cell = DirectCast(Columns(i).CellTemplate.Clone(), DataGridViewCell)
                 Select Case mDisplayColumns(i).Kind
@@ -1035,6 +1052,13 @@ Namespace Infragistics.Win.UltraWinGrid
             If r Is Nothing Then Return
             If r.IsGroupByRow Then r.Expanded = Not r.Expanded
             RaiseEvent DoubleClickRow(Me, New DoubleClickRowEventArgs(r))
+        End Sub
+
+        ''' <summary>A click on a row's header is a row header click (Mono's grid raises none).</summary>
+        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            Dim hit As HitTestInfo = HitTest(e.X, e.Y)
+            If hit.Type = DataGridViewHitTestType.RowHeader Then OnRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, hit.RowIndex, e.X, e.Y, e))
         End Sub
 
         Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
