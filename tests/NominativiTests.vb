@@ -8,14 +8,27 @@ Imports Xunit
 Public Class NominativiTests
     Implements IDisposable
 
-    ' The tax-code window is answered with its Riporta button.
+    ' The tax-code window is answered with its Riporta button, after noting the code and date it shows.
     Private WithEvents Sorveglia As New Timer With {.Interval = 200, .Enabled = True}
+    Private Mostrati As String
 
     Private Sub Sorveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Sorveglia.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If TypeOf f Is Antiriciclaggio.VisualizzaCF Then DirectCast(f, Antiriciclaggio.VisualizzaCF).BtnRiporta.PerformClick()
+            If TypeOf f Is Antiriciclaggio.VisualizzaCF Then
+                Dim v As Antiriciclaggio.VisualizzaCF = DirectCast(f, Antiriciclaggio.VisualizzaCF)
+                Mostrati = String.Join(" ", {v.LblCF, v.lbldata}.Where(AddressOf Disegnata).Select(Function(l) l.Text))
+                v.BtnRiporta.PerformClick()
+            End If
         Next
     End Sub
+
+    ' Whether the label draws its text: Mono draws none in a label lower than its font's line.
+    Private Shared Function Disegnata(ByVal l As Label) As Boolean
+        Using b As New Drawing.Bitmap(l.Width, l.Height)
+            l.DrawToBitmap(b, New Drawing.Rectangle(Drawing.Point.Empty, l.Size))
+            Return Enumerable.Range(0, l.Width * l.Height).Any(Function(i) b.GetPixel(i Mod l.Width, i \ l.Width).ToArgb() <> l.BackColor.ToArgb())
+        End Using
+    End Function
 
     <Fact> Public Sub Rendi_definitivo_sposta_il_completo_e_trattiene_quello_con_dati_mancanti()
         Using r As Registro = New Registro().Aperto()
@@ -98,6 +111,26 @@ Public Class NominativiTests
                 Pulsante.PerformClick()
                 Assert.Equal("BNCGFR85C15D969S", f.CodiceFiscale.Text)
                 Assert.Equal("", r.Errori)
+            Finally
+                f.Close()
+                Antiriciclaggio.frmNominativi.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact> Public Sub La_finestra_del_codice_fiscale_mostra_il_codice_e_la_data()
+        Using r As Registro = New Registro().Aperto()
+            Dim f As Antiriciclaggio.Nominativo = r.NuovoNominativo()
+            Try
+                f.Cognome.Text = "ROSSI"
+                f.Nome.Text = "MARIO"
+                f.Natoil.Value = #1/1/1980#
+                f.Provincia2.Value = 15
+                f.ComuneNascita.Value = 15146
+                f.SessoDocumentoM.Checked = True
+                f.tabModelloValutazioneRischio.Tabs(1).Selected = True
+                f.CodiceFiscale.Controls.OfType(Of Button)().Single().PerformClick()
+                Assert.Equal("RSSMRA80A01F205X 01/01/1980", Mostrati)
             Finally
                 f.Close()
                 Antiriciclaggio.frmNominativi.Close()

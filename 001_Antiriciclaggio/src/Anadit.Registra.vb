@@ -113,6 +113,7 @@ Partial Public Class Anadit
             Dim frmErr As New Errore
             frmErr.ex = ex
             frmErr.ShowDialog()
+            frmErr.Dispose()
         End Try
     End Sub
 
@@ -222,6 +223,7 @@ Partial Public Class Anadit
                 Tel._numserie = NSerie
                 Tel._impronta = Impronta
                 Tel.ShowDialog()
+                Tel.Dispose()
                 If Tel.Ritorno = "OK" Then
                     r = Tel.r
                     Return True
@@ -231,6 +233,7 @@ Partial Public Class Anadit
                 Dim m As New Errore
                 m.ex = ex
                 m.ShowDialog()
+                m.Dispose()
                 Return False
             End Try
         Loop

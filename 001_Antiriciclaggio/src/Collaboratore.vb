@@ -190,6 +190,7 @@ Partial Public Class Collaboratore
             Dim d As New Errore
             d.ex = ex
             d.ShowDialog()
+            d.Dispose()
         End Try
     End Sub
 

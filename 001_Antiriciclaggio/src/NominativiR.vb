@@ -359,6 +359,7 @@ Public Class NominativiR
             Dim o As New Errore
             o.ex = ex
             o.ShowDialog()
+            o.Dispose()
         End Try
     End Sub
 

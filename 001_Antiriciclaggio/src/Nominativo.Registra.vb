@@ -209,6 +209,7 @@ Partial Public Class Nominativo
             Dim frmErr As New Errore
             frmErr.ex = ex
             frmErr.ShowDialog()
+            frmErr.Dispose()
         End Try
     End Sub
 

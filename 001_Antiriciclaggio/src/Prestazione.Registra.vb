@@ -196,7 +196,7 @@ Partial Public Class Prestazione
             If Not frmPrestazioni Is Nothing AndAlso Not frmPrestazioni.Chiusa Then frmPrestazioni.RiempiGrid()
             Me.Close()
         Catch ex As Exception
-            Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog()
+            Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog() : frmErr.Dispose()
         End Try
     End Sub
 

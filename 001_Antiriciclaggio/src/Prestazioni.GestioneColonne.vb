@@ -144,6 +144,7 @@ Partial Public Class Prestazioni
             Dim e As New Errore
             e.ex = ex
             e.ShowDialog()
+            e.Dispose()
         End Try
     End Sub
 
@@ -266,6 +267,7 @@ Partial Public Class Prestazioni
             Dim e As New Errore
             e.ex = ex
             e.ShowDialog()
+            e.Dispose()
         End Try
     End Sub
 
@@ -354,6 +356,7 @@ Partial Public Class Prestazioni
             Dim e As New Errore
             e.ex = ex
             e.ShowDialog()
+            e.Dispose()
         End Try
     End Sub
 

@@ -515,6 +515,7 @@ Public Class PrestazioniR
             Dim f As New Errore
             f.ex = ex
             f.ShowDialog()
+            f.Dispose()
         End Try
     End Sub
 

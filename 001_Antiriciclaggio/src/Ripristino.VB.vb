@@ -237,6 +237,7 @@ Public Class Ripristino
             Dim obj As New Errore
             obj.ex = ex
             obj.ShowDialog()
+            obj.Dispose()
         End Try
     End Sub
 
@@ -276,6 +277,7 @@ Public Class Ripristino
             Dim obj As New Errore
             obj.ex = ex
             obj.ShowDialog()
+            obj.Dispose()
         End Try
     End Sub
 End Class

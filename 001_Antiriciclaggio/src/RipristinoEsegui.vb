@@ -140,6 +140,7 @@ Partial Public Class RipristinoEsegui
             Dim edlg As New Errore
             edlg.ex = ex
             edlg.ShowDialog()
+            edlg.Dispose()
         End Try
     End Sub
 
@@ -202,6 +203,7 @@ Partial Public Class RipristinoEsegui
             Dim edlg As New Errore
             edlg.ex = ex
             edlg.ShowDialog()
+            edlg.Dispose()
         End Try
     End Sub
 

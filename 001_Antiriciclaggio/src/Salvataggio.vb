@@ -73,6 +73,7 @@ Public Class Salvataggio
             Dim Errore As New Errore
             Errore.ex = ex
             Errore.ShowDialog()
+            Errore.Dispose()
         End Try
     End Sub
 

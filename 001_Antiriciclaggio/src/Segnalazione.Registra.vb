@@ -89,7 +89,7 @@ Partial Public Class Segnalazione
             Me.Close()
         Catch ex As Exception
             If Not DBMain.Trans Is Nothing Then DBMain.RollBackTrans()
-            Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog()
+            Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog() : frmErr.Dispose()
         End Try
     End Sub
 

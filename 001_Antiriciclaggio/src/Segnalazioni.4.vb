@@ -274,6 +274,7 @@ Partial Public Class Segnalazioni
       Dim f As New Errore
       f.ex = ex
       f.ShowDialog()
+      f.Dispose()
     End Try
   End Sub
 

@@ -76,7 +76,7 @@ Partial Public Class Segnalazioni
       ApriInVariazione(ID, Nuovo)
     Catch ex As Exception
       If Not DBMain.Trans Is Nothing Then DBMain.RollBackTrans()
-      Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog()
+      Dim frmErr As New Errore : frmErr.ex = ex : frmErr.ShowDialog() : frmErr.Dispose()
     End Try
   End Sub
 

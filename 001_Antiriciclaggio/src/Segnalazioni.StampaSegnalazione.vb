@@ -188,10 +188,12 @@ Partial Public Class Segnalazioni
             UltraPrintPreviewDialog1.ShowDialog(Me)
 
             UltraPrintPreviewDialog1.Document = Nothing
+            UltraPrintPreviewDialog1.Dispose()
         Catch ex As Exception
             Dim f As New Errore
             f.ex = ex
             f.ShowDialog()
+            f.Dispose()
         End Try
     End Sub
 

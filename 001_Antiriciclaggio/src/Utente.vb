@@ -219,6 +219,7 @@ Public Class Utente
             Dim msg As New Errore
             msg.ex = ex
             msg.ShowDialog()
+            msg.Dispose()
         End Try
     End Sub
 

@@ -54,9 +54,9 @@ Partial Class VisualizzaCF
         '
         Me.LblCF.BackColor = System.Drawing.Color.White
         Me.LblCF.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LblCF.Location = New System.Drawing.Point(64, 100)
+        Me.LblCF.Location = New System.Drawing.Point(64, 97)
         Me.LblCF.Name = "LblCF"
-        Me.LblCF.Size = New System.Drawing.Size(232, 20)
+        Me.LblCF.Size = New System.Drawing.Size(232, 23)
         Me.LblCF.TabIndex = 1
         '
         'LblCognome
@@ -101,7 +101,7 @@ Partial Class VisualizzaCF
         Me.lbldata.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbldata.Location = New System.Drawing.Point(216, 178)
         Me.lbldata.Name = "lbldata"
-        Me.lbldata.Size = New System.Drawing.Size(88, 14)
+        Me.lbldata.Size = New System.Drawing.Size(88, 18)
         Me.lbldata.TabIndex = 6
         '
         'VisualizzaCF
