@@ -87,6 +87,7 @@ Public Class NominativiTests
     ''' <summary>
     ''' The codes worked out by hand: BIANCHI gives BNC, LUCIA LCU, GIANFRANCO (four consonants) GFR;
     ''' 15 March 1985 gives 85C15, 55 for a woman; Genova is D969; the check letters are W and S.
+    ''' The tax-code window shows the code and the birth date it was computed from.
     ''' </summary>
     <Fact> Public Sub Il_pulsante_del_codice_fiscale_lo_calcola()
         Using r As Registro = New Registro().Aperto()
@@ -103,6 +104,8 @@ Public Class NominativiTests
                 Dim Pulsante As Button = f.CodiceFiscale.Controls.OfType(Of Button)().Single()
                 Pulsante.PerformClick()
                 Assert.Equal("BNCLCU85C55D969W", f.CodiceFiscale.Text)
+                ' The window showed the code and the birth date before Riporta.
+                Assert.Equal("BNCLCU85C55D969W 15/03/1985", Mostrati)
                 ' Riporta closes the window and gives the customer back to the user.
                 Assert.True(f.Enabled)
 
@@ -111,26 +114,6 @@ Public Class NominativiTests
                 Pulsante.PerformClick()
                 Assert.Equal("BNCGFR85C15D969S", f.CodiceFiscale.Text)
                 Assert.Equal("", r.Errori)
-            Finally
-                f.Close()
-                Antiriciclaggio.frmNominativi.Close()
-            End Try
-        End Using
-    End Sub
-
-    <Fact> Public Sub La_finestra_del_codice_fiscale_mostra_il_codice_e_la_data()
-        Using r As Registro = New Registro().Aperto()
-            Dim f As Antiriciclaggio.Nominativo = r.NuovoNominativo()
-            Try
-                f.Cognome.Text = "ROSSI"
-                f.Nome.Text = "MARIO"
-                f.Natoil.Value = #1/1/1980#
-                f.Provincia2.Value = 15
-                f.ComuneNascita.Value = 15146
-                f.SessoDocumentoM.Checked = True
-                f.tabModelloValutazioneRischio.Tabs(1).Selected = True
-                f.CodiceFiscale.Controls.OfType(Of Button)().Single().PerformClick()
-                Assert.Equal("RSSMRA80A01F205X 01/01/1980", Mostrati)
             Finally
                 f.Close()
                 Antiriciclaggio.frmNominativi.Close()
