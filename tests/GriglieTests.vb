@@ -170,9 +170,10 @@ Public Class GriglieTests
             Dim lista As Antiriciclaggio.Nominativi = Storico(r)
             Dim g As DataGridView = lista.UltraGrid1
             Dim Segno As Rectangle = g.GetCellDisplayRectangle(-1, 0, False)
-            Clic(g, New Point(Segno.X + Segno.Width \ 2, Segno.Y + Segno.Height \ 2))
+            Dim Centro As New Point(Segno.X + Segno.Width \ 2, Segno.Y + Segno.Height \ 2)
+            Clic(g, Centro)
             Assert.True(g.Rows.Count > 1)
-            Clic(g, New Point(Segno.X + Segno.Width \ 2, Segno.Y + Segno.Height \ 2))
+            Clic(g, Centro)
             Assert.Equal(1, g.Rows.Count)
             Assert.Equal("", r.Errori)
             lista.Close()
