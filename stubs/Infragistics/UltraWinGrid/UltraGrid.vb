@@ -581,20 +581,19 @@ Namespace Infragistics.Win.UltraWinGrid
             ScrollBars = If(mLayout.Scrollbars = UltraWinGrid.Scrollbars.None, Windows.Forms.ScrollBars.None, Windows.Forms.ScrollBars.Both)
             ApplyAppearances()
 
+            ' The active row's place among the grid's rows, caption rows included.
+            Dim index As Integer = -1
             If display.Count > 0 Then
                 Dim gridRows As New List(Of DataGridViewRow)(shown.Count)
                 For i As Integer = 0 To shown.Count - 1
                     If shown(i).Band.Index > 0 AndAlso (i = 0 OrElse shown(i - 1).Band.Index = 0) Then gridRows.Add(CaptionRow())
+                    If shown(i) Is activeRow Then index = gridRows.Count
                     gridRows.Add(MakeRow(shown(i)))
                 Next
                 MyBase.Rows.AddRange(gridRows.ToArray())
             End If
 
             ' Back to where the user was, or no active row.
-            Dim index As Integer = -1
-            For i As Integer = 0 To MyBase.Rows.Count - 1
-                If activeRow IsNot Nothing AndAlso MyBase.Rows(i).Tag Is activeRow Then index = i
-            Next
             If index >= 0 Then
                 Dim col As Integer = display.FindIndex(Function(d) String.Equals(d.Key, activeKey, StringComparison.OrdinalIgnoreCase))
                 If col < 0 Then col = 0
