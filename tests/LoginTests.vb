@@ -62,6 +62,23 @@ Public Class LoginTests
         login.Close()
     End Sub
 
+    ''' <summary>A quick button of a list that is already open, behind another, brings it to the front.</summary>
+    <Fact> Public Sub Il_pulsante_di_una_lista_aperta_la_porta_davanti()
+        Dim login As Antiriciclaggio.Login = LoginConRegistro()
+        Premi(login, "BTNOK_Click", Nothing, EventArgs.Empty)
+        Dim main As Antiriciclaggio.Main = Antiriciclaggio.frmMain
+        Try
+            For Each Chiave As String In {"BTNNominativiGestione", "BTNPrestazioniGestione", "BTNNominativiGestione"}
+                Premi(main, "UltraToolbarsManager1_ToolClick", main.UltraToolbarsManager1, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(main.UltraToolbarsManager1.Tools(Chiave)))
+                Application.DoEvents()
+            Next
+            Assert.Same(Antiriciclaggio.frmNominativi, main.ActiveMdiChild)
+        Finally
+            Premi(main, "CambiaUtente")
+        End Try
+        login.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         SaveSetting("CometaAntiriciclaggio", "Settings", "Dirlav", VecchiaCartella)
         Registro.Dispose()

@@ -234,7 +234,7 @@ Public Class Main
             End If
             frmAvvisi.MdiParent = Me
             frmAvvisi.Show()
-            frmAvvisi.Focus()
+            frmAvvisi.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -292,7 +292,7 @@ Public Class Main
             End If
             frmAnagrafica.MdiParent = Me
             frmAnagrafica.Show()
-            frmAnagrafica.Focus()
+            frmAnagrafica.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -311,7 +311,7 @@ Public Class Main
             End If
             frmBlackList.MdiParent = Me
             frmBlackList.Show()
-            frmBlackList.Focus()
+            frmBlackList.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -330,7 +330,7 @@ Public Class Main
             End If
             frmNominativi.MdiParent = Me
             frmNominativi.Show()
-            frmNominativi.Focus()
+            frmNominativi.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -349,7 +349,7 @@ Public Class Main
             End If
             frmNominativiR.MdiParent = Me
             frmNominativiR.Show()
-            frmNominativiR.Focus()
+            frmNominativiR.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -368,7 +368,7 @@ Public Class Main
             End If
             frmPrestazioni.MdiParent = Me
             frmPrestazioni.Show()
-            frmPrestazioni.Focus()
+            frmPrestazioni.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -387,7 +387,7 @@ Public Class Main
             End If
             frmPrestazioniR.MdiParent = Me
             frmPrestazioniR.Show()
-            frmPrestazioniR.Focus()
+            frmPrestazioniR.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -406,7 +406,7 @@ Public Class Main
             End If
             frmCollaboratori.MdiParent = Me
             frmCollaboratori.Show()
-            frmCollaboratori.Focus()
+            frmCollaboratori.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -425,7 +425,7 @@ Public Class Main
             End If
             frmUtenti.MdiParent = Me
             frmUtenti.Show()
-            frmUtenti.Focus()
+            frmUtenti.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -444,7 +444,7 @@ Public Class Main
             End If
             frmSegnalazioni.MdiParent = Me
             frmSegnalazioni.Show()
-            frmSegnalazioni.Focus()
+            frmSegnalazioni.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
@@ -463,7 +463,7 @@ Public Class Main
             End If
             frmRipristino.MdiParent = Me
             frmRipristino.Show()
-            frmRipristino.Focus()
+            frmRipristino.Activate()
         Catch exc As Exception
             Dim f As New Antiriciclaggio.Errore
             f.ex = exc
