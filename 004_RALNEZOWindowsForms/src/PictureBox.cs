@@ -74,10 +74,10 @@ namespace RALNEZO.Windows.Forms {
             // RubberBandButtonOptions is a struct. The indexer returns a copy, so each change has
             // to be written back.
             options = m_rubberBand[MouseButtons.Left];
-            options.Enabled = false;
+            options.Enabled = true;
             m_rubberBand[MouseButtons.Left] = options;
             options = m_rubberBand[MouseButtons.Right];
-            options.Enabled = true;
+            options.Enabled = false;
             m_rubberBand[MouseButtons.Right] = options;
             // Only the End status of a drag is acted on; see OnRubberBandTracking.
             m_rubberBand.OnTracking += new RubberBand.Tracking(OnRubberBandTracking);
@@ -371,8 +371,8 @@ namespace RALNEZO.Windows.Forms {
                     // xScale 2.
                     double xScale = (double)dstRect.Width / srcRect.Width;
                     double yScale = (double)dstRect.Height / srcRect.Height;
-                    returnedPoint.X = (int)(pointSrc.X / xScale + 0.5) + srcRect.Left;
-                    returnedPoint.Y = (int)(pointSrc.Y / yScale + 0.5) + srcRect.Top;
+                    returnedPoint.X = (int)((pointSrc.X - dstRect.Left) / xScale + 0.5) + srcRect.Left;
+                    returnedPoint.Y = (int)((pointSrc.Y - dstRect.Top) / yScale + 0.5) + srcRect.Top;
                     break;
             }
             return returnedPoint;
@@ -381,8 +381,8 @@ namespace RALNEZO.Windows.Forms {
             Point returedPoint = Point.Empty;
             switch(SizeMode) {
                 case PictureBoxSizeMode.Normal:
-                    returedPoint.X = (int)((pointSrc.X - AutoScrollPosition.X) / m_zoom);
-                    returedPoint.Y = (int)((pointSrc.Y - AutoScrollPosition.Y) / m_zoom);
+                    returedPoint.X = (int)((pointSrc.X - m_sourceRect.Left) * m_zoom + AutoScrollPosition.X);
+                    returedPoint.Y = (int)((pointSrc.Y - m_sourceRect.Top) * m_zoom + AutoScrollPosition.Y);
                     break;
                 case PictureBoxSizeMode.StretchImage:
                 case PictureBoxSizeMode.AutoSize:
@@ -732,6 +732,10 @@ namespace RALNEZO.Windows.Forms {
                 // Works on a copy filled black and then tiled with the value, so transparent areas
                 // of the value come out black. The base class keeps the copy, not the value passed
                 // in.
+                if(value == null) {
+                    base.BackgroundImage = null;
+                    return;
+                }
                 Bitmap origBackImage = new Bitmap(value);
                 Graphics g = Graphics.FromImage(origBackImage);
                 Rectangle bitmapBounds = new Rectangle(0, 0, origBackImage.Width, origBackImage.Height);
