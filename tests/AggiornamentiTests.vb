@@ -4,7 +4,7 @@ Imports System.Net.Sockets
 Imports Xunit
 
 ''' <summary>
-''' The update library's example caller (005_WebUpdate/example) against the update stand-in: the check
+''' The update library's example caller (WebUpdate/example) against the update stand-in: the check
 ''' finds the version of the update folder and the download puts its files in LiveUpdate.&lt;version&gt;
 ''' beside Antiriciclaggio.exe.
 ''' </summary>
@@ -19,9 +19,9 @@ Public Class AggiornamentiTests
         File.WriteAllText(versione & ".txt", "- Nuove stampe")
         Dim programma As String = Path.Combine(Cartella, "Programma")
         Directory.CreateDirectory(programma)
-        File.Copy(Path.Combine(ServiziAvviati.Uscita("001_Antiriciclaggio", "src"), "Antiriciclaggio.exe"), Path.Combine(programma, "Antiriciclaggio.exe"))
+        File.Copy(Path.Combine(ServiziAvviati.Uscita("Antiriciclaggio", "src"), "Antiriciclaggio.exe"), Path.Combine(programma, "Antiriciclaggio.exe"))
         Dim esempio As String = Path.Combine(Cartella, "Esempio")
-        FileIO.FileSystem.CopyDirectory(ServiziAvviati.Uscita("005_WebUpdate", "example"), esempio)
+        FileIO.FileSystem.CopyDirectory(ServiziAvviati.Uscita("WebUpdate", "example"), esempio)
         Dim config As String = Path.Combine(esempio, "Esempio.exe.config")
         Try
             Using servizi As New ServiziAvviati(Path.Combine(ServiziAvviati.Uscita("stubs", "Servizi"), "BlackList.xml"), Path.Combine(Cartella, "Servizio"))

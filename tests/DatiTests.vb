@@ -92,7 +92,7 @@ Public Class DatiTests
         Dim Guida As String = Path.Combine(Application.StartupPath, "ManualeUso.rtf")
         Dim Copiata As Boolean = Not File.Exists(Guida)
         Dim Test As String = Path.GetDirectoryName(New Uri(GetType(DatiTests).Assembly.CodeBase).LocalPath)
-        If Copiata Then File.Copy(Path.Combine(Test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48", "ManualeUso.rtf"), Guida)
+        If Copiata Then File.Copy(Path.Combine(Test, "..", "..", "..", "..", "Antiriciclaggio", "src", "bin", "Debug", "net48", "ManualeUso.rtf"), Guida)
         Try
             Dim f As New Antiriciclaggio.GuidaRapida
             f.Show()

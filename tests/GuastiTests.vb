@@ -66,7 +66,7 @@ Public Class GuastiTests
             Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\CometaAntiriciclaggio\Settings").Flush()
             Dim test As String = Path.GetDirectoryName(New Uri(GetType(Registro).Assembly.CodeBase).LocalPath)
             Dim programma As New ProcessStartInfo("mono", "Antiriciclaggio.exe") With {.UseShellExecute = False,
-                .WorkingDirectory = Path.Combine(test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48")}
+                .WorkingDirectory = Path.Combine(test, "..", "..", "..", "..", "Antiriciclaggio", "src", "bin", "Debug", "net48")}
             Dim p As Process = Process.Start(programma)
             Try
                 Tasti("Login", "Return")

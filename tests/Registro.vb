@@ -31,7 +31,7 @@ Friend Class Registro
 
     Public Sub New()
         Dim test As String = Path.GetDirectoryName(New Uri(GetType(Registro).Assembly.CodeBase).LocalPath)
-        FileIO.FileSystem.CopyDirectory(Path.Combine(test, "..", "..", "..", "..", "001_Antiriciclaggio", "src", "bin", "Debug", "net48", "Archivi", "Master"), Master)
+        FileIO.FileSystem.CopyDirectory(Path.Combine(test, "..", "..", "..", "..", "Antiriciclaggio", "src", "bin", "Debug", "net48", "Archivi", "Master"), Master)
         If EseguibileCopiato Then File.Copy(GetType(Antiriciclaggio.Login).Assembly.Location, Eseguibile)
         Cursor.Current = Cursors.Default
         Risponditore.Start()

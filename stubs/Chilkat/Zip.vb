@@ -1,5 +1,5 @@
 ' Stands in for Chilkat's Zip class (ChilkatDotNet2 assembly), with only the members that
-' 001_Antiriciclaggio and 005_WebUpdate call. The zip work is done by System.IO.Compression.
+' Antiriciclaggio and WebUpdate call. The zip work is done by System.IO.Compression.
 ' UnlockComponent is the component's licence check: it always refuses.
 Imports System.Collections.Generic
 Imports System.IO

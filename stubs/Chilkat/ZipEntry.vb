@@ -1,5 +1,5 @@
 ' Stands in for Chilkat's ZipEntry class (ChilkatDotNet2 assembly), with only the members that
-' 001_Antiriciclaggio calls.
+' Antiriciclaggio calls.
 Imports System.IO
 Imports System.IO.Compression
 

@@ -1,5 +1,5 @@
 ' Stands in for J#'s vjslib: java.io.InputStream, OutputStream, FileInputStream and
-' FileOutputStream, with only the members that 001_Antiriciclaggio/src/SOLNEREXZip calls. J#'s byte
+' FileOutputStream, with only the members that Antiriciclaggio/src/SOLNEREXZip calls. J#'s byte
 ' is a signed byte, so the buffers are SByte arrays; they are handed to System.IO as the same bytes.
 Imports System.IO
 

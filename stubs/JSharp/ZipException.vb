@@ -1,5 +1,5 @@
 ' Stands in for J#'s vjslib: java.util.zip.ZipException, with only the members that
-' 001_Antiriciclaggio/src/SOLNEREXZip calls.
+' Antiriciclaggio/src/SOLNEREXZip calls.
 Namespace java.util.zip
 
     Public Class ZipException

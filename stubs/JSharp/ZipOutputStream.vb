@@ -1,5 +1,5 @@
 ' Stands in for J#'s vjslib: java.util.zip.ZipOutputStream, with only the members that
-' 001_Antiriciclaggio/src/SOLNEREXZip calls. The archive is written by System.IO.Compression.
+' Antiriciclaggio/src/SOLNEREXZip calls. The archive is written by System.IO.Compression.
 Imports System.IO
 Imports System.IO.Compression
 

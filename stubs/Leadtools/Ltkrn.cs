@@ -1,5 +1,5 @@
 // Stand-in for the imaging toolkit's native kernel entry points (LEAD.Wrapper.Ltkrn) that
-// 003_RALNEZO's Support calls. The kernel's unlock is a licence check: this stand-in has no
+// RALNEZO's Support calls. The kernel's unlock is a licence check: this stand-in has no
 // key store, unlocks nothing and reports every feature locked.
 
 namespace LEAD.Wrapper

@@ -1,4 +1,4 @@
-' Stands in for the maker's update web service (webserviceupdate.LiveUpdate, in 001 and 005): the methods
+' Stands in for the maker's update web service (webserviceupdate.LiveUpdate, in Antiriciclaggio and WebUpdate): the methods
 ' the program calls, VersioneNew, FilesNew, DownloadFileNew, Motivo, Motivo2 and Messaggio, answered
 ' from a folder laid out per application key (the keyApp the caller sends):
 '   <folder>\<keyApp>\<version>\*        the files of that update (version as in 1.2.0.0)

@@ -1,6 +1,6 @@
 ' Stands in for the maker's web services, which can't be had: one small HTTP server on 127.0.0.1 that
-' answers the document/literal SOAP 1.1 sent by the program's proxies (001's ServizioAttivazione,
-' ServizioBlackList and webserviceupdate, 005's webserviceupdate), for the methods the program calls.
+' answers the document/literal SOAP 1.1 sent by the program's proxies (Antiriciclaggio's ServizioAttivazione,
+' ServizioBlackList and webserviceupdate, WebUpdate's webserviceupdate), for the methods the program calls.
 ' Start: Servizi.exe [port (8731)] [list file (BlackList.xml beside the exe)] [update folder (Aggiornamenti beside the exe)]
 ' Paths: /Attivazione, /BlackList, /LiveUpdate.
 Imports System.IO

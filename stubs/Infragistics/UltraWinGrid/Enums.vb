@@ -1,5 +1,5 @@
 ' Stands in for Infragistics.Win.UltraWinGrid (assembly Infragistics.Win.UltraWinGrid):
-' the enumerations that 001's designers and forms set on the grid. They are kept as plain
+' the enumerations that Antiriciclaggio's designers and forms set on the grid. They are kept as plain
 ' values; UltraGrid reads the ones it acts on (click actions, styles, filtering, adding).
 
 Namespace Infragistics.Win.UltraWinGrid

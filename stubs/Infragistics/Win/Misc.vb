@@ -271,7 +271,7 @@ Namespace Infragistics.Win.Misc
     End Class
 
     ''' <summary>
-    ''' The grid-bag layout manager. 001's forms place it without giving it a container or
+    ''' The grid-bag layout manager. Antiriciclaggio's forms place it without giving it a container or
     ''' any constraints, so it has no controls to arrange: it is a component of the form
     ''' that takes part in the designer's initialisation.
     ''' </summary>
