@@ -761,7 +761,7 @@ INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (12, 'DOLLARO CANADESE'
 INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (71, 'YEN GIAPPONESE');
 INSERT INTO [Valute] ([CodiceUIC], [Descrizione]) VALUES (109, 'DOLLARO AUSTRALIANO');
 
--- Operator types. The service form has two layouts (Prestazione.5.vb, Prestazione.6.vb): type 33 the
+-- Operator types. The service form has two layouts (Prestazione.Load.vb, Prestazione.Fill.vb): type 33 the
 -- estate agents' one (seller/landlord, buyer/tenant, the contract), every other type the credit
 -- brokers' one (the applicants, the credit institution, the financing).
 INSERT INTO [TipiOperatori] ([Codice], [Descrizione]) VALUES (34, 'Notaio');
