@@ -35,7 +35,7 @@ Public Class Update
         Dim miaUnlockCode As String
         Dim success As Boolean
 
-        Dim judstrn As Integer
+        Dim FileEstratti As Integer
 
         Dim infileorig As System.IO.FileInfo
         Dim infiledest As System.IO.FileInfo
@@ -190,11 +190,11 @@ Public Class Update
                                     If File.Exists(Dirlav & "\LiveUpdate." & lastver & "\" & filecart(l).Name) Then Kill(Dirlav & "\LiveUpdate." & lastver & "\" & filecart(l).Name)
 
                                     'estrae tutti i file dall'archivio zip
-                                    judstrn = zip.UnzipInto(Dirlav & "\LiveUpdate." & lastver)
+                                    FileEstratti = zip.UnzipInto(Dirlav & "\LiveUpdate." & lastver)
 
                                     zip.CloseZip()
 
-                                    If judstrn = -1 Then
+                                    If FileEstratti = -1 Then
                                         r.Stato = "NO"
                                         r.Motivo = "ERRORE"
                                         r.Message = "Errore durante l'estrazione del file " & filecart(l).Name & " dall'archivio ZIP " & filecart(l).Name & ".zip"
