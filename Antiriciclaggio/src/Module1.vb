@@ -459,10 +459,10 @@ Module Module1
             Dim Tab As Tabella = DBMain.OpenTable("Nominativi", "")
             Dim TabDettaglio As Tabella = DBMain.OpenTable("NominativiDettaglio", "")
             Dim TabValutazioneRischio As Tabella
-            Dim TabProwdDettaglio As Tabella = DBMain.OpenTable("NominativiDettaglioTitolari", "")
+            Dim TabDettaglioTitolari As Tabella = DBMain.OpenTable("NominativiDettaglioTitolari", "")
             Tab.Index = "Primarykey"
             TabDettaglio.Index = "Primarykey"
-            TabProwdDettaglio.Index = "Primarykey"
+            TabDettaglioTitolari.Index = "Primarykey"
             Dim TabProv As Tabella = DBMain.OpenTable("NominativiProvvisori", "")
             TabProv.Index = "Primarykey"
             TabProv.Seek("=", ID, 1, -1, -1, -1, -1, -1, -1, -1, -1)
@@ -620,16 +620,16 @@ Module Module1
             If Not Rec.Eof Then
                 Rec.MoveFirst()
                 While Not Rec.Eof
-                    TabProwdDettaglio.AddNew()
-                    TabProwdDettaglio.Campi("Codice") = Rec!Codice
-                    TabProwdDettaglio.Campi("Progressivo") = Prog
-                    TabProwdDettaglio.Campi("PrgTitolare") = Rec!PrgTitolare
-                    TabProwdDettaglio.Campi("Cognome") = Rec!Cognome
-                    TabProwdDettaglio.Campi("Nome") = Rec!Nome
-                    TabProwdDettaglio.Campi("CodiceFiscale") = Rec!CodiceFiscale
-                    TabProwdDettaglio.Campi("QuotaPartecipazione") = Rec!QuotaPartecipazione
-                    TabProwdDettaglio.Campi("Note") = Rec!Note
-                    TabProwdDettaglio.Update()
+                    TabDettaglioTitolari.AddNew()
+                    TabDettaglioTitolari.Campi("Codice") = Rec!Codice
+                    TabDettaglioTitolari.Campi("Progressivo") = Prog
+                    TabDettaglioTitolari.Campi("PrgTitolare") = Rec!PrgTitolare
+                    TabDettaglioTitolari.Campi("Cognome") = Rec!Cognome
+                    TabDettaglioTitolari.Campi("Nome") = Rec!Nome
+                    TabDettaglioTitolari.Campi("CodiceFiscale") = Rec!CodiceFiscale
+                    TabDettaglioTitolari.Campi("QuotaPartecipazione") = Rec!QuotaPartecipazione
+                    TabDettaglioTitolari.Campi("Note") = Rec!Note
+                    TabDettaglioTitolari.Update()
                     Rec.MoveNext()
                 End While
             End If
@@ -654,8 +654,8 @@ Module Module1
             TabDettaglio = Nothing
             TabProv.Close()
             TabProv = Nothing
-            TabProwdDettaglio.Close()
-            TabProwdDettaglio = Nothing
+            TabDettaglioTitolari.Close()
+            TabDettaglioTitolari = Nothing
         Catch ex As Exception
             Dim FormErrore As New Errore
             FormErrore.ex = ex
