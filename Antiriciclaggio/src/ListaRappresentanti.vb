@@ -253,7 +253,7 @@ Public Class ListaRappresentanti
         End Try
     End Sub
 
-    Private Sub ListaNominativi_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ListaRappresentanti_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' **********************************
             ' Inizializzazione

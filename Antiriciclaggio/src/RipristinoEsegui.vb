@@ -16,7 +16,7 @@ Partial Public Class RipristinoEsegui
     ''' Runs on every disposal, including Chiudi; DBMain is swapped for a new object reopened with
     ''' the captured name and path.
     ''' </summary>
-    Private Sub Salvataggio_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub RipristinoEsegui_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Try
             DBMain.Close()
             DBMain = New CometaClass.Database

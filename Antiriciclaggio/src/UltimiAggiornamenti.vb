@@ -118,7 +118,7 @@ Public Class UltimiAggiornamenti
     ''' Only a checked box writes anything. Leaving it unchecked keeps the stored setting, so this
     ''' window cannot turn the display back on. Errors are reported, but the close still goes ahead.
     ''' </summary>
-    Private Sub DomandeFrequenti_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub UltimiAggiornamenti_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim tbDF As Tabella
         Try
             If NoAvvio.Checked = True Then
