@@ -153,13 +153,13 @@ Public Class Login
             DBMain = Nothing
           Catch ex As Exception
           End Try
-          Dim frmStato As Cursor = Cursor.Current
+          Dim CursorePrecedente As Cursor = Cursor.Current
           Cursor.Current = Cursors.WaitCursor
           If Not EseguiServiceXML() Then
-            Cursor.Current = frmStato
+            Cursor.Current = CursorePrecedente
             Exit Sub
           Else
-            Cursor.Current = frmStato
+            Cursor.Current = CursorePrecedente
             If LivelloDBRichiesto <> CInt(Val(LivelloDB.Text)) Then
               Exit Sub
             End If
@@ -662,7 +662,7 @@ CambiataPassword:
       If risposta = MsgBoxResult.No Then
         Exit Sub
       End If
-      Dim frmStato As Cursor = Cursor.Current
+      Dim CursorePrecedente As Cursor = Cursor.Current
       Cursor.Current = Cursors.WaitCursor
       'Calcolo l'ultimo registro
       Dim localPath As String
@@ -686,7 +686,7 @@ CambiataPassword:
       Dim sourcePath As String = DirArchivi & "\Master"
       localPath = DirArchivi & "\Registro" & Format(hiReg, "00")
       Dim CopyOK As Boolean = CopyDirectory(sourcePath, localPath, True)
-      Cursor.Current = frmStato
+      Cursor.Current = CursorePrecedente
       If CopyOK Then
         MsgBox("Registro N° " & Format(hiReg, "00") & " creato in modo corretto in '" & localPath & "'.", MsgBoxStyle.Information, Me.Text)
         FillSocietà(hiReg)

@@ -279,17 +279,17 @@ Public Class NominativiR
 
     Private Sub TSBAggiorna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBAggiorna.Click
         Try
-            Dim wfinder As System.Windows.Forms.Cursor
+            Dim CursorePrecedente As System.Windows.Forms.Cursor
             ' The previous cursor is kept so it can be restored. RiempiGrid handles its own
             ' errors, so this restore line is still reached when loading fails.
-            wfinder = Cursor.Current
+            CursorePrecedente = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
             ' A reload clears the Esito column, so the legend is hidden and Rendi definitivo is
             ' enabled again.
             ToolLegenda.Visible = False
             TSBDefinitivo.Enabled = True
             RiempiGrid()
-            Cursor.Current = wfinder
+            Cursor.Current = CursorePrecedente
         Catch ex As Exception
             Dim o As New Errore
             o.ex = ex
@@ -339,7 +339,7 @@ Public Class NominativiR
     ''' </summary>
     Private Sub TSBDefinitivo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim wfinder As System.Windows.Forms.Cursor = Cursor.Current
+            Dim CursorePrecedente As System.Windows.Forms.Cursor = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
             For Each Riga As DataRow In DT.Tables(0).Rows
                 If Riga("Definitivo") = True Then
@@ -354,7 +354,7 @@ Public Class NominativiR
             ToolLegenda.Visible = True
             TSBDefinitivo.Enabled = False
             Me.UltraGrid1.Refresh()
-            Cursor.Current = wfinder
+            Cursor.Current = CursorePrecedente
         Catch ex As Exception
             Dim o As New Errore
             o.ex = ex
