@@ -390,8 +390,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         ''' <summary>The manager's own tool of the instance's key (it holds the settings and sub-tools).</summary>
         Private Function Resolve(instance As ToolBase) As ToolBase
-            Dim root As ToolBase = mTools.Find(instance.Key)
-            Return If(root, instance)
+            Return If(mTools.Find(instance.Key), instance)
         End Function
 
         Private Sub BuildStrips()

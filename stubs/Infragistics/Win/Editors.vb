@@ -584,8 +584,7 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Private ReadOnly Property Culture As CultureInfo
             Get
-                Dim c As CultureInfo = TryCast(FormatProvider, CultureInfo)
-                Return If(c, CultureInfo.CurrentCulture)
+                Return If(TryCast(FormatProvider, CultureInfo), CultureInfo.CurrentCulture)
             End Get
         End Property
 

@@ -20,8 +20,7 @@ Namespace Infragistics.Shared
 
         ''' <summary>The text set for the name, or the given built-in text.</summary>
         Public Function GetString(resourceName As String, builtIn As String) As String
-            Dim text As String = GetCustomizedString(resourceName)
-            Return If(text, builtIn)
+            Return If(GetCustomizedString(resourceName), builtIn)
         End Function
     End Class
 
