@@ -21,9 +21,7 @@ Partial Public Class Segnalazioni
       Dim ID As Long = CLng(UltraGrid1.ActiveRow.Cells("IDSegnalazione").Value)
       Dim Prog As Long = CLng(UltraGrid1.ActiveRow.Cells("ProgRettifica").Value)
 
-      Dim R As MsgBoxResult
-      R = MsgBox("Vuoi creare una rettifica della segnalazione selezionata ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, Me.Text)
-      If R = MsgBoxResult.No Then Exit Sub
+      If MsgBox("Vuoi creare una rettifica della segnalazione selezionata ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.No Then Exit Sub
 
       DBMain.BeginTrans()
 
