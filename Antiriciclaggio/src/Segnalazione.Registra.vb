@@ -94,10 +94,6 @@ Partial Public Class Segnalazione
     End Sub
 
     ''' <summary>
-    ''' The inverse of Edit's Convertnulls for dates and codes: an empty editor (Nothing), an empty
-    ''' text or the blank code 0 of the lists becomes DBNull; any other value is kept.
-    ''' </summary>
-    ''' <summary>
     ''' As in Edit, the municipality combo holds a Comuni code when the state is Italia and the
     ''' free-text foreign town otherwise; the column of the other case is emptied.
     ''' </summary>
@@ -111,6 +107,10 @@ Partial Public Class Segnalazione
         End If
     End Sub
 
+    ''' <summary>
+    ''' The inverse of Edit's Convertnulls for dates and codes: an empty editor (Nothing), an empty
+    ''' text or the blank code 0 of the lists becomes DBNull; any other value is kept.
+    ''' </summary>
     Private Function ValoreONull(ByVal v As Object) As Object
         If v Is Nothing OrElse IsDBNull(v) Then Return DBNull.Value
         If TypeOf v Is String Then Return SetNull(v)
