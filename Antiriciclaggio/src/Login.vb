@@ -218,18 +218,18 @@ NomeApplicazione:
       If Tb.Eof = True Then
         Tb.Close()
         Tb = Nothing
-        Dim frmMostraPw As New UtenteCambiaPassword
-        frmMostraPw.ShowDialog()
-        frmMostraPw = Nothing
+        Dim frmCambiaPassword As New UtenteCambiaPassword
+        frmCambiaPassword.ShowDialog()
+        frmCambiaPassword = Nothing
       Else
         Tb.Close()
         Tb = Nothing
         If LCase(ChiaroCript.Encrypt(Reclegge.Campi("Password"), "YOUR_PASSWORD_KEY")) <> LCase(Password.Text) Then GoTo PasswordNonValida
         If Demo = False Then
           If Privacy.CriteriPrivacy(DBMain, IDLoggato, Reclegge.Campi("Password"), DescProgramma) = False Then
-            Dim frmMostraPw As New UtenteCambiaPassword
-            frmMostraPw.ShowDialog()
-            frmMostraPw = Nothing
+            Dim frmCambiaPassword As New UtenteCambiaPassword
+            frmCambiaPassword.ShowDialog()
+            frmCambiaPassword = Nothing
             GoTo CambiataPassword
           End If
         End If

@@ -119,21 +119,21 @@ Public Class UltimiAggiornamenti
     ''' window cannot turn the display back on. Errors are reported, but the close still goes ahead.
     ''' </summary>
     Private Sub UltimiAggiornamenti_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim tbDF As Tabella
+        Dim tbUtenti As Tabella
         Try
             If NoAvvio.Checked = True Then
-                tbDF = DBMain.OpenTable("Utenti", "")
-                tbDF.Index = "Primarykey"
-                tbDF.Seek("=", IDLoggato, -1, -1, -1, -1, -1, -1, -1, -1, -1)
+                tbUtenti = DBMain.OpenTable("Utenti", "")
+                tbUtenti.Index = "Primarykey"
+                tbUtenti.Seek("=", IDLoggato, -1, -1, -1, -1, -1, -1, -1, -1, -1)
                 ' If there is no row for the logged user, nothing is written.
-                If Not tbDF.NoMatch Then
-                    tbDF.Edit()
-                    tbDF.Campi("UltimiAggiornamenti") = 0
+                If Not tbUtenti.NoMatch Then
+                    tbUtenti.Edit()
+                    tbUtenti.Campi("UltimiAggiornamenti") = 0
 
-                    tbDF.Update()
+                    tbUtenti.Update()
                 End If
-                tbDF.Close()
-                tbDF = Nothing
+                tbUtenti.Close()
+                tbUtenti = Nothing
             End If
 
         Catch ex As Exception
