@@ -110,9 +110,9 @@ Public Class Allegati
                     End Select
                     If Annullato Then
                         ' When duplicating, each file gets a fresh "NUOVA ..." name: "NUOVA " plus
-                        ' date and time digits plus the extension. Registra then stores it as a
-                        ' new file instead of overwriting the source.
-                        nome = "NUOVA " & Format(Now(), "ddMMyy") & Format(Now(), "hhmmss") & Nn
+                        ' date and time digits, the row position and the extension. Registra then
+                        ' stores it as a new file instead of overwriting the source.
+                        nome = "NUOVA " & Format(Now(), "ddMMyy") & Format(Now(), "hhmmss") & "_" & DT.Tables(0).Rows.Count & Nn
                     Else
                         nome = Convertnulls(OldrsDb("nome"), "")
                     End If
@@ -279,6 +279,8 @@ Public Class Allegati
                 lblNomeFoto.Text = NomeFoto.Text
             End If
         Catch Err As Exception
+            imgacrobat.Visible = False
+            imgp7m.Visible = False
         End Try
 
     End Sub
@@ -565,9 +567,13 @@ Public Class Allegati
                 Tb.Seek("=", Tipo, id, Riga(2))
                 If Not Tb.NoMatch Then Tb.Delete() : Tb.Close() : Tb = DBMain.OpenTable("DocumentiAllegati") : Tb.Index = "primarykey"
                 If Riga(1) = True Then
-                    ' This deletion is not caught here. A failure jumps to the outer handler and
-                    ' the remaining rows are not saved.
-                    Kill(DirMasterAllegati & "\" & Riga(0))
+                    ' A failure of this deletion, such as a master file already missing, is
+                    ' ignored so the remaining rows are still saved.
+                    Try
+                        Kill(DirMasterAllegati & "\" & Riga(0))
+                    Catch
+
+                    End Try
                     Try
                         Kill(System.IO.Path.GetTempPath & Riga(0))
                     Catch
@@ -669,7 +675,7 @@ Public Class Allegati
 
             For Each Riga In DT.Tables(0).Rows
                 Tb.Seek("=", Tipo, id, Riga(3))
-                If Not File.Exists(System.IO.Path.GetTempPath & Riga(2)) Then MsgBox("Documento allegato " & Riga(2) & " non presente su disco ", MsgBoxStyle.Critical, TestataMessaggio) : Return False
+                If Not File.Exists(System.IO.Path.GetTempPath & Riga(2)) Then MsgBox("Documento allegato " & Riga(2) & " non presente su disco ", MsgBoxStyle.Critical, TestataMessaggio) : Tb.Close() : Return False
             Next
             Tb.Close()
 
