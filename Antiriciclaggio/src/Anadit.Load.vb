@@ -53,6 +53,8 @@ Partial Public Class Anadit
                 StatoUnitàOperativa.Items.Add(86, "ITALIA")
                 StatoUnitàOperativa.SelectedIndex = 0
                 Ditta.Select()
+                Rec.Close()
+                Rec = Nothing
                 Exit Sub
             End If
 
