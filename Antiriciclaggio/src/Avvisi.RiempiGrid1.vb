@@ -4,8 +4,11 @@ Partial Public Class Avvisi
     Inherits System.Windows.Forms.Form
 
     Private Sub RiempiGrid1()
+        Dim C As Cursor = Cursor.Current
+        Dim R As CometaClass.Recordset = Nothing
+        Dim RSComuni As CometaClass.Recordset = Nothing
+        Dim RSPaesiEsteri As CometaClass.Recordset = Nothing
         Try
-            Dim C As Cursor
             C = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
 
@@ -36,13 +39,13 @@ Partial Public Class Avvisi
 
             '... MODIFICATO IL FILTRO SU 'DATAINSERIMENTO' INVECE CHE SU 'DATA'
             Dim S As String = "SELECT DataInserimento, '0' AS StatoDelNominativo, Cognome, Nome, RagioneSociale1, RagioneSociale2, Indirizzo, Comune, Stato, CodiceFiscale, PartitaIva, StampatoPrivacy, Codice, Progressivo FROM NominativiProvvisori ORDER BY Cognome, Nome, RagioneSociale1, RagioneSociale2"
-            Dim R As CometaClass.Recordset = DBMain.OpenRecordset(S, "")
+            R = DBMain.OpenRecordset(S, "")
 
             If Not R.Eof Then
                 ' The lookup recordsets are opened once for the whole loop, and only when there is
                 ' at least one record.
-                Dim RSComuni As CometaClass.Recordset = DBMain.OpenRecordset("SELECT Codice, Descrizione FROM Comuni", "")
-                Dim RSPaesiEsteri As CometaClass.Recordset = DBMain.OpenRecordset("SELECT CodiceUIC, Descrizione FROM PaesiEsteri", "")
+                RSComuni = DBMain.OpenRecordset("SELECT Codice, Descrizione FROM Comuni", "")
+                RSPaesiEsteri = DBMain.OpenRecordset("SELECT CodiceUIC, Descrizione FROM PaesiEsteri", "")
                 R.MoveFirst()
                 Do While Not R.Eof
                     ' The 13 slots follow the column order of the Testata table.
@@ -138,9 +141,15 @@ Partial Public Class Avvisi
             ' The group box opens only when the grid has rows.
             UltraExpandableGroupBox1.Expanded = (UltraGrid1.Rows.Count <> 0)
         Catch ex As Exception
+            Cursor.Current = C
             Dim ER As New Errore
             ER.ex = ex
             ER.ShowDialog()
+        Finally
+            If RSComuni IsNot Nothing Then RSComuni.Close()
+            If RSPaesiEsteri IsNot Nothing Then RSPaesiEsteri.Close()
+            If R IsNot Nothing Then R.Close()
+            Cursor.Current = C
         End Try
     End Sub
 
