@@ -47,6 +47,7 @@ Partial Public Class Avvisi
             SQL = "SELECT '0' AS StatoDellaPrestazione, DataPrestazione, DataRegistrazione, CodiceTipoOperatore, Causale, Cliente, PerContoDi, Controparte, Collaboratore, ValoreImmobile, ImportoVersato, DiCuiInContanti, CodiceDipendenza, NumRegistrazione, Progressivo, IDSegnalazione FROM PrestazioniProvvisorie WHERE ProgressivoRegistrazione = 1 ORDER BY DataPrestazione"
 
             Dim MyRec As Recordset = DBMain.OpenRecordset(SQL, "")
+            Try
             ' With no provisional services, the lookup tables are never opened and the grid stays
             ' bound to an empty table.
             If Not MyRec.EOF Then
@@ -58,6 +59,7 @@ Partial Public Class Avvisi
                 Dim MyRsNom As Recordset = DBMain.OpenRecordset("SELECT Attivo, Tipo, Codice, Progressivo, Cognome, Nome, RagioneSociale1 FROM Nominativi", "")
                 Dim MyRsNoP As Recordset = DBMain.OpenRecordset("SELECT Tipo, Codice, Progressivo, Cognome, Nome, RagioneSociale1 FROM NominativiProvvisori", "")
 
+                Try
                 MyRec.MoveFirst()
                 Do While Not MyRec.EOF
                     ' Rows without a valid service date are dropped before any lookup or deadline
@@ -216,7 +218,7 @@ Partial Public Class Avvisi
                             MyArray(13) = ConvertNulls(MyRow6("IndirizzoUnitàOperativa"), "") & " " & ConvertNulls(MyRow6("ComuneUnitàOperativaEstero"), "")
                         Else
                             Dim MyRow7 As DataRow = MyRs4.FindRow("Codice = " & ConvertNulls(MyRow6("ComuneUnitàOperativa"), 0))
-                            MyArray(13) = ConvertNulls(MyRow6("IndirizzoUnitàOperativa"), "") & " " & ConvertNulls(MyRow7("Descrizione"), "")
+                            MyArray(13) = ConvertNulls(MyRow6("IndirizzoUnitàOperativa"), "") & " " & If(MyRow7 Is Nothing, "", ConvertNulls(MyRow7("Descrizione"), ""))
                         End If
                     End If
 
@@ -231,7 +233,7 @@ Partial Public Class Avvisi
 Salta_PrestazioneSucc:
                     MyRec.MoveNext()
                 Loop
-
+                Finally
                 MyRs4.Close()
                 MyRs4 = Nothing
                 MyRs3.Close()
@@ -246,12 +248,15 @@ Salta_PrestazioneSucc:
                 MyRs2 = Nothing
                 MyRsNoP.Close()
                 MyRsNoP = Nothing
+                End Try
             End If
 
+            Finally
             MyRec.Close()
             MyRec = Nothing
 
             Cursor.Current = MyCursore
+            End Try
             ' The row count converts to Boolean, so the group box collapses when no rows are
             ' listed and expands otherwise.
             UltraExpandableGroupBox2.Expanded = UltraGrid2.Rows.Count
