@@ -108,8 +108,8 @@ Public Class BlackList
             Me.RispostaDettaglio = Chiamata.Dettaglio(CStr(Me.RigaSelezionata("Lista").Value), CStr(Me.RigaSelezionata("ID").Value))
             If Me.RispostaDettaglio.Esito = "OK" Then
                 Me.PrintDocument1.DocumentName = CStr(Now)
-                ' A new preview dialog is created for each detail. Its Document is cleared after
-                ' it closes.
+                ' A new preview dialog is created for each detail. Its Document is cleared and
+                ' the dialog is disposed after it closes.
                 Me.UltraPrintPreviewDialog1 = New Infragistics.Win.Printing.UltraPrintPreviewDialog
                 Me.UltraPrintPreviewDialog1.Document = Me.PrintDocument1
                 PrintDialog.Document = PrintDocument1
@@ -118,6 +118,7 @@ Public Class BlackList
                 'Esecuzione del dialog di stampa.
                 Me.UltraPrintPreviewDialog1.ShowDialog(Me)
                 Me.UltraPrintPreviewDialog1.Document = Nothing
+                Me.UltraPrintPreviewDialog1.Dispose()
             Else
                 MsgBox(Me.RispostaDettaglio.Esito, MsgBoxStyle.Critical, Me.Text)
             End If
