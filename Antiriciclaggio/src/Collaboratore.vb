@@ -41,14 +41,13 @@ Partial Public Class Collaboratore
     ''' when no row matches; on an exception it shows the error dialog and also returns False.
     ''' </summary>
     Public Function Edit(ByVal ID As Long) As Boolean
+        Dim oldcursor As Cursor = Cursor.Current
+        Dim d As CometaClass.Tabella = Nothing
         Try
-
-            Dim oldcursor As Cursor
 
             oldcursor = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
 
-            Dim d As CometaClass.Tabella
             IDCollaboratore = ID
             Allegati1.IdNominativo = ID
             Allegati1.TipoGestione = "COL"
@@ -88,9 +87,15 @@ Partial Public Class Collaboratore
             Return True
 
         Catch ex As Exception
-            Dim d As New Errore
-            d.ex = ex
-            d.ShowDialog()
+            If d IsNot Nothing Then
+                Dim t As CometaClass.Tabella = d
+                d = Nothing
+                t.Close()
+            End If
+            Cursor.Current = oldcursor
+            Dim dErr As New Errore
+            dErr.ex = ex
+            dErr.ShowDialog()
         End Try
 
     End Function
