@@ -329,6 +329,8 @@ Public Class Collaboratori
     ''' </summary>
     Private Sub TSBElimina_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBElimina.Click
 
+        Dim TransazioneAperta As Boolean = False
+
         Try
 
             Dim RstControllo As CometaClass.Recordset
@@ -347,6 +349,7 @@ Public Class Collaboratori
             If Not RstControllo.Eof Then
                 If Convertnulls(RstControllo.Campi("TotaleUtenti"), 0) <> 0 Then
                     MsgBox("Impossibile eliminare il collaboratore selezionato perchè utilizzato nell'archivo degli utenti.", MsgBoxStyle.Critical, Me.Text)
+                    RstControllo.Close()
                     Exit Sub
                 End If
 
@@ -412,6 +415,7 @@ Public Class Collaboratori
             ' The row delete and the attachment removal both run between BeginTrans and
             ' CommitTrans.
             DBMain.BeginTrans()
+            TransazioneAperta = True
 
             StrSql = "DELETE * FROM Collaboratori WHERE Codice = " & CLng(UltraGrid1.ActiveRow.Cells("Codice").Value)
             DBMain.Execute(StrSql)
@@ -420,12 +424,17 @@ Public Class Collaboratori
             EliminaDocumentiAllegati("COL", UltraGrid1.ActiveRow.Cells("Codice").Value)
 
             DBMain.CommitTrans()
+            TransazioneAperta = False
             ' The grid is reloaded only after the commit, so the removed row disappears from the
             ' list.
             RiempiGrid()
 
 
         Catch ex As Exception
+            If TransazioneAperta Then
+                TransazioneAperta = False
+                DBMain.RollbackTrans()
+            End If
             Dim FormErrore As New Errore
             FormErrore.ex = ex
             FormErrore.ShowDialog()
