@@ -244,9 +244,10 @@ Public Class Crypt
     Dim Esito As Boolean = False
     Dim cs As CryptoStream
     Dim fsOut As FileStream
+    Dim fsIn As FileStream = Nothing
     Try
 
-      Dim fsIn As New FileStream(inName, FileMode.Open, FileAccess.Read)
+      fsIn = New FileStream(inName, FileMode.Open, FileAccess.Read)
 
       fsOut = New FileStream(outName, FileMode.OpenOrCreate, FileAccess.Write)
       fsOut.SetLength(0)
@@ -269,14 +270,16 @@ Public Class Crypt
       Loop
       ' cleanup
       cs.Close()
+      fsIn.Close()
 
       Esito = True
 
     Catch ex As System.Exception
       ' Error handled here
       Try
-        cs.Clear()
-        fsOut.Close()
+        If cs IsNot Nothing Then cs.Clear()
+        If fsOut IsNot Nothing Then fsOut.Close()
+        If fsIn IsNot Nothing Then fsIn.Close()
       Catch exx As Exception
       End Try
     End Try
