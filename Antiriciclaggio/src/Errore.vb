@@ -92,6 +92,7 @@ Partial Public Class Errore
         graphicsScreenshot.ReleaseHdc(hdcScreen)
         graphicsBitmap.ReleaseHdc(hdcBitmap)
         graphicsBitmap.Dispose()
+        graphicsScreenshot.Dispose()
     End Sub
 
     Private Sub MyPrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles MyPrintDocument.PrintPage
