@@ -252,6 +252,9 @@ Public Class Frazionamenti
             Errore = New Errore
             Errore.ex = ex
             Errore.ShowDialog()
+        Finally
+            If Rec IsNot Nothing Then Rec.Close()
+            If CurrentCursor IsNot Nothing Then Windows.Forms.Cursor.Current = CurrentCursor
         End Try
     End Sub
 #End Region
@@ -366,7 +369,7 @@ Public Class Frazionamenti
             If UltraGrid1.ActiveRow.IsAddRow Then Exit Sub
 
             ' DefaultButton2 makes No the default answer.
-            Mb = MsgBox("Sei sicuro di volere eliminare la riga di frazionamento selezionata ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, Me.Text)
+            Mb = MsgBox("Sei sicuro di volere eliminare la riga di frazionamento selezionata ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text)
 
             If Mb = MsgBoxResult.No Then Exit Sub
 
