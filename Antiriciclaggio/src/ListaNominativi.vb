@@ -330,6 +330,7 @@ Public Class ListaNominativi
 
 
             RsGrid = DBMain.OpenRecordset(SQL, "")
+            Try
 
             ' The lookup tables are read whole, once per refresh, and only when there is at least
             ' one row. The loop then searches them with FindRow.
@@ -445,8 +446,13 @@ Public Class ListaNominativi
                 RsCollaboratori = Nothing
             End If
 
-            RsGrid.Close()
-            RsGrid = Nothing
+            Finally
+                If RsComuni IsNot Nothing Then RsComuni.Close()
+                If RsStati IsNot Nothing Then RsStati.Close()
+                If RsCollaboratori IsNot Nothing Then RsCollaboratori.Close()
+                RsGrid.Close()
+                RsGrid = Nothing
+            End Try
 
             dsGrid = Nothing
             dvGrid = Nothing
@@ -572,6 +578,7 @@ Public Class ListaNominativi
     Private Sub TSBRiporta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBRiporta.Click
         Try
             If UltraGrid1.Rows.Count = 0 Then Return
+            If UltraGrid1.ActiveRow Is Nothing Then Return
             If UltraGrid1.ActiveRow.Cells Is Nothing Then Return
             ' Nothing is returned when more than one row is selected, so the caller never receives
             ' an ambiguous pick.
