@@ -250,6 +250,7 @@ Public Class ListaNominativiDaCometa
             Dim sSQL As String = "SELECT * FROM Anacli WHERE IdNome = " & IDNominativo
             Dim rec As New Recordset
             rec = Db.OpenRecordset(sSQL, "")
+            Try
 
             If Not rec.Eof Then
                 rec.MoveFirst()
@@ -291,7 +292,9 @@ Public Class ListaNominativiDaCometa
                 NominativoCometa.Email = Convertnulls(rec.Campi("Email"), "")
                 NominativoCometa.Note = Convertnulls(rec.Campi("Notew"), "")
             End If
+            Finally
             rec.Close()
+            End Try
             rec = Nothing
         Catch ex As Exception
             Dim frmerr As New Errore
