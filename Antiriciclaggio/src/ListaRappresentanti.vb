@@ -203,12 +203,12 @@ Public Class ListaRappresentanti
                     If Convertnulls(RsNom.Campi("Cognome"), "") <> "" Then
                         riga(1) = Convertnulls(RsNom.Campi("Cognome"), "")
                     Else
-                        riga(1) = Convertnulls(RsNom.Campi("RagioneSociale1"), "")
+                        riga(1) = ""
                     End If
                     If Convertnulls(RsNom.Campi("Nome"), "") <> "" Then
                         riga(2) = Convertnulls(RsNom.Campi("Nome"), "")
                     Else
-                        riga(2) = Convertnulls(RsNom.Campi("RagioneSociale2"), "")
+                        riga(2) = ""
                     End If
                     riga(3) = Convertnulls(RsNom.Campi("Indirizzo"), "")
                     ' A null Comune is looked up as code 0. When no row matches, the city cell
@@ -250,6 +250,10 @@ Public Class ListaRappresentanti
             Dim ErrForm As New Errore
             ErrForm.ex = ex
             ErrForm.ShowDialog()
+        Finally
+            If RsComuni IsNot Nothing Then RsComuni.Close()
+            If RsStati IsNot Nothing Then RsStati.Close()
+            If RsNom IsNot Nothing Then RsNom.Close()
         End Try
     End Sub
 
