@@ -205,6 +205,8 @@ Public Class Login
 PasswordNonValida:
       MsgBox("Il campo Nome utente o Password non è valido.", MsgBoxStyle.Critical, Me.Text)
       Nome.Focus()
+      Reclegge.Close()
+      Reclegge = Nothing
 
       DBMain.Close()
       DBMain = Nothing
@@ -236,6 +238,7 @@ NomeApplicazione:
         EntraDemo = False
       End If
 CambiataPassword:
+      Reclegge.Close()
       SQL = "SELECT * FROM Anadit "
       Reclegge = DBMain.OpenRecordset(SQL, "")
       If Reclegge.Eof = False Then
@@ -282,6 +285,8 @@ CambiataPassword:
 
   Private Function EseguiServiceXML() As Boolean
     EseguiServiceXML = False
+    Dim DbConn As New OleDb.OleDbConnection
+    Dim m_xmld As Xml.XmlTextReader = Nothing
     Try
       If Not File.Exists(Application.StartupPath & "\Service.xml") Then
         MsgBox("Il file '" & Application.StartupPath & "\Service.xml' necessario per l'aggiornamento del database, non è stato trovato." & vbCr & _
@@ -293,7 +298,6 @@ CambiataPassword:
       Dim Sql As String
 
       Dim DbDaCorrente As New OleDb.OleDbDataAdapter
-      Dim DbConn As New OleDb.OleDbConnection
       Dim Xcripta As New Crypt
       Dim Ds As Data.DataSet
       Dim Tmp As String = System.IO.Path.GetTempPath
@@ -302,7 +306,6 @@ CambiataPassword:
       Dim NRigaCorrente As Integer = 0
       Dim LivelloCorrente As Short = 0
       Dim LivelloMassimo As Short = 0
-      Dim m_xmld As Xml.XmlTextReader
       Dim Wait As Wait
       Dim percSpecificata As String
 
@@ -334,15 +337,15 @@ CambiataPassword:
 
             If m_xmld.NodeType = XmlNodeType.EndElement Then
 
-              Trs.Commit()
-
               If LivelloCorrente >= LivelloMassimo Then
+                Trs.Commit()
                 Continue Do
               End If
 
               Sql = "UPDATE Livello_db SET Livello = " & CInt(LivelloMassimo)
               DbCmd = New OleDb.OleDbCommand(Sql, DbConn, Trs)
               DbCmd.ExecuteNonQuery()
+              Trs.Commit()
             End If
 
           Case "database"
@@ -447,6 +450,8 @@ CambiataPassword:
       EseguiServiceXML = True
 
     Catch ex As Exception
+      If m_xmld IsNot Nothing Then m_xmld.Close()
+      DbConn.Close()
       Dim frmErr As New Errore
       frmErr.ex = ex
       frmErr.ShowDialog()
