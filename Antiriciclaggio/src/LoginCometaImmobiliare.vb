@@ -57,6 +57,7 @@ Partial Public Class LoginCometaImmobiliare
                 Me.TxtLogin.Focus()
                 Tb.Close()
                 Tb = Nothing
+                Db.Close()
                 Exit Sub
             End If
 
@@ -65,6 +66,7 @@ Partial Public Class LoginCometaImmobiliare
                 Me.TxtPassword.Focus()
                 Tb.Close()
                 Tb = Nothing
+                Db.Close()
                 Exit Sub
             End If
 
