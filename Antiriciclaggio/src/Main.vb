@@ -181,8 +181,8 @@ Public Class Main
             Esito = LiveUpd.VersioneNew(Progetto, Release)
             If Esito.Stato = "OK" Then
                 VersioneInLinea = Esito.Oggetto
-                ' The comparison is between two strings, not between version numbers.
-                If VersioneInLinea > VersioneInstallata Then
+                ' The comparison is between version numbers, not between strings.
+                If New System.Version(VersioneInLinea) > New System.Version(VersioneInstallata) Then
                     Versione(0) = Esito.Oggetto
                 End If
             End If
