@@ -373,6 +373,8 @@ Module Module1
                 Stringa = Stringa & Convertnulls(Rec!CodiceFiscaleLegaleRappresentante, "") & " "
                 Stringa = Stringa & Convertnulls(Rec!IndirizzoResidenzaLegaleRappresentante, "") & " "
             End If
+            Rec.Close()
+            Rec = Nothing
             CalcolaStringaAnadit = Stringa
         Catch ex As Exception
             Dim FormErrore As New Errore
@@ -411,9 +413,10 @@ Module Module1
                 Tab.Seek("=", ID, Ultimo, -1, -1, -1, -1, -1, -1, -1, -1)
                 If Not Tab.NoMatch Then
                     TrovaCliente = Tab
+                Else
+                    Tab.Close()
                 End If
             End If
-            TabProvv.Close()
         Catch ex As Exception
             Dim FormErrore As New Errore
             FormErrore.ex = ex
@@ -469,6 +472,10 @@ Module Module1
             Dim Rec As Recordset
             Dim SQL As String
             If TabProv.NoMatch Then
+                Tab.Close()
+                TabDettaglio.Close()
+                TabDettaglioTitolari.Close()
+                TabProv.Close()
                 Exit Function
             End If
             Dim Prog As Long = 0
@@ -691,6 +698,8 @@ Module Module1
                 End If
                 TabProvv.Close()
                 TabProvv = Nothing
+                Rec.Close()
+                Rec = Nothing
                 Exit Function
             End If
             ' The flag rule applies to persons as well: once any representative is linked, one of
@@ -732,16 +741,16 @@ Module Module1
     ''' when no record is found, "DM" at the first missing or unknown field, and "OK" otherwise.
     ''' </summary>
     Public Function ControlloValiditàNominativo(ByVal ID As Long) As String
+        Dim Tab As Tabella = Nothing
+        Dim RecUIC As Recordset = Nothing
         Try
             ControlloValiditàNominativo = "OK"
             Dim TabProvv As Tabella = DBMain.OpenTable("NominativiProvvisori", "")
             TabProvv.Index = "Primarykey"
             TabProvv.Seek("=", ID, 1, -1, -1, -1, -1, -1, -1, -1, -1)
-            Dim Tab As Tabella
             Dim Rec As Recordset
             Dim SQL As String
             Dim Ultimo As Long
-            Dim RecUIC As Recordset
             Dim RigaUIC As DataRow
             If TabProvv.NoMatch Then
                 'CASO IN CUI IL NOMINATIVO E' IN VALIDAZIONE
@@ -908,9 +917,13 @@ Module Module1
             Tab = Nothing
 
         Catch ex As Exception
+            ControlloValiditàNominativo = "DM"
             Dim FormErrore As New Errore
             FormErrore.ex = ex
             FormErrore.ShowDialog()
+        Finally
+            If RecUIC IsNot Nothing Then RecUIC.Close()
+            If Tab IsNot Nothing Then Tab.Close()
         End Try
     End Function
 
