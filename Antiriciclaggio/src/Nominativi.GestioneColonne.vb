@@ -287,10 +287,10 @@ Partial Public Class Nominativi
 
             'Colonna StatoRegistrazione
             Colonne("StatoRegistrazione").Group = Banda.Groups("Dettaglio")
-            Colonne("StatoRegistrazione").Header.Caption = ""
+            Colonne("StatoRegistrazione").Header.Caption = "Stato Registrazione"
             Colonne("StatoRegistrazione").AllowRowFiltering = DefaultableBoolean.True
-            Colonne("StatoRegistrazione").Width = 0
-            Colonne("StatoRegistrazione").Hidden = True
+            Colonne("StatoRegistrazione").Width = 300
+            Colonne("StatoRegistrazione").Hidden = False
 
         Catch ex As Exception
             ' Same handling as in GestioneColonne: the first failure stops the remaining settings
