@@ -57,6 +57,7 @@ Partial Public Class Nominativi
 
             Dim RsMembri As Recordset
             RsMembri = DBMain.OpenRecordset(StringaSql, "")
+            Try
 
             ' The lookup recordsets are opened only when there are rows to fill, and they are
             ' closed only inside this branch.
@@ -70,6 +71,7 @@ Partial Public Class Nominativi
 
                 Dim rs As Recordset
                 rs = DBMain.OpenRecordset("SELECT Codice, Nome, Cognome FROM Collaboratori", "")
+                Try
 
                 Dim Dr As DataRow
 
@@ -157,15 +159,19 @@ Partial Public Class Nominativi
                     DT.Tables(0).Rows.Add(w)
                     RsMembri.MoveNext()
                 Loop
+                Finally
                 RsComuni.Close()
                 RsComuni = Nothing
                 RsPaesiEsteri.Close()
                 RsPaesiEsteri = Nothing
                 rs.Close()
                 rs = Nothing
+                End Try
             End If
+            Finally
             RsMembri.Close()
             RsMembri = Nothing
+            End Try
 
             ' History and services are added only when their menu items are checked, after the
             ' base rows are in place.
