@@ -85,7 +85,10 @@ Partial Public Class Nominativi
                         nuovariga(8) = DBNull.Value
                     End If
 
-                    riga = RecR.FindRow("Codice = " & ConvertNulls(rec("StatoRegistrazione"), ""))
+                    riga = Nothing
+                    If ConvertNulls(rec("StatoRegistrazione"), "") <> "" Then
+                        riga = RecR.FindRow("Codice = " & ConvertNulls(rec("StatoRegistrazione"), ""))
+                    End If
                     If Not riga Is Nothing Then
                         nuovariga(9) = ConvertNulls(riga("Descrizione"), "")
                     End If
