@@ -12,7 +12,7 @@ Partial Public Class Nominativi
     Private Sub TSBRistampa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSBRistampa.Click
 
 
-        Dim Tabella As CometaClass.Tabella
+        Dim Tabella As CometaClass.Tabella = Nothing
         Dim MyIsProv As Boolean
 
         Try
@@ -64,6 +64,8 @@ Partial Public Class Nominativi
 
             Err.ex = ex
             Err.ShowDialog()
+        Finally
+            If Tabella IsNot Nothing Then Tabella.Close()
         End Try
 
     End Sub
@@ -133,8 +135,8 @@ Partial Public Class Nominativi
 
 
     Private Sub TSMScheda_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSMScheda.Click
-        Dim rsRappre As CometaClass.Recordset
-        Dim rsTitolariEffettivi As CometaClass.Recordset
+        Dim rsRappre As CometaClass.Recordset = Nothing
+        Dim rsTitolariEffettivi As CometaClass.Recordset = Nothing
         Dim strsql As String
         ' Short indexes limit each array to 32767 entries. One more row raises an overflow, which
         ' the Catch below reports.
@@ -233,6 +235,7 @@ Partial Public Class Nominativi
                 ' until the dialog closes.
                 rcStampaNominativi.MoveFirst()
 
+                If UltraPrintPreviewDialog1 IsNot Nothing Then UltraPrintPreviewDialog1.Dispose()
                 UltraPrintPreviewDialog1 = New Infragistics.Win.Printing.UltraPrintPreviewDialog
                 UltraPrintPreviewDialog1.Document = PrintDocument1
                 PrintDialog.Document = Me.PrintDocument1
@@ -251,6 +254,13 @@ Partial Public Class Nominativi
 
             Err.ex = ex
             Err.ShowDialog()
+        Finally
+            If rsRappre IsNot Nothing Then rsRappre.Close()
+            If rsTitolariEffettivi IsNot Nothing Then rsTitolariEffettivi.Close()
+            If rcStampaNominativi IsNot Nothing Then
+                rcStampaNominativi.Close()
+                rcStampaNominativi = Nothing
+            End If
         End Try
 
     End Sub
