@@ -10,6 +10,7 @@ Partial Public Class Nominativi
     Inherits System.Windows.Forms.Form
 
     Private Sub StampaPrivacy(ByVal tbNominativi As Tabella)
+        Dim tb As Tabella = Nothing
         Try
             Dim NomeCliente As String
 
@@ -22,7 +23,7 @@ Partial Public Class Nominativi
             ' formatting codes inside it.
             Dim oldcontent As String = RichTextBox1.Rtf
 
-            Dim tb As Tabella = DBMain.OpenTable("Anadit", "")
+            tb = DBMain.OpenTable("Anadit", "")
             tb.Index = "Primarykey"
             ' Company data always comes from the first Anadit row in Primarykey order.
             tb.MoveFirst()
@@ -102,10 +103,10 @@ Partial Public Class Nominativi
 
             ' For Tipo "P", surname and first name fill RAGSOC1 and RAGSOC2. Otherwise the two
             ' company-name fields do.
-            NomeCliente = IIf(UCase(Convertnulls(tbNominativi.Campi("Tipo"), "")) = "P", tbNominativi.Campi("Cognome"), tbNominativi.Campi("RagioneSociale1"))
+            NomeCliente = IIf(UCase(Convertnulls(tbNominativi.Campi("Tipo"), "")) = "P", Convertnulls(tbNominativi.Campi("Cognome"), ""), Convertnulls(tbNominativi.Campi("RagioneSociale1"), ""))
             oldcontent = SostituisciStringa(NomeCliente, "%,%RAGSOC1%,%", oldcontent)
 
-            NomeCliente = IIf(UCase(Convertnulls(tbNominativi.Campi("Tipo"), "")) = "P", tbNominativi.Campi("Nome"), tbNominativi.Campi("RagioneSociale2"))
+            NomeCliente = IIf(UCase(Convertnulls(tbNominativi.Campi("Tipo"), "")) = "P", Convertnulls(tbNominativi.Campi("Nome"), ""), Convertnulls(tbNominativi.Campi("RagioneSociale2"), ""))
             oldcontent = SostituisciStringa(NomeCliente, "%,%RAGSOC2%,%", oldcontent)
 
             NomeCliente = Convertnulls(tbNominativi.Campi("Indirizzo"), "")
@@ -168,6 +169,11 @@ Partial Public Class Nominativi
             Dim frmerr As New Errore
             frmerr.ex = ex
             frmerr.ShowDialog()
+        Finally
+            If tb IsNot Nothing Then
+                tb.Close()
+                tb = Nothing
+            End If
         End Try
     End Sub
 
