@@ -161,11 +161,13 @@ Public Class NominativiR
             Dim Comodo As String = " SELECT Cognome, Nome, RagioneSociale1, RagioneSociale2, Indirizzo, Comune, Stato, CodiceFiscale, PartitaIva, StampatoPrivacy," & _
                     " Codice, Progressivo, ComuneEstero FROM NominativiProvvisori ORDER BY Cognome, Nome, RagioneSociale1, RagioneSociale2"
             Rec = DBMain.OpenRecordset(Comodo, "")
+            Try
             ' The Comuni and PaesiEsteri lookups are opened only when there is at least one name
             ' to show.
             If Not Rec.Eof Then
                 Dim jrowcomuni As CometaClass.Recordset = DBMain.OpenRecordset("SELECT Codice, Descrizione FROM Comuni", "")
                 Dim jrowStati As CometaClass.Recordset = DBMain.OpenRecordset("SELECT CodiceUIC, Descrizione FROM PaesiEsteri", "")
+                Try
                 Rec.MoveFirst()
                 Do While Not Rec.Eof
                     Dim row As Object()
@@ -217,13 +219,17 @@ Public Class NominativiR
                     Me.DT.Tables(0).Rows.Add(row)
                     Rec.MoveNext()
                 Loop
+                Finally
                 jrowcomuni.Close()
                 jrowcomuni = Nothing
                 jrowStati.Close()
                 jrowStati = Nothing
+                End Try
             End If
+            Finally
             Rec.Close()
             Rec = Nothing
+            End Try
         Catch ex As Exception
             Dim o As New Errore
             o.ex = ex
