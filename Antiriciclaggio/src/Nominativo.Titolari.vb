@@ -69,6 +69,7 @@ Partial Public Class Nominativo
             ' 16 is the length of an individual's Italian tax code.
             col.MaxLength = 16
             col.AllowRowFiltering = Infragistics.Win.DefaultableBoolean.False
+            col.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.RowSelect
             If EditMode <> DataEditMode.None Then
                 col.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.Edit
             End If
