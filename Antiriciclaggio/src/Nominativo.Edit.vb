@@ -118,6 +118,7 @@ Partial Public Class Nominativo
                     End If
 
                     RecProvincia.Close()
+                    RecProvincia = Nothing
 
                     ' Births in Italy store a municipality code. Births elsewhere store free text
                     ' from ComuneNascitaEstero in the same combo.
@@ -152,6 +153,7 @@ Partial Public Class Nominativo
                     End If
 
                     RecProvincia.Close()
+                    RecProvincia = Nothing
                     ' Assigned after FillComune so the code can be found in the loaded list.
                     DocumentoRilasciatodalComune.Value = Convertnulls(TabellaNominativi.Campi("DocumentoRilasciatodalComune"), 0)
                     ValidoFinoA.Value = TabellaNominativi.Campi("ValidoFinoA")
@@ -243,7 +245,7 @@ Partial Public Class Nominativo
 
                 ' "RE", in any case, selects TipoIndirizzoR. Every other value selects
                 ' TipoIndirizzoD.
-                If UCase(TabellaNominativi.Campi("TipoIndirizzo")) = "RE" Then
+                If UCase(Convertnulls(TabellaNominativi.Campi("TipoIndirizzo"), "")) = "RE" Then
                     Me.TipoIndirizzoR.Checked = True
                 Else
                     Me.TipoIndirizzoD.Checked = True
@@ -435,9 +437,16 @@ Partial Public Class Nominativo
 
         Catch ex As Exception
             ' After the dialog the function ends without Return, so it returns False.
+            Cursor.Current = CursorePrecedente
             Dim MsgErr As New Errore
             MsgErr.ex = ex
             MsgErr.ShowDialog()
+
+            If Not RsTmp Is Nothing Then RsTmp.Close()
+            If Not RecProvincia Is Nothing Then RecProvincia.Close()
+            If Not Rec Is Nothing Then Rec.Close()
+            If Not TabellaNominativiProvvisori Is Nothing Then TabellaNominativiProvvisori.Close()
+            If Not TabellaNominativi Is Nothing Then TabellaNominativi.Close()
 
         End Try
     End Function
