@@ -164,5 +164,6 @@ Partial Public Class Nominativo
             ' This call comes last, after every operation score has been set.
             CalcolaTotaliValutazioneRischioOperazione()
         End If
+        DbRecordset.Close()
     End Sub
 End Class
