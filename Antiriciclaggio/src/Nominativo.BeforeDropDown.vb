@@ -438,14 +438,17 @@ Partial Public Class Nominativo
             Dim codCatastale As String = ""
             Dim tb As Tabella
             tb = DBMain.OpenTable("Comuni", "")
-            tb.Index = "Primarykey"
-            ' An empty birth town is looked up as key 0. If no row matches, codCatastale stays an
-            ' empty string and is passed on as it is.
-            tb.Seek("=", IIf(ComuneNascita.Value Is Nothing, 0, ComuneNascita.Value), -1, -1, -1, -1, -1, -1, -1, -1, -1)
-            If Not tb.Eof Then
-                codCatastale = tb("CodCatastale")
-            End If
-            tb.Close()
+            Try
+                tb.Index = "Primarykey"
+                ' An empty birth town is looked up as key 0. If no row matches, codCatastale stays an
+                ' empty string and is passed on as it is.
+                tb.Seek("=", IIf(ComuneNascita.Value Is Nothing, 0, ComuneNascita.Value), -1, -1, -1, -1, -1, -1, -1, -1, -1)
+                If Not tb.Eof Then
+                    codCatastale = tb("CodCatastale")
+                End If
+            Finally
+                tb.Close()
+            End Try
             tb = Nothing
 
 
