@@ -191,7 +191,9 @@ Partial Public Class Prestazione
                 End If
             End If
 
-            Nominativi.Close()
+            If TrovaCliente Is Nothing Then
+                Nominativi.Close()
+            End If
         Catch ex As System.Exception
             Dim e As New Errore
             e.ex = ex
@@ -236,12 +238,12 @@ Partial Public Class Prestazione
     Private Sub CalcolaTotaliValutazioneRischio()
         Dim Totale As Decimal
         Totale = 0
-        Totale = Totale + Convertnulls(CDbl(ValutazioneTipologia.Value), 1)
-        Totale = Totale + Convertnulls(CDbl(ValutazioneSvolgimento.Value), 1)
-        Totale = Totale + Convertnulls(CDbl(ValutazioneAmmontare.Value), 1)
-        Totale = Totale + Convertnulls(CDbl(ValutazioneFreqDurata.Value), 1)
-        Totale = Totale + Convertnulls(CDbl(ValutazioneRagionevolezza.Value), 1)
-        Totale = Totale + Convertnulls(CDbl(ValutazioneArea.Value), 1)
+        Totale = Totale + CDbl(Convertnulls(ValutazioneTipologia.Value, 1))
+        Totale = Totale + CDbl(Convertnulls(ValutazioneSvolgimento.Value, 1))
+        Totale = Totale + CDbl(Convertnulls(ValutazioneAmmontare.Value, 1))
+        Totale = Totale + CDbl(Convertnulls(ValutazioneFreqDurata.Value, 1))
+        Totale = Totale + CDbl(Convertnulls(ValutazioneRagionevolezza.Value, 1))
+        Totale = Totale + CDbl(Convertnulls(ValutazioneArea.Value, 1))
         ValutazioneTotaleRischioPrestazione.Text = CStr(Totale)
     End Sub
 #End Region
