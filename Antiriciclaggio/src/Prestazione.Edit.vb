@@ -74,7 +74,7 @@ Partial Public Class Prestazione
                 Me.Dipendenza.Value = Convertnulls(Prestazioni.Campi("CodiceDipendenza"), 0)
 
                 Me.DataRegistrazione.Value = IIf(IsDate(Prestazioni.Campi("DataRegistrazione")), Format(Prestazioni.Campi("DataRegistrazione"), "dd/MM/yyyy"), Nothing)
-                If Prestazioni.Campi("DataRegistrazione") > CDate("03/07/2017") Then
+                If IsDate(Prestazioni.Campi("DataRegistrazione")) AndAlso Prestazioni.Campi("DataRegistrazione") > CDate("03/07/2017") Then
                     Me.UltraTabPageControl5.Enabled = False
                 Else
                     Me.UltraTabPageControl5.Enabled = True
@@ -238,6 +238,8 @@ Partial Public Class Prestazione
                 Return True
             End If
 
+            Prestazioni.Close()
+            Prestazioni = Nothing
             Cursor.Current = e
             Return False
         Catch ex As System.Exception
