@@ -127,6 +127,8 @@ Partial Public Class Prestazione
         End If
         campostr = "ValutazioneAreaGeografica"
         ValutazioneArea.Value = Convertnulls(rec.Campi(campostr), 1)
+        rec.Close()
+        rec = Nothing
 
 
         ' This must stay last. The total is derived from the six score controls set above, so
