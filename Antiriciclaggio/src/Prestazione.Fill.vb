@@ -258,7 +258,7 @@ Partial Public Class Prestazione
     ''' </summary>
     Private Sub BTNAggiungi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTNAggiungi.Click
         Try
-            Dim Lista As New ListaNominativi
+            Using Lista As New ListaNominativi
             Lista.Tipo = "P"
             Lista.ShowDialog()
 
@@ -292,6 +292,7 @@ Partial Public Class Prestazione
                 Tabella.Close()
                 Tabella = Nothing
             End If
+            End Using
         Catch ex As Exception
             Dim newErr As New Errore
             newErr.ex = ex
