@@ -85,7 +85,7 @@ Partial Public Class Prestazione
                                         If Not RstNominativi.NoMatch Then
                                             If (UltraGrid1.Rows.Count > 0) Then
                                                 For I As Long = 0 To UltraGrid1.Rows.Count - 1
-                                                    If (CLng(UltraGrid1.Rows(I).Cells("IdNominativo").Value) = RstNominativi.Campi("Codice")) Then GoTo Successivo
+                                                    If (CLng(UltraGrid1.Rows(I).Cells("IdNominativo").Value) = RstNominativi.Campi("Codice")) Then rstTmp.Close() : GoTo Successivo
                                                 Next
                                             End If
 
@@ -182,7 +182,7 @@ Successivo:
                                         If Not RstNominativi.NoMatch Then
                                             If (UltraGrid3.Rows.Count > 0) Then
                                                 For I As Long = 0 To UltraGrid3.Rows.Count - 1
-                                                    If (CLng(UltraGrid3.Rows(I).Cells("IdNominativo").Value) = RstNominativi.Campi("Codice")) Then GoTo Successivo
+                                                    If (CLng(UltraGrid3.Rows(I).Cells("IdNominativo").Value) = RstNominativi.Campi("Codice")) Then rstTmp.Close() : GoTo Successivo
                                                 Next
                                             End If
 
