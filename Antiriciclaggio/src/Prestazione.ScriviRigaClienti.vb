@@ -68,6 +68,8 @@ Partial Public Class Prestazione
             Dim E As New Errore
             E.ex = ex
             E.ShowDialog()
+            If Not RC Is Nothing Then RC.Close()
+            If Not RC1 Is Nothing Then RC1.Close()
             Exit Sub
         End Try
 
