@@ -73,6 +73,10 @@ Partial Public Class Prestazione
             RecCategorie = Nothing
         Catch ex As Exception
             ' Any failure, including from Rows.Add, is shown here, and no row is added.
+            If Not Rec Is Nothing Then Rec.Close()
+            Rec = Nothing
+            If Not RecCategorie Is Nothing Then RecCategorie.Close()
+            RecCategorie = Nothing
             Dim newerr As New Errore
             newerr.ex = ex
             newerr.ShowDialog()
