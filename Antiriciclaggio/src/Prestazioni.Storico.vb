@@ -12,8 +12,6 @@ Partial Public Class Prestazioni
     ''' </summary>
     Private Sub Storico()
 
-        Try
-
             Dim Ultimo As Long
             Dim SQLString As String
             Dim RsPrestazioni As Recordset
@@ -26,6 +24,8 @@ Partial Public Class Prestazioni
             Dim Rsstatoregistrazione As Recordset
             Dim RsCliente As Recordset
             Dim RsControparte As Recordset
+
+        Try
 
             ' The new table is addressed as Tables(1) from here on, so it must be the second table
             ' in DT.
@@ -240,7 +240,7 @@ Partial Public Class Prestazioni
                         st(11) = Convertnulls(PosizioneProvvisorio("IndirizzoUnitàOperativa"), "")
                     End If
 
-                    PosizioneProvvisorio = Rsstatoregistrazione.FindRow("Codice = " & Convertnulls(RsPrestazioni("StatoRegistrazione"), ""))
+                    PosizioneProvvisorio = Rsstatoregistrazione.FindRow("Codice = '" & Replace(CStr(Convertnulls(RsPrestazioni("StatoRegistrazione"), "")), "'", "''") & "'")
                     If Not PosizioneProvvisorio Is Nothing Then
                         st(12) = Convertnulls(PosizioneProvvisorio("Descrizione"), "")
                     End If
@@ -304,6 +304,17 @@ Partial Public Class Prestazioni
             MyErr.ex = ex
 
             MyErr.ShowDialog()
+
+        Finally
+
+            If Not RsPrestazioni Is Nothing Then RsPrestazioni.Close()
+            If Not RsCausali Is Nothing Then RsCausali.Close()
+            If Not RsCliente Is Nothing Then RsCliente.Close()
+            If Not RsTipiOperatori Is Nothing Then RsTipiOperatori.Close()
+            If Not RsCollaboratori Is Nothing Then RsCollaboratori.Close()
+            If Not RsDipendenze Is Nothing Then RsDipendenze.Close()
+            If Not Rsstatoregistrazione Is Nothing Then Rsstatoregistrazione.Close()
+            If Not RsControparte Is Nothing Then RsControparte.Close()
 
         End Try
 
