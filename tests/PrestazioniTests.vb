@@ -107,6 +107,23 @@ Public Class PrestazioniTests
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorie WHERE NumRegistrazione = 1")))
             Assert.Equal(0, CInt(r.Valore("SELECT COUNT(*) FROM PrestazioniProvvisorieValutazioneRischio")))
             Assert.Equal(1, lista.UltraGrid1.Rows.Count)
+
+            ' A confirmed service with no notes is cancelled, not deleted: the reason typed in
+            ' Eliminazione goes into its notes.
+            r.Aggiungi("Prestazioni", "NumRegistrazione", 3, "Progressivo", 1, "ProgressivoRegistrazione", 1,
+                     "DataRegistrazione", #5/4/2024#, "Attivo", True, "StatoRegistrazione", "0")
+            lista.TSBAggiorna.PerformClick()
+            Using Motivo As New Timer With {.Interval = 200, .Enabled = True}
+                AddHandler Motivo.Tick, Sub()
+                                            For Each w In Application.OpenForms.OfType(Of Antiriciclaggio.Eliminazione)().ToArray()
+                                                w.MotivoEliminazione.Text = "DOPPIONE"
+                                                w.BTNConferma.PerformClick()
+                                            Next
+                                        End Sub
+                Elimina(3)
+            End Using
+            Assert.Equal(vbCrLf & "DOPPIONE", r.Valore("SELECT [Note] FROM Prestazioni WHERE NumRegistrazione = 3"))
+            Assert.Equal("2", r.Valore("SELECT StatoRegistrazione FROM Prestazioni WHERE NumRegistrazione = 3"))
             Assert.Equal("", r.Errori)
             lista.Close()
         End Using

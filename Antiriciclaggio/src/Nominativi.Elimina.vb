@@ -259,7 +259,7 @@ Partial Public Class Nominativi
                 DBMain.BeginTrans()
                 ' Annulling keeps the row and only marks it '2', dated today as dd/MM/yyyy. Single
                 ' quotes in the reason are doubled so they stay inside the SQL literal.
-                SQLQuery = "UPDATE Nominativi SET Attivo = True, StatoRegistrazione = '2', DataRettifica = '" & Format(Now, "dd/MM/yyyy") & "', Annotazioni = Annotazioni + '" & MotivoEliminazione.Replace("'", "''") & "' WHERE Codice = " & CLng(UltraGrid1.ActiveRow.Cells("Codice").Value) & " AND Progressivo = " & CLng(UltraGrid1.ActiveRow.Cells("Progressivo").Value)
+                SQLQuery = "UPDATE Nominativi SET Attivo = True, StatoRegistrazione = '2', DataRettifica = '" & Format(Now, "dd/MM/yyyy") & "', Annotazioni = Annotazioni & '" & MotivoEliminazione.Replace("'", "''") & "' WHERE Codice = " & CLng(UltraGrid1.ActiveRow.Cells("Codice").Value) & " AND Progressivo = " & CLng(UltraGrid1.ActiveRow.Cells("Progressivo").Value)
                 DBMain.Execute(SQLQuery)
                 DBMain.CommitTrans()
             End If

@@ -316,7 +316,7 @@ Partial Public Class Prestazioni
                 ' A confirmed service is cancelled by setting state '2' and today's date as
                 ' DataRettifica. The record itself is not deleted. Single quotes in the reason are
                 ' doubled so the text stays inside the SQL string literal.
-                SQLStr = "UPDATE Prestazioni SET Attivo = True, StatoRegistrazione = '2', DataRettifica = '" & Format(Now, "dd/MM/yyyy") & "', [Note] = [Note] + '" & MotivoEliminazione.Replace("'", "''") & "' WHERE NumRegistrazione = " & CLng(Me.UltraGrid1.ActiveRow.Cells("NumRegistrazione").Value) & " AND Progressivo = " & CLng(Me.UltraGrid1.ActiveRow.Cells("Progressivo").Value)
+                SQLStr = "UPDATE Prestazioni SET Attivo = True, StatoRegistrazione = '2', DataRettifica = '" & Format(Now, "dd/MM/yyyy") & "', [Note] = [Note] & '" & MotivoEliminazione.Replace("'", "''") & "' WHERE NumRegistrazione = " & CLng(Me.UltraGrid1.ActiveRow.Cells("NumRegistrazione").Value) & " AND Progressivo = " & CLng(Me.UltraGrid1.ActiveRow.Cells("Progressivo").Value)
                 DBMain.Execute(SQLStr)
 
                 DBMain.CommitTrans()

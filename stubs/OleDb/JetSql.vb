@@ -94,6 +94,13 @@ Namespace Global.System.Data.OleDb
                             ' Jet joins text with +; SQLite with ||.
                             If k > 0 AndAlso pezzi(k - 1).Tipo = "c"c Then
                                 pezzi(k - 1).Testo = Regex.Replace(pezzi(k - 1).Testo, "\+(\s*)$", "||$1")
+                                ' Jet's & joins a Null as empty text: [Note] & 'x' is IFNULL([Note], '') || 'x'.
+                                If k > 1 AndAlso pezzi(k - 2).Tipo = "["c AndAlso Regex.IsMatch(pezzi(k - 1).Testo, "^\s*&\s*$") Then
+                                    pezzi(k - 2).Testo = "IFNULL(" & pezzi(k - 2).Testo & ", '')"
+                                    pezzi(k - 1).Testo = pezzi(k - 1).Testo.Replace("&", "||")
+                                Else
+                                    pezzi(k - 1).Testo = Regex.Replace(pezzi(k - 1).Testo, "(\w+)(\s*)&(\s*)$", "IFNULL($1, '')$2||$3")
+                                End If
                             End If
                             If k + 1 < pezzi.Count AndAlso pezzi(k + 1).Tipo = "c"c Then
                                 pezzi(k + 1).Testo = Regex.Replace(pezzi(k + 1).Testo, "^(\s*)\+", "$1||")
