@@ -199,6 +199,7 @@ Partial Public Class Prestazioni
                 ' is why the recordset is closed only afterwards.
                 CType(UltraPrintPreviewDialog1, Form).ShowDialog(Me)
                 UltraPrintPreviewDialog1.Document = Nothing
+                UltraPrintPreviewDialog1.Dispose()
             End If
 
 
@@ -248,6 +249,7 @@ Partial Public Class Prestazioni
             CType(UltraPrintPreviewDialog1, Form).WindowState = FormWindowState.Maximized
             CType(UltraPrintPreviewDialog1, Form).ShowDialog(Me)
             UltraPrintPreviewDialog1.Document = Nothing
+            UltraPrintPreviewDialog1.Dispose()
 
 
         Catch ex As Exception
