@@ -107,10 +107,12 @@ Public Class AnteprimaTests
             Try
                 lista.TSMScheda.PerformClick()
                 lista.SchedaCompletaconStampaNominativiToolStripMenuItem.PerformClick()
+                ' The buyer's risk model of a service with no counterparty.
+                lista.ModelloValutazioneRischioToolStripMenuItem.PerformClick()
                 Dim Prima As String() = Pdf()
                 Stampa = True
                 lista.TSMLista.PerformClick()
-                Assert.Equal({"1 verticale scritta", "3 verticale scritta", "1 orizzontale scritta"}, Viste)
+                Assert.Equal({"1 verticale scritta", "3 verticale scritta", "2 verticale scritta", "1 orizzontale scritta"}, Viste)
                 ' A4 landscape, in points.
                 Assert.Contains("841 x 595", Stampato(Prima))
                 Assert.Equal("", r.Errori)

@@ -83,7 +83,9 @@ Partial Public Class Prestazioni
 
             'DIMENSIONA VET PER STAMPA TOTALE
             totale = Nothing
-            ' One total slot per counterparty, e.g. three counterparties give UBound 2.
+            ' One total slot per counterparty, e.g. three counterparties give UBound 2. With none
+            ' the array is empty, so the sheet prints the service without counterparties.
+            If arrControparte Is Nothing Then arrControparte = New Long() {}
             ReDim totale(UBound(arrControparte))
 
             UltraPrintPreviewDialog1 = New Infragistics.Win.Printing.UltraPrintPreviewDialog
@@ -99,6 +101,10 @@ Partial Public Class Prestazioni
             rcStampaPrestazioni.Close()
             rcStampaPrestazioni = Nothing
         Catch ex As Exception
+            If rcStampaPrestazioni IsNot Nothing Then
+                rcStampaPrestazioni.Close()
+                rcStampaPrestazioni = Nothing
+            End If
             Dim tmp As New Errore
             tmp.ex = ex
             tmp.ShowDialog()
@@ -223,6 +229,10 @@ Partial Public Class Prestazioni
             rcStampaPrestazioni.Close()
             rcStampaPrestazioni = Nothing
         Catch ex As Exception
+            If rcStampaPrestazioni IsNot Nothing Then
+                rcStampaPrestazioni.Close()
+                rcStampaPrestazioni = Nothing
+            End If
             Dim tmp As New Errore
             tmp.ex = ex
             tmp.ShowDialog()

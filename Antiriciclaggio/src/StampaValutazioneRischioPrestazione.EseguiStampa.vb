@@ -68,6 +68,8 @@ Partial Module StampaValutazioneRischioPrestazione
                     ' Reuses the array kept from the previous page so totals already gathered for
                     ' earlier names are not lost between calls.
                     If Not arrComodoTotali Is Nothing Then arrTotali = arrComodoTotali
+                    ' Kept from the start too, so the recap finds them when there is no name.
+                    arrComodoTotali = arrTotali
                     ' Only one name is printed per page: the GoTo leaves after the first pass and
                     ' Indice1 resumes at the next name on the following call.
                     For i = Indice1 To arrCliente.Length - 1
