@@ -257,7 +257,7 @@ Partial Public Class Prestazioni
 
                         Else
                             Dim rowComune As DataRow = recComuni.FindRow("Codice = " & ConvertNulls(rowFound("ComuneUnitàOperativa"), 0))
-                            rowArray(12) = ConvertNulls(rowFound("IndirizzoUnitàOperativa"), "") & " " & ConvertNulls(rowComune("Descrizione"), "")
+                            rowArray(12) = ConvertNulls(rowFound("IndirizzoUnitàOperativa"), "") & " " & If(rowComune Is Nothing, "", ConvertNulls(rowComune("Descrizione"), ""))
                         End If
                     End If
                     rowArray(13) = rsprestazioni.Campi("NumRegistrazione")
