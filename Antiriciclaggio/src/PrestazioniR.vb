@@ -156,23 +156,23 @@ Public Class PrestazioniR
     End Sub
 
     Public Sub RiempiGrid()
+        Dim Rec As Recordset = Nothing
+        Dim RecN As Recordset = Nothing
+        Dim RecG As Recordset = Nothing
+        Dim RecT As Recordset = Nothing
+        Dim RecP As Recordset = Nothing
+        Dim RecC As Recordset = Nothing
+        Dim RecCol As Recordset = Nothing
+        Dim RecNP As Recordset = Nothing
         Try
             Dim CursoreAttuale As System.Windows.Forms.Cursor
             CursoreAttuale = System.Windows.Forms.Cursor.Current
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-            Dim Rec As Recordset
             Dim SQL As String
-            Dim RecN As Recordset
             Dim Riga As System.Data.DataRow
             Dim RigaComune As System.Data.DataRow
             Dim Progressivo As Long
-            Dim RecG As Recordset
-            Dim RecT As Recordset
-            Dim RecP As Recordset
-            Dim RecC As Recordset
-            Dim RecCol As Recordset
-            Dim RecNP As Recordset
             Dim RecU As Recordset
             Dim RecA As Recordset
 
@@ -328,7 +328,11 @@ Public Class PrestazioniR
                             r(13) = Convertnulls(Riga("IndirizzoUnitàOperativa"), "") & " " & Convertnulls(Riga("ComuneUnitàOperativaEstero"), "")
                         Else
                             RigaComune = RecT.FindRow("Codice = " & Convertnulls(Riga("ComuneUnitàOperativa"), 0))
-                            r(13) = Convertnulls(Riga("IndirizzoUnitàOperativa"), "") & " " & Convertnulls(RigaComune("Descrizione"), "")
+                            If Not RigaComune Is Nothing Then
+                                r(13) = Convertnulls(Riga("IndirizzoUnitàOperativa"), "") & " " & Convertnulls(RigaComune("Descrizione"), "")
+                            Else
+                                r(13) = Convertnulls(Riga("IndirizzoUnitàOperativa"), "")
+                            End If
                         End If
                     End If
                     ' The record identity is copied into the hidden columns so each grid row can
@@ -364,6 +368,15 @@ Public Class PrestazioniR
             Dim f As New Errore
             f.ex = ex
             f.ShowDialog()
+        Finally
+            If Not RecT Is Nothing Then RecT.Close()
+            If Not RecC Is Nothing Then RecC.Close()
+            If Not RecN Is Nothing Then RecN.Close()
+            If Not RecP Is Nothing Then RecP.Close()
+            If Not RecCol Is Nothing Then RecCol.Close()
+            If Not RecG Is Nothing Then RecG.Close()
+            If Not RecNP Is Nothing Then RecNP.Close()
+            If Not Rec Is Nothing Then Rec.Close()
         End Try
 
     End Sub
