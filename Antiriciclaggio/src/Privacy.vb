@@ -23,6 +23,7 @@ Module Privacy
         If Not TbPrivCampi("Controllo_password") Then
             'Accesso al programma senza lasciare traccia
             Continua = True
+            TbPrivCampi.Close()
             Return Continua
         End If
 
@@ -57,6 +58,9 @@ Module Privacy
         End If
 
 
+        TbPrivPassword.Close()
+        TbPrivCampi.Close()
+
         Return Continua
 
     End Function
@@ -86,31 +90,37 @@ Module Privacy
 
         If (Mid(NuovaPwd, 1, 8) = "12345678" Or Mid(NuovaPwd, 2, 8) = "12345678" Or Mid(NuovaPwd, 3, 8) = "12345678") Then
             MsgBox("Password non valida.", MsgBoxStyle.Critical, Descprogramma)
+            TbPrivCampi.Close()
             Exit Function
         End If
 
         If (Mid(NuovaPwd, 1, 8) = "87654321" Or Mid(NuovaPwd, 2, 8) = "87654321" Or Mid(NuovaPwd, 3, 8) = "87654321") Then
             MsgBox("Password non valida.", MsgBoxStyle.Critical, Descprogramma)
+            TbPrivCampi.Close()
             Exit Function
         End If
 
         If (Mid(NuovaPwd, 1, 8) = "ABCDEFGH" Or Mid(NuovaPwd, 2, 8) = "ABCDEFGH" Or Mid(NuovaPwd, 3, 8) = "ABCDEFGH") Then
             MsgBox("Password non valida.", MsgBoxStyle.Critical, Descprogramma)
+            TbPrivCampi.Close()
             Exit Function
         End If
 
         If (Mid(NuovaPwd, 1, 8) = "HGFEDCBA" Or Mid(NuovaPwd, 2, 8) = "HGFEDCBA" Or Mid(NuovaPwd, 3, 8) = "HGFEDCBA") Then
             MsgBox("Password non valida", MsgBoxStyle.Critical, Descprogramma)
+            TbPrivCampi.Close()
             Exit Function
         End If
 
         If (Mid(NuovaPwd, 1, 1) = Mid(NuovaPwd, 2, 1) And Mid(NuovaPwd, 1, 1) = Mid(NuovaPwd, 3, 1) And Mid(NuovaPwd, 1, 1) = Mid(NuovaPwd, 4, 1)) Then
             MsgBox("Password non valida, troppi caratteri uguali.", MsgBoxStyle.Critical, Descprogramma)
+            TbPrivCampi.Close()
             Exit Function
         End If
 
         If InStr(1, NuovaPwd, NomeUtente, CompareMethod.Text) <> 0 Then
             MsgBox("Password non valida, non può contenere il nome utente.", MsgBoxStyle.Critical, Descprogramma)
+            TbPrivCampi.Close()
             Exit Function
         End If
 
@@ -126,6 +136,8 @@ Module Privacy
             RsPriv = DB.OpenRecordset(SQL, "")
             If Not RsPriv.Eof Then
                 MsgBox("La password non è valida perchè è già stata usata tra le ultime " & TbPrivCampi("Numero_password_diverse") & " , digitare una nuova password", MsgBoxStyle.Exclamation)
+                RsPriv.Close()
+                TbPrivCampi.Close()
                 Exit Function
             End If
             RsPriv.Close()
