@@ -192,7 +192,7 @@ Public Class RichTextPrintDocument
     ''' The reference is cleared through the property, so disposing while IsPrinting is true throws
     ''' InvalidOperationException.
     ''' </summary>
-    Overloads Protected Sub Dispose(ByVal disposing As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
             RichTextBox = Nothing
         End If
