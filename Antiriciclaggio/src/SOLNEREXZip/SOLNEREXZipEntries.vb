@@ -336,8 +336,8 @@ Public Class SOLNEREXZipEntries
 
 		' Add the files to the zip file
 		For Each fpath In System.IO.Directory.GetFiles(Path)
-			' This is an exact, case-sensitive string compare against the archive's own path.
-			If Not fpath.Equals(_SOLNEREXZipFile.FilePath) Then
+			' This is a case-insensitive compare of full paths against the archive's own path.
+			If _SOLNEREXZipFile.FilePath Is Nothing OrElse String.Compare(System.IO.Path.GetFullPath(fpath), System.IO.Path.GetFullPath(_SOLNEREXZipFile.FilePath), True) <> 0 Then
 				AddFile(fpath)
 			End If
 		Next
