@@ -37,6 +37,17 @@ Namespace java.util.zip
             _Method = method
         End Sub
 
+        Public Function getMethod() As Integer
+            Return _Method
+        End Function
+
+        ''' <summary>
+        ''' Nothing to keep: the archive that System.IO.Compression writes sets each entry's sizes
+        ''' itself.
+        ''' </summary>
+        Public Sub setCompressedSize(ByVal csize As Long)
+        End Sub
+
         Friend ReadOnly Property Method() As Integer
             Get
                 Return _Method

@@ -151,6 +151,7 @@ Public Class SOLNEREXZipFile
 			If _Entries.EntryExists(ze.getName) Then
 				ins = _ZipFile.getInputStream(ze)
 				Try
+					ze.setCompressedSize(-1)
 					ZOutputStream.putNextEntry(ze)
 					Try
 						SOLNEREXZipUtilities.CopyStream(ins, ZOutputStream)
