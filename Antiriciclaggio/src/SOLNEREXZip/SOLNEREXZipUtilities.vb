@@ -41,18 +41,16 @@ Friend Class SOLNEREXZipUtilities
 		Dim ins As java.io.InputStream
 		For Each ze In New EnumerationAdapter(FromFile.entries)
 			If Filter Is Nothing Then
+				If ze.getMethod() = ZipEntry.DEFLATED Then ze.setCompressedSize(-1)
 				ins = FromFile.getInputStream(ze)
 				Try
 					ToStream.putNextEntry(ze)
 					Try
 						pCopyStream(ins, ToStream)
 					Finally
-						' A failure in closeEntry is swallowed so that the input stream below is
+						' A failure in closeEntry propagates; the input stream below is
 						' still closed.
-						Try
-							ToStream.closeEntry()
-						Catch
-						End Try
+						ToStream.closeEntry()
 					End Try
 				Finally
 					Try
@@ -62,16 +60,14 @@ Friend Class SOLNEREXZipUtilities
 				End Try
 			Else
 				If Filter.Invoke(ze) = True Then
+					If ze.getMethod() = ZipEntry.DEFLATED Then ze.setCompressedSize(-1)
 					ins = FromFile.getInputStream(ze)
 					Try
 						ToStream.putNextEntry(ze)
 						Try
 							pCopyStream(ins, ToStream)
 						Finally
-							Try
-								ToStream.closeEntry()
-							Catch
-							End Try
+							ToStream.closeEntry()
 						End Try
 					Finally
 						Try
@@ -297,8 +293,8 @@ Friend Class SOLNEREXZipUtilities
 					pCopyStream(ins, ous)
 					res = True
 				Finally
-					ous.close()
-					ins.close()
+					If ous IsNot Nothing Then ous.close()
+					If ins IsNot Nothing Then ins.close()
 				End Try
 			End If
 
