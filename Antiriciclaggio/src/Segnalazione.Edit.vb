@@ -8,15 +8,15 @@ Partial Public Class Segnalazione
     ''' has been filled.
     ''' </summary>
     Public Function Edit(ByVal ID As Long, ByVal ProgRettifica As Long) As Boolean
+        Dim Precedente As System.Windows.Forms.Cursor
+        Precedente = Cursor.Current
+        Dim rs, rsC, rsNC, rsNPr As Recordset
+        Dim rsS As Tabella
         Try
-            Dim Precedente As System.Windows.Forms.Cursor
-            Precedente = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
-            Dim rs, rsC, rsNC, rsNPr As Recordset
             Dim oRiga As DataRow
             Dim CampoOrdine As String
             InitClienti()
-            Dim rsS As Tabella
             'Apro le tabelle
             rsS = DBMain.OpenTable("Segnalazioni_QuadroABC", "")
             rsS.Index = "Primarykey"
@@ -295,6 +295,27 @@ inizio3:
             Cursor.Current = Precedente
             Return True
         Catch ex As Exception
+            Try
+                If Not rs Is Nothing Then rs.Close()
+            Catch
+            End Try
+            Try
+                If Not rsNPr Is Nothing Then rsNPr.Close()
+            Catch
+            End Try
+            Try
+                If Not rsC Is Nothing Then rsC.Close()
+            Catch
+            End Try
+            Try
+                If Not rsNC Is Nothing Then rsNC.Close()
+            Catch
+            End Try
+            Try
+                If Not rsS Is Nothing Then rsS.Close()
+            Catch
+            End Try
+            Cursor.Current = Precedente
             Dim e As New Errore
             e.ex = ex
             e.ShowDialog()
