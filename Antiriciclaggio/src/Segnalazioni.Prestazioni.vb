@@ -65,6 +65,7 @@ Partial Public Class Segnalazioni
             ' Newest registrations come first across both sources.
             stringa = stringa & " ORDER BY DataRegistrazione DESC"
             rec = DBMain.OpenRecordset(stringa, "")
+            Try
 
             If Not rec.Eof Then
                 ' Lookup tables are loaded only when there is at least one service. They are
@@ -76,6 +77,7 @@ Partial Public Class Segnalazioni
                 rsC1 = DBMain.OpenRecordset("SELECT * FROM AnaditDipendenze", "")
                 rsC5 = DBMain.OpenRecordset("SELECT Attivo, Tipo, Codice, Progressivo, Cognome, Nome, RagioneSociale1 FROM Nominativi", "")
                 rsD = DBMain.OpenRecordset("SELECT Tipo, Codice, Progressivo, Cognome, Nome, RagioneSociale1 FROM NominativiProvvisori", "")
+                Try
                 rec.MoveFirst()
                 Do While Not rec.Eof
                     ' The 17 slots follow the order in which the columns were added above. Moving
@@ -188,7 +190,7 @@ Partial Public Class Segnalazioni
                             riga(12) = Convertnulls(rigaD!IndirizzoUnitàOperativa, "") & " " & Convertnulls(rigaD!ComuneUnitàOperativaEstero, "")
                         Else
                             rigaC = rsC.FindRow("Codice = " & Convertnulls(rigaD!ComuneUnitàOperativa, 0))
-                            riga(12) = Convertnulls(rigaD!IndirizzoUnitàOperativa, "") & " " & Convertnulls(rigaC!Descrizione, "")
+                            riga(12) = Convertnulls(rigaD!IndirizzoUnitàOperativa, "") & " " & If(rigaC Is Nothing, "", Convertnulls(rigaC!Descrizione, ""))
                         End If
                     End If
                     riga(13) = rec!NumRegistrazione
@@ -198,6 +200,7 @@ Partial Public Class Segnalazioni
                     Me.DT.Tables(1).Rows.Add(riga)
                     rec.MoveNext()
                 Loop
+                Finally
                 rsC.Close()
                 rsC = Nothing
                 rsC2.Close()
@@ -212,9 +215,12 @@ Partial Public Class Segnalazioni
                 rsC1 = Nothing
                 rsD.Close()
                 rsD = Nothing
+                End Try
             End If
+            Finally
             rec.Close()
             rec = Nothing
+            End Try
 
             ColonnaMadre = DT.Tables(0).Columns("IDSegnalazione")
             NuovaColonna = DT.Tables(1).Columns("IDSegnalazione")
