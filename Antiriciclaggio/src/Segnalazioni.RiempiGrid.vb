@@ -310,6 +310,7 @@ Partial Public Class Segnalazioni
   End Sub
 
   Private Sub TSBElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBElimina.Click
+    Dim inTrans As Boolean = False
     Try
       If UltraGrid1.ActiveRow Is Nothing Then Exit Sub
       If UltraGrid1.Rows.Count = 0 Then Exit Sub
@@ -325,6 +326,7 @@ Partial Public Class Segnalazioni
 
       ' All deletes and unlinks run in one transaction and are committed together.
       DBMain.BeginTrans()
+      inTrans = True
 
       Dim sSQL As String
 
@@ -351,10 +353,15 @@ Partial Public Class Segnalazioni
       DBMain.Execute(sSQL)
 
       DBMain.CommitTrans()
+      inTrans = False
 
       ' The ID was read from the active row before this refresh rebinds the grid.
       RiempiGrid()
     Catch ex As Exception
+      If inTrans Then
+        inTrans = False
+        DBMain.RollbackTrans()
+      End If
       Dim f As New Errore
       f.ex = ex
       f.ShowDialog()
