@@ -113,6 +113,7 @@ Partial Public Class Segnalazioni
             Return NextCharPosition
         Catch ex As Exception
             Dim Errore As New Errore : Errore.ex = ex : Errore.ShowDialog()
+            Return StopPosInRTFBox
         End Try
     End Function
 
