@@ -59,7 +59,7 @@ Public Class Settaggi
             Dim Booleano As Boolean = False
             ' Only direct subfolders whose names start with "Registro" are searched. The first one
             ' holding a file named exactly "Antiriciclaggio.mdb" makes the folder valid.
-            Dirs = System.IO.Directory.GetDirectories(Me.PercorsoArchivi.Text, "Registro*")
+            Dirs = System.IO.Directory.GetDirectories(Me.PercorsoArchivi.Text.Trim, "Registro*")
             If Dirs.Length > 0 Then
                 For Cont1 As Integer = 0 To Dirs.Length - 1
                     If System.IO.Directory.Exists(Dirs(Cont1)) = True Then
