@@ -55,9 +55,12 @@ Public Class Stampa
                 alt = c.alt / 14.4
                 lar = c.lar / 14.4
                 quadro = New Pen(Color.FromArgb(255, c.rosso, c.verde, c.blue))
-                quadro.Brush = New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
+                Dim pb As New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
+                quadro.Brush = pb
                 quadro.Width = c.spessc
                 e.Graphics.DrawLine(quadro, x, y, x + lar, y + alt)
+                pb.Dispose()
+                quadro.Dispose()
             ' VB cases do not fall through, so PO, NP and ED each draw nothing.
             Case "PO"
             Case "NP"
@@ -69,10 +72,13 @@ Public Class Stampa
                 alt = c.alt / 14.4
                 lar = c.lar / 14.4
                 quadro = New Pen(Color.FromArgb(255, c.rosso, c.verde, c.blue))
-                quadro.Brush = New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
+                Dim pb As New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
+                quadro.Brush = pb
                 quadro.Width = c.spessc
 
                 e.Graphics.DrawRectangle(quadro, x, y, lar, alt)
+                pb.Dispose()
+                quadro.Dispose()
 
             Case "LA"
                 Dim x, y, alt, lar As Integer
@@ -84,12 +90,17 @@ Public Class Stampa
                     alt = c.alt / 14.4
                     lar = c.lar / 14.4
                     If c.retino = "S" Then
-                        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, c.rosso_retino, c.verde_retino, c.blue_retino)), x, y, lar, alt)
+                        Dim rb As New SolidBrush(Color.FromArgb(255, c.rosso_retino, c.verde_retino, c.blue_retino))
+                        e.Graphics.FillRectangle(rb, x, y, lar, alt)
+                        rb.Dispose()
                     End If
                     quadro = New Pen(Color.FromArgb(255, c.rosso, c.verde, c.blue))
-                    quadro.Brush = New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
+                    Dim pb As New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
+                    quadro.Brush = pb
                     quadro.Width = c.spessc
                     e.Graphics.DrawRectangle(quadro, x, y, lar, alt)
+                    pb.Dispose()
+                    quadro.Dispose()
                 End If
                 sty = FontStyle.Regular
                 If c.fontb = "S" Then
@@ -107,7 +118,7 @@ riprova:
                 Try
                     ' The font is created one point smaller than the stored size. The same
                     ' arguments are tried at most 11 times; if every attempt fails, f is still
-                    ' Nothing when DrawString runs.
+                    ' Nothing and the text is not drawn.
                     f = New System.Drawing.Font(RTrim(c.fontn), c.fonts - 1, sty)
                 Catch ex As Exception
                     ii = ii + 1
@@ -130,7 +141,11 @@ riprova:
                 ' rounded integers.
                 rf = New RectangleF(c.posx / 14.4, c.posy / 14.4, c.lar / 14.4, c.alt / 14.4)
                 brush = New SolidBrush(Color.FromArgb(255, c.rosso, c.verde, c.blue))
-                e.Graphics.DrawString(c.valore, f, brush, rf, sfo)
+                If Not f Is Nothing Then
+                    e.Graphics.DrawString(c.valore, f, brush, rf, sfo)
+                    f.Dispose()
+                End If
+                brush.Dispose()
 
             Case "IM"
                 Dim x, y, alt, lar As Integer
@@ -173,6 +188,7 @@ riprova:
                     Dim rec As System.Drawing.Rectangle
                     rec = New System.Drawing.Rectangle(x, y, lar, alt)
                     e.Graphics.DrawImage(img, rec)
+                    If Not TypeOf c.valore Is Image Then img.Dispose()
                 End If
             Case "VD"
                 Dim sty1 As System.Drawing.FontStyle
@@ -189,6 +205,8 @@ riprova:
                 rf = New RectangleF(e.PageBounds.Width / 2 - 250, e.PageBounds.Height / 2 - 20, 1000, 100)
                 brush = New SolidBrush(Color.FromArgb(255, 0, 0, 0))
                 e.Graphics.DrawString(c.valore, f1, brush, rf, sfo)
+                brush.Dispose()
+                f1.Dispose()
             Case Else
 
         End Select
