@@ -88,9 +88,9 @@ Module StampaDettaglioBlackList
 
             End If
 
-            ' The same limit as in the loop decides whether another page follows. On the last page
-            ' the job state is reset so the next print starts from row 0 with a header.
-            If AltezzaPagina < Y + MargineBot + AltezzaPiede + AltezzaRiga Then
+            ' The same limit as in the loop, while rows remain, decides whether another page follows.
+            ' On the last page the job state is reset so the next print starts from row 0 with a header.
+            If (arrDati Is Nothing OrElse Indice1 < arrDati.Length) AndAlso AltezzaPagina < Y + MargineBot + AltezzaPiede + AltezzaRiga Then
                 e.HasMorePages = True
             Else
                 e.HasMorePages = False
