@@ -140,6 +140,7 @@ Module StampaIdentificazioneCliente_2
                         ' first row by progressivo is used, so only one representative is printed.
                         Rs = DBMain.OpenRecordset("SELECT * FROM NominativiDettaglioProvvisori   where codice = " & id & " and LegaleRappresentanteSegnalazione = true order by progressivo", "")
                         If Rs.Eof Then
+                            Rs.Close()
                             Rs = DBMain.OpenRecordset("SELECT * FROM NominativiDettaglio where codice = " & id & " and LegaleRappresentanteSegnalazione = true order by progressivo", "")
                         End If
 
@@ -151,8 +152,10 @@ Module StampaIdentificazioneCliente_2
                             ' Rec is a String. Val turns a null or non-numeric IdRappresentante
                             ' into 0, so the query then looks up codice=0.
                             Rec = CLng(Val(Rs.Campi("IdRappresentante")))
+                            Rs.Close()
                             Rs = DBMain.OpenRecordset("SELECT * FROM NominativiProvvisori  where codice=" & Rec, "")
                             If Rs.Eof Then
+                                Rs.Close()
                                 Rs = DBMain.OpenRecordset("SELECT * FROM Nominativi  where codice=" & Rec, "")
                             End If
                         End If
@@ -216,6 +219,7 @@ Module StampaIdentificazioneCliente_2
                             If Convertnulls(Rs.Campi("ComuneNascitaEstero"), "") <> "" Then
                                 Campo.valore = Convertnulls(Rs.Campi("ComuneNascitaEstero"), "")
                             Else
+                                Campo.valore = ""
                                 Comuni.Seek("=", Rs.Campi("ComuneNascita"), -1, -1, -1, -1, -1, -1, -1, -1, -1)
                                 If Not Comuni.NoMatch Then
                                     Campo.valore = Convertnulls(Comuni.Campi("descrizione"), "")
@@ -559,6 +563,8 @@ Module StampaIdentificazioneCliente_2
                             Campo.alli = "S"
                             If Not Comuni.NoMatch Then
                                 Campo.valore = Comuni.Campi("DESCRIZIONE")
+                            Else
+                                Campo.valore = ""
                             End If
 
                             ' Comuni is closed before the write. This is safe because Campo.valore
@@ -626,6 +632,7 @@ Module StampaIdentificazioneCliente_2
                             Stampa.scrivi(Campo, e)
 
                         End If
+                        Rs.Close()
 
                     Else
                         '  E' UNA PERSONA FISICA
@@ -918,6 +925,7 @@ Module StampaIdentificazioneCliente_2
                 ' Provisional beneficial owners are used when any provisional row reaches 25%. The
                 ' definitive table is queried only if there are none.
                 If Rs.Eof Then
+                    Rs.Close()
                     Rs = DBMain.OpenRecordset("SELECT * FROM NominativiDettaglioTitolari  where codice=" & id & " and QuotaPartecipazione >= 25", "")
                 End If
 
@@ -1005,6 +1013,7 @@ Module StampaIdentificazioneCliente_2
 
                     Rs.MoveNext()
                 Loop
+                Rs.Close()
 
                 ' intestazione: Dichiarante e segnalante
                 Anadit = DBMain.OpenTable("Anadit", "")
@@ -1176,6 +1185,7 @@ Module StampaIdentificazioneCliente_2
                 Anadit.Close()
                 Anadit = Nothing
             End If
+            Provincie.Close()
 
         Catch ex As Exception
             ' Any exception is shown in the Errore dialog and is not rethrown. If it happens on
