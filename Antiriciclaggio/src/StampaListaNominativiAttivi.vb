@@ -158,7 +158,7 @@ FinePagina:
                     ' Sommare i contatori dei record stampati
                     Indice1 += 1
 
-                    If salvay >= AltezzaPagina - AltezzaPiede - MargineBot Then
+                    If salvay >= AltezzaPagina - AltezzaPiede - MargineBot AndAlso j < arrNominativi.Length - 1 Then
                         e.HasMorePages = True
                         ' Skips the reset of Indice1 so the next page continues after the last
                         ' entry printed here.
@@ -583,6 +583,7 @@ FinePagina:
 
             salvay += 240
         Catch ex As Exception
+            salvay += 240
             Dim f As New Errore
             f.ex = ex
             f.ShowDialog()
