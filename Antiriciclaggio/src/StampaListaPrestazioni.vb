@@ -87,6 +87,8 @@ Module StampaListaPrestazioni
                             Tabella.MoveNext()
                         End While
                     End If
+                    Tabella.Close()
+                    Tabella = Nothing
 
                     ' Checks whether the whole record fits before drawing anything. The height is
                     ' one row per matching table row, and at least one row. If it does not fit,
