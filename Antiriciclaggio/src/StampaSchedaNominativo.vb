@@ -96,7 +96,7 @@ Module StampaSchedaNominativo
 
             ' A caller can pass a page number to start from. The default of 1 leaves Pagine as
             ' carried over from the previous page.
-            If comodoPagina <> 1 Then Pagine = comodoPagina
+            If comodoPagina <> 1 AndAlso Stampato = False Then Pagine = comodoPagina
 
             ' The header is drawn only on the first page of a sheet. Stampato stays True until the
             ' sheet is finished, so continuation pages start at MargineTop with the remaining list
@@ -755,6 +755,7 @@ StampaPiede:
                     campo_stampa.alli = "S"
                     campo_stampa.valore = ""
                     SQL = "SELECT * FROM Provincie WHERE Codice = " & Convertnulls(rcNominativi.Campi("Provincia"), 0)
+                    rcTabella.Close()
                     rcTabella = DBMain.OpenRecordset(SQL, "")
                     If Not rcTabella.Eof Then campo_stampa.valore = Convertnulls(rcTabella.Campi("Sigla"), "")
                     rcTabella.Close()
@@ -1162,6 +1163,7 @@ StampaPiede:
                 End Select
                 Stampa.scrivi(campo_stampa, e)
 
+                Stato = ""
                 SQL = "SELECT * FROM PaesiEsteri WHERE CodiceUIC = " & Convertnulls(rcNominativi.Campi("StatoNascita"), 0)
                 rcTabella = DBMain.OpenRecordset(SQL, "")
                 If Not rcTabella.Eof Then
@@ -1203,6 +1205,7 @@ StampaPiede:
                         campo_stampa.valore = "Comune di Nascita"
                         Stampa.scrivi(campo_stampa, e)
 
+                        rcTabella.Close()
                         rcTabella = DBMain.OpenRecordset("SELECT Descrizione, Provincia FROM Comuni WHERE Codice = " & Convertnulls(rcNominativi.Campi("ComuneNascita"), 0), "")
                         If Not rcTabella.Eof Then
                             Ritorno = Stampa.pulisci(campo_stampa)
@@ -1240,9 +1243,9 @@ StampaPiede:
                             ' The province code is read from the Comuni row before rcTabella is
                             ' reassigned to the Provincie lookup.
                             SQL = "SELECT * FROM Provincie WHERE Codice = " & Convertnulls(rcTabella.Campi("Provincia"), 0)
+                            rcTabella.Close()
                             rcTabella = DBMain.OpenRecordset(SQL, "")
                             If Not rcTabella.Eof Then campo_stampa.valore = Convertnulls(rcTabella.Campi("Sigla"), "")
-                            rcTabella.Close()
                             Stampa.scrivi(campo_stampa, e)
                         End If
                     Else
@@ -2169,6 +2172,7 @@ StampaPiede:
             rcComuni = Nothing
             rcPaesiEsteri.Close()
             rcPaesiEsteri = Nothing
+            rcCliente.Close()
 
             ' Provvisorio picks the provisional detail table. The row is keyed by the record's
             ' Codice and Progressivo together with the representative's ID.
@@ -2232,9 +2236,10 @@ StampaPiede:
                 tbCliente.Seek("=", ID, Progressivo, -1, -1, -1, -1, -1, -1, -1, -1)
                 If Not tbCliente.NoMatch Then
                     TrovaCliente = tbCliente
+                Else
+                    tbCliente.Close()
                 End If
             End If
-            tbCliente.Close()
         Catch ex As Exception
             Dim frmErrore As New Errore
             frmErrore.ex = ex
