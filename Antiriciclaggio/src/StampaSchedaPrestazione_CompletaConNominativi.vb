@@ -504,6 +504,7 @@ Fine:
             End If
 
             Query = Query & " WHERE Codice = " & Nominativo & " ORDER BY Progressivo DESC"
+            rcStampaNominativi.Close()
             rcStampaNominativi = DBMain.OpenRecordset(Query)
             If rcStampaNominativi.Eof Then
                 GoTo Fine
@@ -602,7 +603,9 @@ Fine:
         rcDettaglioTitolari.Close()
         rcDettaglioTitolari = Nothing
 Fine:
-        rcDettaglio.Close()
+        If rcDettaglio IsNot Nothing Then
+            rcDettaglio.Close()
+        End If
         rcDettaglio = Nothing
 
     End Sub
@@ -1398,7 +1401,7 @@ Fine:
             campo.tipo = "PO"
 
             Stampa.scrivi(campo, e)
-            salvay = salvay + campo.posy
+            salvay = campo.posy
 
         Catch ex As Exception
             Dim f_Errore As New Errore
