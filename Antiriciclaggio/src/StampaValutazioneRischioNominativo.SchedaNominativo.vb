@@ -62,6 +62,8 @@ Partial Module StampaValutazioneRischioNominativo
             If tbutenti.NoMatch = True Then
                 tbutenti.Close()
                 tbutenti = Nothing
+                TbAnadit.Close()
+                TbAnadit = Nothing
                 Exit Function
             End If
             Dim Tb_Fl_Nom, Rs_Fl_Nom As CometaClass.Tabella
@@ -254,6 +256,12 @@ Partial Module StampaValutazioneRischioNominativo
 
                 Tb_Fl_Nom.Close()
                 Tb_Fl_Nom = Nothing
+                Rs_Fl_Nom.Close()
+                Rs_Fl_Nom = Nothing
+                tbutenti.Close()
+                tbutenti = Nothing
+                TbAnadit.Close()
+                TbAnadit = Nothing
                 ' Stampato1 and Stampato2 are set only on this path. The full sheet below leaves
                 ' them as they were.
                 Stampato1 = True
@@ -265,15 +273,15 @@ Partial Module StampaValutazioneRischioNominativo
 
             '*************TOTALI******
             '**** CRITERI CON RIFERIMENTO AL CLIENTE**********
-            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneNaturaGiuridica"), 0)
+            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneNaturaGiuridica"), 1)
             ' With the line above, the four client scores are added to the caller's totale, not to
             ' a fresh zero. The caller has to clear totale between sheets, or the printed total
-            ' carries the earlier amount. A null score adds 0 here, while the score column below
-            ' prints a null as 1. With four scores of 1 to 3, the amount added ranges from 4 to
+            ' carries the earlier amount. A null score adds 1 here, the same value the score column
+            ' below prints. With four scores of 1 to 3, the amount added ranges from 4 to
             ' 12.
-            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneAttivitàSvolta"), 0)
-            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneComportamentoAllOperazione"), 0)
-            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneAreaGeografica"), 0)
+            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneAttivitàSvolta"), 1)
+            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneComportamentoAllOperazione"), 1)
+            totale = totale + Convertnulls(Tb_Fl_Nom("ValutazioneAreaGeografica"), 1)
 
 
             x = Stampa.pulisci(campo)
@@ -703,8 +711,9 @@ Partial Module StampaValutazioneRischioNominativo
             campo.tipo = "TE"
 
             campo.posy = 2440 + salvay
-            ' Here posx is set only inside the test, with no default assigned before it. IN marks
-            ' "Incarico di mediazione", and any other non-empty code marks "Mandato".
+            campo.posx = 6930 + MargineAnteprima
+            ' posx starts on the first box, so an empty or null code marks "Incarico di mediazione".
+            ' IN keeps it there, and any other non-empty code marks "Mandato".
             If Convertnulls(Tb_Fl_Nom("ModalitàSvolgimento"), "") <> "" Then
 
                 If Convertnulls(Tb_Fl_Nom("ModalitàSvolgimento"), "") = "IN" Then
@@ -1148,8 +1157,7 @@ Partial Module StampaValutazioneRischioNominativo
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            ' A null score prints as 1 here, while the sum added to totale at the top counted it
-            ' as 0.
+            ' A null score prints as 1 here, the same value added to totale at the top.
             campo.valore = Convertnulls(Tb_Fl_Nom("ValutazioneNaturaGiuridica"), 1)  'Qui1
             appstampa.scrivi(campo, e)
 
@@ -1297,7 +1305,7 @@ Partial Module StampaValutazioneRischioNominativo
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            ' A null score prints as 1 here, while it added 0 to totale.
+            ' A null score prints as 1 here, the same value it added to totale.
             campo.valore = Convertnulls(Tb_Fl_Nom("ValutazioneAttivitàSvolta"), 1)  'Qui1
             appstampa.scrivi(campo, e)
 
@@ -1443,7 +1451,7 @@ Partial Module StampaValutazioneRischioNominativo
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            ' A null score prints as 1 here, while it added 0 to totale.
+            ' A null score prints as 1 here, the same value it added to totale.
             campo.valore = Convertnulls(Tb_Fl_Nom("ValutazioneComportamentoAllOperazione"), 1)  'Qui1
             appstampa.scrivi(campo, e)
 
@@ -1612,7 +1620,7 @@ Partial Module StampaValutazioneRischioNominativo
             campo.spessc = 0
             campo.alt = 240
             campo.alli = "S"
-            ' A null score prints as 1 here, while it added 0 to totale.
+            ' A null score prints as 1 here, the same value it added to totale.
             campo.valore = Convertnulls(Tb_Fl_Nom("ValutazioneAreaGeografica"), 1)  'Qui1
             appstampa.scrivi(campo, e)
 
