@@ -40,6 +40,8 @@ Partial Module StampaValutazioneRischioNominativo
                 If Not T_Collaboratori.NoMatch Then
                     DesCompilataDa = Convertnulls(T_Collaboratori.Campi("Cognome"), "") & " " & Convertnulls(T_Collaboratori.Campi("Nome"), "")
                 End If
+                T_Collaboratori.Close()
+                T_Collaboratori = Nothing
             End If
 
 
