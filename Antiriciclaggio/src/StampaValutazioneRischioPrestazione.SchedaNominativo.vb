@@ -51,6 +51,8 @@ Partial Module StampaValutazioneRischioPrestazione
             If TabellaUtenti.NoMatch Then
                 TabellaUtenti.Close()
                 TabellaUtenti = Nothing
+                Tabella.Close()
+                Tabella = Nothing
                 Exit Function
             End If
 
@@ -244,11 +246,21 @@ Partial Module StampaValutazioneRischioPrestazione
 
                     TabellaNominativiDettaglio.Close()
                     TabellaNominativiDettaglio = Nothing
+                    TabellaNominativi.Close()
+                    TabellaNominativi = Nothing
+                    TabellaUtenti.Close()
+                    TabellaUtenti = Nothing
+                    Tabella.Close()
+                    Tabella = Nothing
+                    Rs.Close()
+                    Rs = Nothing
                     ' The notice path ends here with totale and salvay left as passed in. False
                     ' tells the caller that this service gets no sheet.
                     Return False
                 End If
             End If
+            Rs.Close()
+            Rs = Nothing
 
             ' When no sheet exists for (Codice, Progressivo), this prints the title, the summary
             ' header, the client name and a notice. It then returns Nothing, with totale and
@@ -419,6 +431,12 @@ Partial Module StampaValutazioneRischioPrestazione
 
                 TabellaNominativiDettaglio.Close()
                 TabellaNominativiDettaglio = Nothing
+                TabellaNominativi.Close()
+                TabellaNominativi = Nothing
+                TabellaUtenti.Close()
+                TabellaUtenti = Nothing
+                Tabella.Close()
+                Tabella = Nothing
                 Exit Function
             End If
 
@@ -667,8 +685,10 @@ Partial Module StampaValutazioneRischioPrestazione
                 TabellaProvince.Index = "Primarykey"
                 TabellaProvince.Seek("=", Convertnulls(TabellaNominativi("Provincia"), 0))
                 ' " (provincia)" is appended to the description text read from Provincie.
-                Campo.valore = Convertnulls(TabellaProvince("Descrizione"), "") & " (provincia)"
-                scrivi(Campo, e) 'scrive la stringa sopra
+                If Not TabellaProvince.NoMatch Then
+                    Campo.valore = Convertnulls(TabellaProvince("Descrizione"), "") & " (provincia)"
+                    scrivi(Campo, e) 'scrive la stringa sopra
+                End If
                 TabellaProvince.Close()
                 TabellaProvince = Nothing
             End If
