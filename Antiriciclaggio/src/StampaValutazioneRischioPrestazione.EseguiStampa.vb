@@ -75,8 +75,11 @@ Partial Module StampaValutazioneRischioPrestazione
                     For i = Indice1 To arrCliente.Length - 1
                         cl = TrovaCliente(arrCliente(i))
                         'INTESTAZIONE
-                        If Not Testata_Scheda_Nominativo_Prestazioni(IIf(cl.Nome.ToString.ToLower = "Nominativi".ToLower, False, True), arrCliente(i), cl.Campi("Progressivo"), arrTotali(i), riga, e, ID, Progressivo, Provvisorio) Then Exit Sub
-                        cl.Close()
+                        Try
+                            If Not Testata_Scheda_Nominativo_Prestazioni(IIf(cl.Nome.ToString.ToLower = "Nominativi".ToLower, False, True), arrCliente(i), cl.Campi("Progressivo"), arrTotali(i), riga, e, ID, Progressivo, Provvisorio) Then Exit Sub
+                        Finally
+                            cl.Close()
+                        End Try
                         cl = Nothing
                         TotaleNominativi = arrTotali(i)
                         e.HasMorePages = True
@@ -87,7 +90,7 @@ Partial Module StampaValutazioneRischioPrestazione
                 End If
                 ' The average summary is printed only with more than one name and only once per
                 ' job.
-                If arrCliente.Length > 1 And Not Stampato Then
+                If Not arrCliente Is Nothing AndAlso arrCliente.Length > 1 And Not Stampato Then
                     Testata_Scheda_RiassuntivoMediaNominativi(Provvisorio, arrCliente, arrTotali, riga, e)
                     e.HasMorePages = True
                     Stampato = True
@@ -100,8 +103,11 @@ Partial Module StampaValutazioneRischioPrestazione
                     For i = Indice1 To arrVenditori.Length - 1
                         cl = TrovaCliente(arrVenditori(i))
                         'INTESTAZIONE
-                        If Not Testata_Scheda_Nominativo_Prestazioni(IIf(cl.Nome.ToString.ToLower = "Nominativi".ToLower, False, True), arrVenditori(i), cl.Campi("Progressivo"), arrTotali(i), riga, e, ID, Progressivo, Provvisorio) Then Exit Sub
-                        cl.Close()
+                        Try
+                            If Not Testata_Scheda_Nominativo_Prestazioni(IIf(cl.Nome.ToString.ToLower = "Nominativi".ToLower, False, True), arrVenditori(i), cl.Campi("Progressivo"), arrTotali(i), riga, e, ID, Progressivo, Provvisorio) Then Exit Sub
+                        Finally
+                            cl.Close()
+                        End Try
                         cl = Nothing
                         TotaleNominativi = arrTotali(i)
                         e.HasMorePages = True
@@ -110,7 +116,7 @@ Partial Module StampaValutazioneRischioPrestazione
                         GoTo FaiIlTotale
                     Next
                 End If
-                If arrVenditori.Length > 1 And Not Stampato Then
+                If Not arrVenditori Is Nothing AndAlso arrVenditori.Length > 1 And Not Stampato Then
                     Testata_Scheda_RiassuntivoMediaNominativi(Provvisorio, arrVenditori, arrTotali, riga, e)
                     e.HasMorePages = True
                     Stampato = True
