@@ -14,6 +14,9 @@ Partial Module StampaValutazioneRischioPrestazione
     ''' least as long as arrCliente.
     ''' </summary>
     Public Function Testata_Scheda_RiassuntivoMediaNominativi(ByVal FlagProvvisorio As Boolean, ByVal arrCliente() As Long, ByVal arrTotali() As Long, ByRef salvay As Long, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Dim rsAnagrafica As Tabella = Nothing
+        Dim rsUtente As Tabella = Nothing
+        Dim rsComune As Tabella = Nothing
         Try
             Dim c As Object
             Dim campo_stampa As campo_stampa
@@ -25,7 +28,7 @@ Partial Module StampaValutazioneRischioPrestazione
 
             Stampa.scrivi(campo_stampa, e)
 
-            Dim rsAnagrafica As New Tabella
+            rsAnagrafica = New Tabella
             rsAnagrafica = dbmain.OpenTable("Anadit", "")
             rsAnagrafica.MoveFirst()
             ' With no row in Anadit, nothing after the first record is printed and salvay is
@@ -36,7 +39,7 @@ Partial Module StampaValutazioneRischioPrestazione
                 Exit Function
             End If
 
-            Dim rsUtente As New Tabella
+            rsUtente = New Tabella
             rsUtente = dbmain.OpenTable("Utenti", "")
             rsUtente.Index = "Primarykey"
             ' The page needs the logged-in user's row for the "compiled by" name. Without a match
@@ -45,6 +48,8 @@ Partial Module StampaValutazioneRischioPrestazione
             If rsUtente.NoMatch Then
                 rsUtente.Close()
                 rsUtente = Nothing
+                rsAnagrafica.Close()
+                rsAnagrafica = Nothing
                 Exit Function
             End If
 
@@ -464,7 +469,7 @@ Partial Module StampaValutazioneRischioPrestazione
             Stampa.scrivi(campo_stampa, e)
 
             Dim desComuneSede As String = ""
-            Dim rsComune As New Tabella
+            rsComune = New Tabella
             rsComune = dbmain.OpenTable("Comuni", "")
             rsComune.Index = "Primarykey"
             ' A null ComuneUnitàOperativa seeks code 0. If no municipality matches, the seat text
@@ -575,6 +580,10 @@ Partial Module StampaValutazioneRischioPrestazione
             Dim ERR As New Errore
             ERR.ex = eX
             ERR.ShowDialog()
+
+            If rsComune IsNot Nothing Then rsComune.Close()
+            If rsUtente IsNot Nothing Then rsUtente.Close()
+            If rsAnagrafica IsNot Nothing Then rsAnagrafica.Close()
 
         End Try
     End Function
