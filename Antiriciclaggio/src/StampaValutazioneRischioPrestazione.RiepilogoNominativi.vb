@@ -40,6 +40,8 @@ Partial Module StampaValutazioneRischioPrestazione
       If RS_Udente.NoMatch = True Then
         RS_Udente.Close()
         RS_Udente = Nothing
+        TabDitta.Close()
+        TabDitta = Nothing
         Exit Function
       End If
 
