@@ -29,6 +29,7 @@ Public Class UtenteCambiaPassword
         Dim DES As Crypt
         Dim TabPasswordLista As Tabella
         Dim TabUtenti As Tabella
+        Dim TransazioneAperta As Boolean = False
         Try
             If VecchiaPassword.Text.TrimEnd.Length = 0 Then
                 MsgBox("Il campo <Password Corrente> è obbligatorio.", MsgBoxStyle.Critical, Me.Text)
@@ -84,10 +85,13 @@ Public Class UtenteCambiaPassword
                     NuovaPassword.Focus()
                 Else
                     DBMain.BeginTrans()
+                    TransazioneAperta = True
 
                     If Not Privacy.VerificaPasswordInseritaPerPrivacy(DBMain, IDLoggato, Convertnulls(TabUtenti.Campi("Nome"), ""), ConfermaNuovaPassword.Text, Me.Text) Then
                         DBMain.RollBackTrans()
+                        TransazioneAperta = False
                     Else
+                        TabUtenti.Close()
                         TabUtenti = DBMain.OpenTable("Utenti")
                         TabUtenti.Index = "Primarykey"
                         TabUtenti.Seek("=", IDLoggato)
@@ -95,6 +99,7 @@ Public Class UtenteCambiaPassword
                         TabUtenti.Campi("Password") = DES.Encrypt(ConfermaNuovaPassword.Text, "YOUR_PASSWORD_KEY")
                         TabUtenti.Update()
                         DBMain.CommitTrans()
+                        TransazioneAperta = False
 
                         Me.Close()
                     End If
@@ -107,6 +112,9 @@ Public Class UtenteCambiaPassword
             TabPasswordLista = Nothing
 
         Catch ex As Exception
+            If TransazioneAperta Then
+                DBMain.RollBackTrans()
+            End If
             Dim fv As New Errore
             fv.ex = ex
             fv.ShowDialog()
