@@ -111,6 +111,18 @@ Public Class Tabelle
         Cliente(4).Delete()
         Assert.True(Cliente(4).NoMatch)
         Uguale(3, Conta("SELECT COUNT(*) FROM Clienti"))
+
+        ' The same table then moves on and saves the next row; the delete is not sent twice.
+        Dim t = Db.OpenTable("Clienti")
+        t.Index = "Primarykey"
+        t.MoveFirst()
+        t.Delete()
+        t.MoveNext()
+        t.Edit()
+        t("Nome") = "Bruna"
+        t.Update()
+        Uguale("Bruna", Conta("SELECT Nome FROM Clienti WHERE Codice = 2"))
+        Uguale(2, Conta("SELECT COUNT(*) FROM Clienti"))
     End Sub
 End Class
 

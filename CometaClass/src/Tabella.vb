@@ -132,6 +132,7 @@ Public Class Tabella
 
         If aperto = 0 Then
             apri(True)
+            aperto = 0
         End If
         ' ReDim gives ncampi empty slots in column order and drops any values from an earlier
         ' AddNew.
@@ -160,6 +161,10 @@ Public Class Tabella
 
         Dim salvatec As System.Data.DataSet = DA.GetChanges()
         ad.Update(salvatec, Nome)
+        DA.AcceptChanges()
+        ' The deleted row leaves the window, so the position steps back and MoveNext lands on
+        ' the row after it.
+        salvarow -= 1
 
         stato_edit = False
         stato_addnew = False
@@ -192,7 +197,7 @@ Public Class Tabella
         ' GetChanges copies only the changed rows and returns Nothing when no row changed. Values
         ' set by the database, such as identities, come back to the copy and not to DA.
         Dim salvatec As System.Data.DataSet = DA.GetChanges()
-        ad.Update(salvatec, Nome)
+        If salvatec IsNot Nothing Then ad.Update(salvatec, Nome)
 
         ' After this the rows count as unchanged, so the next Update does not send them again.
         DA.AcceptChanges()
@@ -262,6 +267,8 @@ Public Class Tabella
         If DA.Tables(0).Rows.Count > 0 Then
             salvarow = DA.Tables(0).Rows.Count - 1
             r = DA.Tables(0).Rows(salvarow)
+            salbof = False
+            saleof = False
         Else
             salbof = True
             saleof = True
@@ -335,7 +342,7 @@ Public Class Tabella
             If salvarow < 1 Then
                 saleof = False
                 salbof = True
-                salvarow = 1
+                salvarow = 0
             Else
                 salvarow -= 1
                 r = DA.Tables(0).Rows(salvarow)
@@ -562,7 +569,6 @@ trovato:
             End If
 
             If TipoDb = "MsSqlServer" Then
-                If UCase(value) = salva_nome_indice Then Exit Property
                 ' "PRIMARYKEY" is looked up as PK_ followed by the table name.
                 If UCase(value) = "PRIMARYKEY" Then
                     nome_indice = "PK_" & SalNome
@@ -571,8 +577,8 @@ trovato:
                     ' 30 characters. Table Clienti and index "nome" give K_Clienti_NOME.
                     nome_indice = Mid("K_" & SalNome & "_" & UCase(value), 1, 30)
                 End If
+                If UCase(nome_indice) = UCase(salva_nome_indice) Then Exit Property
             End If
-            salva_nome_indice = nome_indice
 
             For xx = 1 To nindici
                 If UCase(indici_nome(xx)) = UCase(nome_indice) Then
@@ -586,6 +592,7 @@ trovato:
 
 salta:
 
+            salva_nome_indice = nome_indice
             salva_chiavi_indice = indici_campi(xx)
             sistema_indice(salva_chiavi_indice)
 
@@ -724,15 +731,15 @@ errini:
                     Else
                         where = where & " And " & campi_indice(2) & " = " & salvocampo
                     End If
-                    ' A "not given" key is recorded as DBNull, so the bound check in the Move
-                    ' methods treats that field as unset.
+                    ' A "not given" key is recorded as -1, which sistema_campo turns into 0 as in
+                    ' the WHERE above.
                     If IsNumeric(key2) Then
                         If key2 <> -1 Then
                             Valore_indice_inizio(2) = key2
                             Valore_indice_fine(2) = key2
                         Else
-                            Valore_indice_inizio(2) = Null
-                            Valore_indice_fine(2) = Null
+                            Valore_indice_inizio(2) = key2
+                            Valore_indice_fine(2) = key2
                         End If
                     Else
                         Valore_indice_inizio(2) = key2
@@ -2204,7 +2211,7 @@ solo_data:
             apri()
         End If
 
-        Dim rit(DA.Tables(0).Columns.Count) As StrutturaCampi
+        Dim rit(DA.Tables(0).Columns.Count - 1) As StrutturaCampi
         Dim i As Integer = 0
         Dim cl As System.Data.DataColumn
 
