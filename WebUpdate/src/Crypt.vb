@@ -171,6 +171,7 @@ Public Class Crypt
             FileGet(1, LoadPictureBuffer)
             InString = InString & LoadPictureBuffer
         Loop
+        InString = Strings.Left(InString, CInt(LOF(1)))
         'close file
         FileClose(1)
         InString = Encrypt(InString, Key)
@@ -267,11 +268,12 @@ Public Class Crypt
 
         Dim cStream As CryptoStream
         Dim Uscita As FileStream
+        Dim ingresso As FileStream
 
         Try
             Const bufferLen As Integer = 100
 
-            Dim ingresso As New FileStream(inName, FileMode.Open, FileAccess.Read)
+            ingresso = New FileStream(inName, FileMode.Open, FileAccess.Read)
             Uscita = New FileStream(outName, FileMode.OpenOrCreate, FileAccess.Write)
             Uscita.SetLength(0)
 
@@ -321,6 +323,7 @@ Public Class Crypt
             EncryptDecryptData = True
         Catch exc As Exception
             Try
+                If ingresso IsNot Nothing Then ingresso.Close()
                 cStream.Clear()
                 Uscita.Close()
             Catch excc As Exception
