@@ -162,7 +162,7 @@ Public Class Update
                                 Exit Function
                             End If
                             PathFileDest = Dirlav & "\LiveUpdate." & lastver & "\" & risp.InfoFile(0).Name
-                            filesc = File.OpenWrite(PathFileDest)
+                            filesc = File.Create(PathFileDest)
                             filesc.Write(risp.Oggetto, 0, risp.Oggetto.Length)
                             filesc.Close()
 
@@ -518,7 +518,7 @@ Public Class Update
             Select Case risp.Stato
                 Case "OK"
                     ver = risp.Oggetto
-                    If ver < Nnnn Then
+                    If ConfrontaVersioni(ver, Nnnn) < 0 Then
                         r.Oggetto = False
                         r.Motivo = "Nessun aggiornamento disponibile." & vbCrLf & "La versione del Software Antiriciclaggio attualmente installata è già aggiornata."
                         VerificaAggiornamentiWeb = r
@@ -646,12 +646,12 @@ Public Class Update
             Do While titlecart <> ""
                 If (GetAttr(Dirlav & "\" & titlecart) And FileAttribute.Directory) = FileAttribute.Directory Then
                     versione = Mid(titlecart, 12)
-                    If versione > versmin Then versmin = versione
+                    If ConfrontaVersioni(versione, versmin) > 0 Then versmin = versione
                 End If
                 titlecart = Dir()
             Loop
 
-            If versmin >= Nnnn Then
+            If ConfrontaVersioni(versmin, Nnnn) >= 0 Then
                 nomefile = Dirlav & "\LiveUpdate." & versmin & "\LiveUpdate." & versmin & ".inf"
                 titlecart = Dir(nomefile, FileAttribute.Normal)
                 If titlecart.Length > 0 Then
@@ -775,14 +775,14 @@ Public Class Update
             Do While titlecart <> ""
                 If (GetAttr(Dirlav & "\" & titlecart) And FileAttribute.Directory) = FileAttribute.Directory Then
                     versione = Mid(titlecart, 12)
-                    If versione > versmin Then versmin = versione
+                    If ConfrontaVersioni(versione, versmin) > 0 Then versmin = versione
 
                 End If
                 titlecart = Dir()
             Loop
 
             'aggiornamento rilasciato dopo quello installato
-            If versmin >= NNNN_VERSION Then
+            If ConfrontaVersioni(versmin, NNNN_VERSION) >= 0 Then
 
                 'file inf aggiornamento
                 file_versione = "LiveUpdate." & versmin & ".inf"
@@ -976,13 +976,13 @@ skipper:
                                                 otr = OleDbConnectionFilemdb.BeginTransaction(IsolationLevel.ReadCommitted)
                                             End If
                                             If Xr.NodeType = Xml.XmlNodeType.EndElement Then
-                                                'commit transaction
-                                                otr.Commit()
                                                 If livdb < LevelVer Then
                                                     query = "UPDATE Livello_db SET Livello = " & CType(LevelVer, String)
                                                     OleDbCommandDatabase = New OleDb.OleDbCommand(query, OleDbConnectionFilemdb, otr)
                                                     OleDbCommandDatabase.ExecuteNonQuery()
                                                 End If
+                                                'commit transaction
+                                                otr.Commit()
                                             End If
 
                                         Case "database"
@@ -996,6 +996,11 @@ skipper:
                                                 Catch ex As Exception
                                                     r.Oggetto = True
                                                     r.Motivo = "Impossibile installare l'aggiornamento. Assicurarsi che il programma non sia utilizzato da nessun utente e riprovare. Se il problema persiste riavviare il computer su cui risiedono gli archivi e riprovare."
+                                                    Xr.Close()
+                                                    Try
+                                                        Kill(pathtempfileenc)
+                                                    Catch ex1 As Exception
+                                                    End Try
                                                     Installa = r
                                                     Exit Function
                                                 End Try
@@ -1124,6 +1129,12 @@ finearchivi:
 
         Catch ex As Exception
             Try
+                If otr IsNot Nothing Then otr.Rollback()
+            Catch ex2 As Exception
+            End Try
+            If OleDbConnectionFilemdb IsNot Nothing Then OleDbConnectionFilemdb.Close()
+            If Xr IsNot Nothing Then Xr.Close()
+            Try
                 Kill(pathtempfileenc)
             Catch ex1 As Exception
             End Try
@@ -1150,6 +1161,29 @@ finearchivi:
         If nome = "." OrElse nome = ".." Then Return False
         If nome.IndexOfAny(System.IO.Path.GetInvalidFileNameChars()) >= 0 Then Return False
         Return True
+
+    End Function
+
+    Private Function ConfrontaVersioni(ByVal a As String, ByVal b As String) As Integer
+
+        Dim pa() As String = (a & "").Split("."c)
+        Dim pb() As String = (b & "").Split("."c)
+        Dim i As Integer
+        Dim sa, sb As String
+        Dim na, nb As Long
+        For i = 0 To Math.Max(pa.Length, pb.Length) - 1
+            sa = "0"
+            sb = "0"
+            If i < pa.Length Then sa = pa(i)
+            If i < pb.Length Then sb = pb(i)
+            If Long.TryParse(sa, na) AndAlso Long.TryParse(sb, nb) Then
+                If na < nb Then Return -1
+                If na > nb Then Return 1
+            ElseIf sa <> sb Then
+                Return String.CompareOrdinal(sa, sb)
+            End If
+        Next
+        Return 0
 
     End Function
 
