@@ -7,6 +7,7 @@ Public Class Wait
     Public Sub [Start](ByVal Interval As Double)
 
         ' Recreated unsignaled on every call, so each Start waits a full interval.
+        If Timerevent IsNot Nothing Then Timerevent.Dispose()
         Timerevent = New ManualResetEvent(False)
 
         Dim ticktimer As Timer
@@ -16,6 +17,8 @@ Public Class Wait
         ' Blocks the calling thread until TimerMethod sets the event, about Interval milliseconds
         ' later.
         Timerevent.WaitOne()
+        waitTimer.Dispose()
+        ticktimer.Dispose()
 
 
     End Sub
