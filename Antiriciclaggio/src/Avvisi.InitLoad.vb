@@ -10,7 +10,7 @@ Partial Public Class Avvisi
     Private Sub UltraGrid2_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles UltraGrid2.DoubleClickRow
         Try
             Dim curCells As Infragistics.Win.UltraWinGrid.CellsCollection
-            Dim Dettaglio As Boolean
+            Dim PrestazioneProvvisoria As Boolean
 
             ' Rows with index -1 have no position in the band and carry no service to open.
             If e.Row.Index = -1 Then Exit Sub
@@ -28,12 +28,12 @@ Partial Public Class Avvisi
                         frmPrestazione = New Prestazione
                     End If
                 End If
-                Dettaglio = True
+                PrestazioneProvvisoria = True
                 frmPrestazione.MdiParent = Me.MdiParent
                 frmPrestazione.EditMode = Prestazione.DataEditMode.None
                 ' View returns False when the service is no longer in the archive. The form just
                 ' created is then closed and never shown.
-                If Not frmPrestazione.View(curCells("NumRegistrazione").Value, curCells("Progressivo").Value, Dettaglio, curCells("StatoDellaPrestazione").Value) Then
+                If Not frmPrestazione.View(curCells("NumRegistrazione").Value, curCells("Progressivo").Value, PrestazioneProvvisoria, curCells("StatoDellaPrestazione").Value) Then
                     MsgBox("La prestazione non è stata trovata nell'archivio.", MsgBoxStyle.Critical, Me.Text)
                     frmPrestazione.Close()
                     Exit Sub

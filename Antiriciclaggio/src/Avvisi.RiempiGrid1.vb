@@ -177,14 +177,14 @@ Partial Public Class Avvisi
                 End If
             End If
 
-            Dim Transazione As Boolean = True
+            Dim NominativoProvvisorio As Boolean = True
 
             frmNominativo.MdiParent = Me.MdiParent
 
             frmNominativo.EditMode = Nominativo.DataEditMode.None
 
             ' When View returns False, the new form is closed without being shown.
-            If Not frmNominativo.View(CELLE.Item("Codice").Value, CELLE.Item("Progressivo").Value, Transazione, CELLE.Item("StatoDelNominativo").Value) Then
+            If Not frmNominativo.View(CELLE.Item("Codice").Value, CELLE.Item("Progressivo").Value, NominativoProvvisorio, CELLE.Item("StatoDelNominativo").Value) Then
                 MsgBox("Il nominativo non è stato trovato nell'archivio.", vbCritical, Me.Text)
                 frmNominativo.Close()
                 Exit Sub

@@ -76,7 +76,7 @@ Partial Public Class Nominativi
             If UltraGrid1.ActiveRow.Index = -1 Then Exit Sub
             If UltraGrid1.ActiveRow.Band.Index > 0 Then Exit Sub
 
-            Dim Definitivo As Boolean
+            Dim Provvisorio As Boolean
             If frmNominativo Is Nothing Then
                 frmNominativo = New Nominativo
             Else
@@ -87,13 +87,13 @@ Partial Public Class Nominativi
                     frmNominativo = New Nominativo
                 End If
             End If
-            ' Definitivo is True exactly when the grid's Definitivo cell is DBNull, and that value
+            ' Provvisorio is True exactly when the grid's Definitivo cell is DBNull, and that value
             ' is passed to Edit to choose which record is loaded.
-            Definitivo = (UltraGrid1.ActiveRow.Cells("Definitivo").Value Is DBNull.Value)
+            Provvisorio = (UltraGrid1.ActiveRow.Cells("Definitivo").Value Is DBNull.Value)
             frmNominativo.MdiParent = Me.MdiParent
             frmNominativo.EditMode = Nominativo.DataEditMode.Edit
             ' When Edit returns False the form is closed without ever being shown.
-            If frmNominativo.Edit(UltraGrid1.ActiveRow.Cells("Codice").Value, UltraGrid1.ActiveRow.Cells("Progressivo").Value, Definitivo, UltraGrid1.ActiveRow.Cells("StatoDelNominativo").Value) = False Then
+            If frmNominativo.Edit(UltraGrid1.ActiveRow.Cells("Codice").Value, UltraGrid1.ActiveRow.Cells("Progressivo").Value, Provvisorio, UltraGrid1.ActiveRow.Cells("StatoDelNominativo").Value) = False Then
                 MsgBox("Il nominativo non è stato trovato nell'archivio.", MsgBoxStyle.Critical, Text)
                 frmNominativo.Close()
                 Exit Sub
@@ -118,12 +118,12 @@ Partial Public Class Nominativi
             If UltraGrid1.Selected.Rows.Count > 1 Then Exit Sub
             If UltraGrid1.ActiveRow.Index = -1 Then Exit Sub
             If UltraGrid1.ActiveRow.Band.Index > 0 Then Exit Sub
-            Dim Definitivo As Boolean
-            ' Here a True Definitivo means the row is deleted from the draft tables, and False
+            Dim Provvisorio As Boolean
+            ' Here a True Provvisorio means the row is deleted from the draft tables, and False
             ' means the final record is annulled.
-            Definitivo = (UltraGrid1.ActiveRow.Cells("Definitivo").Value Is DBNull.Value)
+            Provvisorio = (UltraGrid1.ActiveRow.Cells("Definitivo").Value Is DBNull.Value)
             Dim ControllaPrestazioni As Boolean = True
-            If Definitivo = True Then
+            If Provvisorio = True Then
                 ' A draft that already has a final record under the same Codice skips the
                 ' transaction check below, because it is not the only version of the entry.
                 SQLQuery = "SELECT * FROM Nominativi WHERE Codice = " & CLng(UltraGrid1.ActiveRow.Cells("Codice").Value)
@@ -167,7 +167,7 @@ Partial Public Class Nominativi
                 End If
             End If
 
-            If Definitivo = True Then
+            If Provvisorio = True Then
                 'Controllo se il nominativo da eliminare fa parte di una società
                 'esempio Consulente, Amministratore,Titolare
                 SQLQuery = "SELECT Tipo FROM NominativiProvvisori WHERE Codice = " & CLng(UltraGrid1.ActiveRow.Cells("Codice").Value) & " AND Progressivo = " & CLng(UltraGrid1.ActiveRow.Cells("Progressivo").Value)
@@ -283,11 +283,11 @@ Partial Public Class Nominativi
             If UltraGrid1.Selected.Rows.Count > 1 Then Exit Sub
             If UltraGrid1.ActiveRow.Index = -1 Then Exit Sub
             If UltraGrid1.ActiveRow.Band.Index > 0 Then Exit Sub
-            Dim Definitivo As Boolean
-            ' A True Definitivo reads the draft table, and False reads the final one.
-            Definitivo = (UltraGrid1.ActiveRow.Cells("Definitivo").Value Is DBNull.Value)
+            Dim Provvisorio As Boolean
+            ' A True Provvisorio reads the draft table, and False reads the final one.
+            Provvisorio = (UltraGrid1.ActiveRow.Cells("Definitivo").Value Is DBNull.Value)
             Dim tb As Tabella
-            If Definitivo = True Then
+            If Provvisorio = True Then
                 tb = DBMain.OpenTable("NominativiProvvisori")
             Else
                 tb = DBMain.OpenTable("Nominativi")

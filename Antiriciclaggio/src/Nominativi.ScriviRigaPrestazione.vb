@@ -132,9 +132,9 @@ Partial Public Class Nominativi
 
     Private Sub UltraGrid1_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles UltraGrid1.DoubleClickRow
         Try
-            Dim Storico As Boolean
+            Dim NominativoProvvisorio As Boolean
             Dim Cells As CellsCollection
-            Dim Definitivo As Boolean
+            Dim PrestazioneProvvisoria As Boolean
 
             If e.Row.Index = -1 Then Exit Sub
             If e.Row.Cells Is Nothing Then Exit Sub
@@ -155,17 +155,17 @@ Partial Public Class Nominativi
 
                 If e.Row.Band.Index > 0 Then
                     If TSBStorico.Checked Then
-                        Storico = False
+                        NominativoProvvisorio = False
                     End If
                 Else
-                    ' Rows whose Definitivo cell is null are opened as history.
-                    Storico = If(Cells("Definitivo").Value Is DBNull.Value, True, False)
+                    ' Rows whose Definitivo cell is null are opened as provisional.
+                    NominativoProvvisorio = If(Cells("Definitivo").Value Is DBNull.Value, True, False)
                 End If
 
                 frmNominativo.MdiParent = Me.MdiParent
                 frmNominativo.EditMode = Nominativo.DataEditMode.None
                 ' When View finds nothing, the window is closed without ever being shown.
-                If Not frmNominativo.View(Cells("Codice").Value, Cells("Progressivo").Value, Storico, Cells("StatoDelNominativo").Value) Then
+                If Not frmNominativo.View(Cells("Codice").Value, Cells("Progressivo").Value, NominativoProvvisorio, Cells("StatoDelNominativo").Value) Then
                     MsgBox("Il nominativo non è stato trovato nell'archivio.", MsgBoxStyle.Critical, Me.Text)
                     frmNominativo.Close()
                     Exit Sub
@@ -187,11 +187,11 @@ Partial Public Class Nominativi
                     End If
                 End If
 
-                ' A null Definitivo cell sets the Definitivo flag passed to View.
-                Definitivo = If(Cells("Definitivo").Value Is DBNull.Value, True, False)
+                ' A null Definitivo cell opens the service as provisional.
+                PrestazioneProvvisoria = If(Cells("Definitivo").Value Is DBNull.Value, True, False)
                 frmPrestazione.MdiParent = Me.MdiParent
                 frmPrestazione.EditMode = Prestazione.DataEditMode.None
-                If Not frmPrestazione.View(Cells("NumRegistrazione").Value, Cells("Progressivo").Value, Definitivo, Cells("StatoDellaPrestazione").Value) Then
+                If Not frmPrestazione.View(Cells("NumRegistrazione").Value, Cells("Progressivo").Value, PrestazioneProvvisoria, Cells("StatoDellaPrestazione").Value) Then
                     MsgBox("La prestazione non è stata trovata nell'archivio.", MsgBoxStyle.Critical, Me.Text)
                     frmPrestazione.Close()
                     Exit Sub

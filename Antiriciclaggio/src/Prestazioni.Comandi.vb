@@ -15,7 +15,7 @@ Partial Public Class Prestazioni
             Dim RsTesta As CellsCollection
             Dim RsNominativo As CellsCollection
 
-            Dim Definitivo As Boolean
+            Dim Provvisorio As Boolean
 
             If e.Row.Index = -1 Then Exit Sub
             If e.Row.Cells Is Nothing Then Exit Sub
@@ -40,23 +40,23 @@ Partial Public Class Prestazioni
                     End If
                 End If
 
-                ' Child-band rows always open with Definitivo False, because the flag starts False
+                ' Child-band rows always open with Provvisorio False, because the flag starts False
                 ' and nothing here sets it True.
                 If e.Row.Band.Index > 0 Then
                     If TSBStorico.Checked Then
-                        Definitivo = False
+                        Provvisorio = False
                     End If
                 Else
                     ' A null "Definitivo" cell gives True. In the delete handler such rows are the
                     ' ones held in the PrestazioniProvvisorie tables.
-                    Definitivo = IIf(RsTesta("Definitivo").Value Is DBNull.Value, True, False)
+                    Provvisorio = IIf(RsTesta("Definitivo").Value Is DBNull.Value, True, False)
                 End If
 
                 frmPrestazione.MdiParent = Me.MdiParent
                 frmPrestazione.EditMode = Prestazione.DataEditMode.None
 
                 ' If the record cannot be loaded, the new form is closed before it is ever shown.
-                If frmPrestazione.View(CLng(RsTesta("NumRegistrazione").Value), CLng(RsTesta("Progressivo").Value), Definitivo, CStr(RsTesta("StatoDellaPrestazione").Value)) = False Then
+                If frmPrestazione.View(CLng(RsTesta("NumRegistrazione").Value), CLng(RsTesta("Progressivo").Value), Provvisorio, CStr(RsTesta("StatoDellaPrestazione").Value)) = False Then
                     MsgBox("La prestazione non è stata trovata nell'archivio.", MsgBoxStyle.Critical, Me.Text)
                     frmPrestazione.Close()
                     Exit Sub
@@ -78,12 +78,12 @@ Partial Public Class Prestazioni
                     End If
                 End If
 
-                Definitivo = IIf(RsNominativo("Definitivo").Value Is DBNull.Value, True, False)
+                Provvisorio = IIf(RsNominativo("Definitivo").Value Is DBNull.Value, True, False)
 
                 frmNominativo.MdiParent = Me.MdiParent
                 frmNominativo.EditMode = Nominativo.DataEditMode.None
 
-                If frmNominativo.View(CLng(RsNominativo("Codice").Value), CLng(RsNominativo("Progressivo").Value), Definitivo, CStr(RsNominativo("StatoDelNominativo").Value)) = False Then
+                If frmNominativo.View(CLng(RsNominativo("Codice").Value), CLng(RsNominativo("Progressivo").Value), Provvisorio, CStr(RsNominativo("StatoDelNominativo").Value)) = False Then
                     MsgBox("Il nominativo non è stato trovato nell'archivio.", MsgBoxStyle.Critical, Me.Text)
                     frmNominativo.Close()
                     Exit Sub
@@ -159,7 +159,7 @@ Partial Public Class Prestazioni
 
     Private Sub TSBVariazione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBVariazione.Click
         Try
-            Dim Definitivo As Boolean
+            Dim Provvisorio As Boolean
 
             ' Editing needs exactly one active, selected top-band row. Child rows and multiple
             ' selections are ignored without a message.
@@ -181,12 +181,12 @@ Partial Public Class Prestazioni
                 End If
             End If
 
-            Definitivo = IIf(Me.UltraGrid1.ActiveRow.Cells.Item("Definitivo").Value Is DBNull.Value, True, False)
+            Provvisorio = IIf(Me.UltraGrid1.ActiveRow.Cells.Item("Definitivo").Value Is DBNull.Value, True, False)
 
             frmPrestazione.MdiParent = Me.MdiParent
             frmPrestazione.EditMode = Prestazione.DataEditMode.Edit
 
-            If frmPrestazione.Edit(CLng(Me.UltraGrid1.ActiveRow.Cells.Item("NumRegistrazione").Value), CLng(Me.UltraGrid1.ActiveRow.Cells.Item("Progressivo").Value), Definitivo, CStr(Me.UltraGrid1.ActiveRow.Cells.Item("StatoDellaPrestazione").Value)) = False Then
+            If frmPrestazione.Edit(CLng(Me.UltraGrid1.ActiveRow.Cells.Item("NumRegistrazione").Value), CLng(Me.UltraGrid1.ActiveRow.Cells.Item("Progressivo").Value), Provvisorio, CStr(Me.UltraGrid1.ActiveRow.Cells.Item("StatoDellaPrestazione").Value)) = False Then
                 MsgBox("La prestazione non è stata trovata nell'archivio.", MsgBoxStyle.Critical, Me.Text)
                 frmPrestazione.Close()
                 Exit Sub
@@ -211,12 +211,12 @@ Partial Public Class Prestazioni
             If UltraGrid1.ActiveRow.Index = -1 Then Exit Sub
             If UltraGrid1.ActiveRow.Band.Index > 0 Then Exit Sub
 
-            Dim Definitivo As Boolean
-            Definitivo = IIf(Me.UltraGrid1.ActiveRow.Cells.Item("Definitivo").Value Is DBNull.Value, True, False)
+            Dim Provvisorio As Boolean
+            Provvisorio = IIf(Me.UltraGrid1.ActiveRow.Cells.Item("Definitivo").Value Is DBNull.Value, True, False)
 
             ' A True flag is a provisional service and is physically deleted. Any other row is
             ' cancelled by updating its state instead.
-            If Definitivo Then
+            If Provvisorio Then
                 Dim TbSegnalazioni As Tabella
 
                 TbSegnalazioni = DBMain.OpenTable("PrestazioniProvvisorie", "")
