@@ -87,11 +87,7 @@ Partial Public Class Collaboratore
             Return True
 
         Catch ex As Exception
-            If d IsNot Nothing Then
-                Dim t As CometaClass.Tabella = d
-                d = Nothing
-                t.Close()
-            End If
+            If d IsNot Nothing Then d.Close()
             Cursor.Current = oldcursor
             Dim dErr As New Errore
             dErr.ex = ex
