@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Xunit
 
-''' <summary>Faults seen while checking issues 12 and 13 by hand: the attachments after the customer list, the date editor's calendar.</summary>
+''' <summary>Faults seen by hand on a service's form: the attachments after the customer list, the date editor's calendar.</summary>
 Public Class VerificaTests
 
     ''' <summary>A service's customer list opened and closed, then an attachment without a description: refused with a message, not ignored.</summary>
