@@ -269,6 +269,7 @@ Partial Public Class Nominativi
             ' state shows at once.
             RiempiGrid()
         Catch ex As Exception
+            If Not DBMain.Trans Is Nothing Then DBMain.RollBackTrans()
             Dim Errore As New Errore
             Errore.ex = ex
             Errore.ShowDialog()

@@ -326,6 +326,7 @@ Partial Public Class Prestazioni
             ' state.
             RiempiGrid()
         Catch ex As Exception
+            If Not DBMain.Trans Is Nothing Then DBMain.RollBackTrans()
             Dim Errore As New Errore
             Errore.ex = ex
             Errore.ShowDialog()
