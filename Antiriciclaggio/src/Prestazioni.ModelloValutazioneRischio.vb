@@ -216,7 +216,8 @@ Partial Public Class Prestazioni
             'DIMENSIONA VET PER STAMPA TOTALE
             totale = Nothing
             ' Sized on arrCliente here, not arrControparte, e.g. three rows each with a Cliente
-            ' and a PerContoDi give six entries and UBound 5.
+            ' and a PerContoDi give six entries and UBound 5. With neither the array is empty.
+            If arrCliente Is Nothing Then arrCliente = New Long() {}
             ReDim totale(UBound(arrCliente))
 
             UltraPrintPreviewDialog1 = New Infragistics.Win.Printing.UltraPrintPreviewDialog

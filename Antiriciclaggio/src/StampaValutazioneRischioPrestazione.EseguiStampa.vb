@@ -100,6 +100,7 @@ Partial Module StampaValutazioneRischioPrestazione
                 Dim cl As Tabella
                 If Not arrVenditori Is Nothing Then
                     If Not arrComodoTotali Is Nothing Then arrTotali = arrComodoTotali
+                    arrComodoTotali = arrTotali
                     For i = Indice1 To arrVenditori.Length - 1
                         cl = TrovaCliente(arrVenditori(i))
                         'INTESTAZIONE

@@ -443,12 +443,12 @@ Partial Module StampaValutazioneRischioPrestazione
             ' The four scores are added to whatever totale held on entry, so a caller printing a
             ' single sheet starts it at 0; a nonzero start shifts the band chosen further down.
             ' Example: with totale 0 on entry and scores 1, 2, 1 and 3, totale becomes 7 and BASSO
-            ' is marked. These sums read the raw fields, while the printed scores below fall back
-            ' to 1 through Convertnulls.
-            totale = totale + TabellaNominativiDettaglio("ValutazioneNaturaGiuridica")
-            totale = totale + TabellaNominativiDettaglio("ValutazioneAttivitàSvolta")
-            totale = totale + TabellaNominativiDettaglio("ValutazioneComportamentoAllOperazione")
-            totale = totale + TabellaNominativiDettaglio("ValutazioneAreaGeografica")
+            ' is marked. A missing score counts as 1 through Convertnulls, in these sums as in the
+            ' printed scores below.
+            totale = totale + Convertnulls(TabellaNominativiDettaglio("ValutazioneNaturaGiuridica"), 1)
+            totale = totale + Convertnulls(TabellaNominativiDettaglio("ValutazioneAttivitàSvolta"), 1)
+            totale = totale + Convertnulls(TabellaNominativiDettaglio("ValutazioneComportamentoAllOperazione"), 1)
+            totale = totale + Convertnulls(TabellaNominativiDettaglio("ValutazioneAreaGeografica"), 1)
 
             f = pulisci(Campo)
             Campo.tipo = "LA"

@@ -102,6 +102,8 @@ Partial Module StampaValutazioneRischioPrestazione
             End If
             mysql = mysql & " WHERE NumRegistrazione = " & Registrazione & " AND Progressivo = " & Progressivo & " ORDER BY ProgressivoRegistrazione"
             rst = DBMain.OpenRecordset(mysql, "")
+            ' The date of the first row is the service date, on this sheet and on the recap.
+            If Not rst.Eof AndAlso IsDate(rst.Campi("DataPrestazione")) Then data_prestazione = rst.Campi("DataPrestazione") : DataPrestazione = data_prestazione
             ' No rating row means nothing to score. Only the title, party and date blocks and
             ' a notice are printed before the early exit. In that case totale is not changed,
             ' salvay is not moved and no page break is sent, so the caller's next output
@@ -284,12 +286,12 @@ Partial Module StampaValutazioneRischioPrestazione
 
             ' The score is summed from the six rating fields before any of them is printed.
             ' This is why totale is already final when the band is chosen further down.
-            totale = totale + rsq.Campi("ValutazioneTipologia")
-            totale = totale + rsq.Campi("ValutazioneSvolgimento")
-            totale = totale + rsq.Campi("ValutazioneAmmontare")
-            totale = totale + rsq.Campi("ValutazioneFrequenzaDurata")
-            totale = totale + rsq.Campi("ValutazioneRagionevolezza")
-            totale = totale + rsq.Campi("ValutazioneAreaGeografica")
+            totale = totale + Convertnulls(rsq.Campi("ValutazioneTipologia"), 1)
+            totale = totale + Convertnulls(rsq.Campi("ValutazioneSvolgimento"), 1)
+            totale = totale + Convertnulls(rsq.Campi("ValutazioneAmmontare"), 1)
+            totale = totale + Convertnulls(rsq.Campi("ValutazioneFrequenzaDurata"), 1)
+            totale = totale + Convertnulls(rsq.Campi("ValutazioneRagionevolezza"), 1)
+            totale = totale + Convertnulls(rsq.Campi("ValutazioneAreaGeografica"), 1)
 
             f = pulisci(campo)
             campo.tipo = "LA" 'MODELLO PER LA VALUTAZIONE DEL RISCHIO
