@@ -16,6 +16,7 @@ Public Class AnteprimaTests
     Implements IDisposable
 
     Private ReadOnly Viste As New List(Of String)
+    Private ReadOnly Fogli As New List(Of Byte()())
     Private Stampa As Boolean
     Private WithEvents Guardiano As New Timer With {.Interval = 300, .Enabled = True}
 
@@ -24,6 +25,7 @@ Public Class AnteprimaTests
             If TypeOf f Is Infragistics.Win.Printing.UltraPrintPreviewDialog AndAlso f.Visible AndAlso f.Tag Is Nothing Then
                 f.Tag = True
                 Dim Pagine As List(Of Image) = Immagini(f)
+                Fogli.Add(Pagine.Select(AddressOf Png).ToArray())
                 Viste.Add(Pagine.Count & If(Pagine.Count > 0 AndAlso Pagine(0).Width > Pagine(0).Height, " orizzontale", " verticale") & If(Pagine.Count > 0 AndAlso Scritta(Pagine(0)), " scritta", " bianca"))
                 ' The print button is pressed once this tick is over, so that the timer sees the print dialog.
                 Dim Anteprima As Form = f
@@ -44,6 +46,13 @@ Public Class AnteprimaTests
         If Campo Is Nothing Then Return New List(Of Image)
         Dim Pagine As Object = Campo.GetValue(f)
         Return DirectCast(Pagine.GetType().GetField("Pages").GetValue(Pagine), List(Of Image))
+    End Function
+
+    Private Shared Function Png(ByVal Pagina As Image) As Byte()
+        Using m As New MemoryStream()
+            Pagina.Save(m, Imaging.ImageFormat.Png)
+            Return m.ToArray()
+        End Using
     End Function
 
     Private Shared Function Scritta(ByVal Pagina As Image) As Boolean
@@ -107,12 +116,17 @@ Public Class AnteprimaTests
             Try
                 lista.TSMScheda.PerformClick()
                 lista.SchedaCompletaconStampaNominativiToolStripMenuItem.PerformClick()
-                ' The buyer's risk model of a service with no counterparty.
+                ' The buyer's risk model of a service with no counterparty and one score missing
+                ' (counted as 1), then again once the service has its date, which the sheet shows.
+                Antiriciclaggio.DBMain.Execute("UPDATE PrestazioniProvvisorieValutazioneRischio SET ValutazioneTipologia = NULL")
                 lista.ModelloValutazioneRischioToolStripMenuItem.PerformClick()
+                Antiriciclaggio.DBMain.Execute("UPDATE PrestazioniProvvisorie SET DataPrestazione = '2024-05-10 00:00:00'")
+                lista.ModelloValutazioneRischioToolStripMenuItem.PerformClick()
+                Assert.NotEqual(Fogli(2)(0), Fogli(3)(0))
                 Dim Prima As String() = Pdf()
                 Stampa = True
                 lista.TSMLista.PerformClick()
-                Assert.Equal({"1 verticale scritta", "3 verticale scritta", "2 verticale scritta", "1 orizzontale scritta"}, Viste)
+                Assert.Equal({"1 verticale scritta", "3 verticale scritta", "2 verticale scritta", "2 verticale scritta", "1 orizzontale scritta"}, Viste)
                 ' A4 landscape, in points.
                 Assert.Contains("841 x 595", Stampato(Prima))
                 Assert.Equal("", r.Errori)
@@ -131,8 +145,14 @@ Public Class AnteprimaTests
                 lista.TSMScheda.PerformClick()
                 lista.ModelloValutazioneRischioToolStripMenuItem.PerformClick()
                 lista.ListaNominativiattiviToolStripMenuItem.PerformClick()
+                ' The credit brokers' identification card, then again for a firm that is a person,
+                ' whose first name its second page adds.
+                lista.SMIdentificazioneClienteRegistroMediatoriCreditizi.PerformClick()
+                Antiriciclaggio.DBMain.Execute("UPDATE Anadit SET Tipo = 'PF', Nome = 'LUCA'")
+                lista.SMIdentificazioneClienteRegistroMediatoriCreditizi.PerformClick()
                 Assert.Equal("", r.Errori)
-                Assert.Equal({"1 verticale scritta", "2 verticale scritta", "1 orizzontale scritta"}, Viste)
+                Assert.Equal({"1 verticale scritta", "2 verticale scritta", "1 orizzontale scritta", "2 verticale scritta", "2 verticale scritta"}, Viste)
+                Assert.NotEqual(Fogli(3)(1), Fogli(4)(1))
             Finally
                 lista.Close()
             End Try

@@ -5,7 +5,7 @@ Partial Public Class Nominativi
     Inherits Form
     Implements ISupportPrint
 
-    Private Sub PrintDoc_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub PrintDoc_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
         Try
             StartPosInRTFBox = Print(StartPosInRTFBox, StopPosInRTFBox, e)
             ' HasMorePages stays True while characters remain before the stop position, so the

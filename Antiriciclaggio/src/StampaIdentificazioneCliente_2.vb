@@ -1050,7 +1050,7 @@ Module StampaIdentificazioneCliente_2
                     Stampa.scrivi(Campo, e)
 
                     ' Nome Denominazione dell' Impresa / Cliente
-                    If Anadit.Campi("CognomeDitta") = "PF" Then
+                    If Convertnulls(Anadit.Campi("Tipo"), "") = "PF" Then
                         Campo.tipo = "TE"
                         Campo.posx = lrSin
                         Campo.posy = 220 + RigaStampata
@@ -1067,7 +1067,7 @@ Module StampaIdentificazioneCliente_2
                         Campo.spessc = 1
                         Campo.alt = 240
                         Campo.alli = "S"
-                        Campo.valore = Convertnulls(Nominativi.Campi("Nome"), "")
+                        Campo.valore = Convertnulls(Anadit.Campi("Nome"), "")
                         Stampa.scrivi(Campo, e)
                     End If
 

@@ -110,6 +110,9 @@ Public Sub EseguiStampaSchedaPrestazione(ByVal FlagProvvisorio As Boolean, _
       Indice1 = i + 1
     End If
     If Not arrPerContoDi Is Nothing Then
+      ' A section's first entry comes with its heading, 780 twips in all (1020 for the anomalies).
+      ' When that would run into the footer, the section starts on the next page.
+      If Not Stampato2 And Indice2 < arrPerContoDi.Length And AltezzaPagina < salvay + MargineBot + AltezzaPiede + 780 Then e.HasMorePages = True : GoTo FinePagina
       For i = Indice2 To arrPerContoDi.Length - 1
         res = Dettaglio2_Scheda(arrPerContoDi(i), salvay, e)
         If AltezzaPagina < salvay + MargineBot + AltezzaPiede + AltezzaRiga Then
@@ -121,6 +124,7 @@ Public Sub EseguiStampaSchedaPrestazione(ByVal FlagProvvisorio As Boolean, _
       Indice2 = i + 1
     End If
     If Not arrControparte Is Nothing Then
+      If Not Stampato3 And Indice3 < arrControparte.Length And AltezzaPagina < salvay + MargineBot + AltezzaPiede + 780 Then e.HasMorePages = True : GoTo FinePagina
       For i = Indice3 To arrControparte.Length - 1
         res = Dettaglio3_Scheda(arrControparte(i), rcPrestazioni("CodiceTipoOperatore"), salvay, e)
         If AltezzaPagina < salvay + MargineBot + AltezzaPiede + AltezzaRiga Then
@@ -132,6 +136,7 @@ Public Sub EseguiStampaSchedaPrestazione(ByVal FlagProvvisorio As Boolean, _
       Indice3 = i + 1
     End If
     If Not arrAnomalie Is Nothing Then
+      If Not Stampato4 And Indice4 < arrAnomalie.Length And AltezzaPagina < salvay + MargineBot + AltezzaPiede + 1020 Then e.HasMorePages = True : GoTo FinePagina
       For i = Indice4 To arrAnomalie.Length - 1
         res = Dettaglio4_Scheda(arrAnomalie(i), salvay, e)
         If AltezzaPagina < salvay + MargineBot + AltezzaPiede + AltezzaRiga Then
@@ -1373,7 +1378,7 @@ Private Function TrovaCliente(ByVal ID As Long) As Tabella
       If Not tb.NoMatch Then TrovaCliente = tb
     End If
 
-    tb.Close()
+    If TrovaCliente Is Nothing Then tb.Close()
 
   Catch ex As Exception
     Dim Errore As New Errore
