@@ -119,6 +119,29 @@ Public Class ArchiviTests
         End Using
     End Sub
 
+    ''' <summary>The backup's zip library, given a folder: its files keep their paths inside it.</summary>
+    <Fact> Public Sub Lo_zip_di_una_cartella_tiene_le_sottocartelle()
+        Dim Cartella As String = Path.Combine(Path.GetTempPath(), "Zip" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Cartella, "sub"))
+        File.WriteAllText(Path.Combine(Cartella, "a.txt"), "1")
+        File.WriteAllText(Path.Combine(Cartella, "sub", "a.txt"), "2")
+        Try
+            Dim Zp As New Antiriciclaggio.SOLNEREXZip.SOLNEREXZipFile(Cartella & ".zip")
+            Zp.Open()
+            Zp.Entries.AddDirectory(Cartella)
+            Zp.Update()
+            Dim Nomi As New List(Of String)
+            For Each Voce As Antiriciclaggio.SOLNEREXZip.SOLNEREXZipEntry In Zp.Entries
+                Nomi.Add(Voce.Key.TrimStart("/"c).Replace("\", "/"))
+            Next
+            Zp.Close()
+            Assert.Equal({"a.txt", "sub/a.txt"}, Nomi)
+        Finally
+            Directory.Delete(Cartella, True)
+            File.Delete(Cartella & ".zip")
+        End Try
+    End Sub
+
     <Fact> Public Sub Elimina_Salvataggio_toglie_riga_e_file()
         Using r As Registro = New Registro().Aperto()
             Dim tenuto As String = Salvataggio(r, 1, "Registro01-01.05.2024 10.00.00.zip", True)

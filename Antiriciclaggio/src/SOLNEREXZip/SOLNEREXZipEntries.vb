@@ -10,6 +10,8 @@ Public Class SOLNEREXZipEntry
 	Private _ZipEntry As java.util.zip.ZipEntry
 	Private _SOLNEREXZipFile As SOLNEREXZipFile
 	Private _Key As String
+	' The directory that AddDirectory was given when this file was staged, or Nothing.
+	Friend EntryRootPath As String
 
 
 	Friend Property SOLNEREXZipFile() As SOLNEREXZipFile
@@ -192,10 +194,10 @@ Public Class SOLNEREXZipEntries
 	End Sub
 
 	''' <summary>
-	''' Builds the entry name. Without full paths and with no root set, "C:\data\sub\a.txt" becomes
-	''' "a.txt". With root "C:\data", it becomes "sub\a.txt". With full paths, GetPathRoot "C:\" is
-	''' stripped to give "data\sub\a.txt". With StartPath "data", InStr finds position 4, so 4+4+1=9
-	''' and Mid gives "sub\a.txt".
+	''' Builds the entry name. Without full paths and with no root kept for the file,
+	''' "C:\data\sub\a.txt" becomes "a.txt". With root "C:\data", it becomes "sub\a.txt". With full
+	''' paths, GetPathRoot "C:\" is stripped to give "data\sub\a.txt". With StartPath "data", InStr
+	''' finds position 4, so 4+4+1=9 and Mid gives "sub\a.txt".
 	''' </summary>
 	Friend Function AddEntryToZip(ByVal FilePath As String, ByVal ZipOStream As java.util.zip.ZipOutputStream, ByVal StartPath As String) As java.util.zip.ZipEntry
 
@@ -203,13 +205,14 @@ Public Class SOLNEREXZipEntries
 		Dim InS As java.io.InputStream
 		Dim res As String
 		Dim start As Integer
+		Dim Root As String = Me(FilePath).EntryRootPath
 
 		If Not _SOLNEREXZipFile.SaveFullPathInfo Then
 
-			If _EntryRootPath Is Nothing Then
+			If Root Is Nothing Then
 				res = System.IO.Path.GetFileName(FilePath)
 			Else
-				res = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(FilePath).Substring(_EntryRootPath.Length), _
+				res = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(FilePath).Substring(Root.Length), _
 				 System.IO.Path.GetFileName(FilePath))
 
 				If res.StartsWith("\") Then
@@ -288,6 +291,7 @@ Public Class SOLNEREXZipEntries
 			zen.SOLNEREXZipFile = _SOLNEREXZipFile
 			zen.Path = FilePath
 			zen.Key = FilePath
+			zen.EntryRootPath = _EntryRootPath
 			_Entries.Add(zen, FilePath, Nothing, Nothing)
 		Else
 			zen = _Entries(FilePath)
